@@ -1,0 +1,2188 @@
+#pragma warning disable CS8981, IDE1006
+
+using System;
+using System.Collections;
+using System.Collections.Generic;
+using System.Collections.Specialized;
+using System.ComponentModel;
+using System.DirectoryServices;
+using System.Drawing;
+using System.IO;
+using System.Linq;
+using System.Runtime.CompilerServices;
+using System.Security.AccessControl;
+using System.Security.Principal;
+using System.Windows.Forms;
+using SysaTec.My;
+using Microsoft.VisualBasic;
+using Microsoft.VisualBasic.CompilerServices;
+
+namespace SysaTec;
+
+[DesignerGenerated]
+public partial class Assign_Class : UserControl
+{
+    [AccessedThroughProperty("Status_Label")]
+    private Label _Status_Label;
+
+    [AccessedThroughProperty("Assignment_ContextMenuStrip1")]
+    private ContextMenuStrip _Assignment_ContextMenuStrip1;
+
+    [AccessedThroughProperty("ToolStrip_Up")]
+    private ToolStripMenuItem _ToolStrip_Up;
+
+    [AccessedThroughProperty("ToolStrip_Down")]
+    private ToolStripMenuItem _ToolStrip_Down;
+
+    [AccessedThroughProperty("ToolStrip_Remove")]
+    private ToolStripMenuItem _ToolStrip_Remove;
+
+    [AccessedThroughProperty("Assign_Down_Button")]
+    private Button _Assign_Down_Button;
+
+    [AccessedThroughProperty("Assign_Add_Allow_Button")]
+    private Button _Assign_Add_Allow_Button;
+
+    [AccessedThroughProperty("Assign_Remove_Button")]
+    private Button _Assign_Remove_Button;
+
+    [AccessedThroughProperty("Assign_Up_Button")]
+    private Button _Assign_Up_Button;
+
+    [AccessedThroughProperty("Assign_Add_Deny_Button")]
+    private Button _Assign_Add_Deny_Button;
+
+    [AccessedThroughProperty("Task_Select")]
+    private ComboBox _Task_Select;
+
+    [AccessedThroughProperty("Label1")]
+    private Label _Label1;
+
+    [AccessedThroughProperty("DGV")]
+    private DataGridView _DGV;
+
+    [AccessedThroughProperty("ToolStrip_Add_Allow")]
+    private ToolStripMenuItem _ToolStrip_Add_Allow;
+
+    [AccessedThroughProperty("ToolStrip_Add_Deny")]
+    private ToolStripMenuItem _ToolStrip_Add_Deny;
+
+    [AccessedThroughProperty("Add_GroupBox")]
+    private GroupBox _Add_GroupBox;
+
+    [AccessedThroughProperty("Operators_ComboBox")]
+    private ComboBox _Operators_ComboBox;
+
+    [AccessedThroughProperty("Objects_ComboBox")]
+    private ComboBox _Objects_ComboBox;
+
+    [AccessedThroughProperty("Allow_Deny_Button")]
+    private Button _Allow_Deny_Button;
+
+    [AccessedThroughProperty("ADD_Button")]
+    private Button _ADD_Button;
+
+    [AccessedThroughProperty("Values_ComboBox")]
+    private ComboBox _Values_ComboBox;
+
+    [AccessedThroughProperty("ADD_Label")]
+    private Label _ADD_Label;
+
+    [AccessedThroughProperty("Cancel_Button")]
+    private Button _Cancel_Button;
+
+    [AccessedThroughProperty("YesNo")]
+    private DataGridViewButtonColumn _YesNo;
+
+    [AccessedThroughProperty("The_Object")]
+    private DataGridViewTextBoxColumn _The_Object;
+
+    [AccessedThroughProperty("The_Operator")]
+    private DataGridViewTextBoxColumn _The_Operator;
+
+    [AccessedThroughProperty("The_Value")]
+    private DataGridViewTextBoxColumn _The_Value;
+
+    [AccessedThroughProperty("INDEX")]
+    private DataGridViewTextBoxColumn _INDEX;
+
+    private bool _System_task;
+
+    private string _The_Ini;
+
+    private string[] Operators_General;
+
+    private string[] Operators_SW;
+
+    private List<string> Objects;
+
+    private List<string> Computers;
+
+    private List<string> Users;
+
+    private List<string> Groups;
+
+    private List<string> Sites;
+
+    private List<string> OUs;
+
+    private List<string> Tasks;
+
+    private int The_New_Index;
+
+    internal virtual Label Status_Label
+    {
+        get
+        {
+            return _Status_Label;
+        }
+        [MethodImpl(MethodImplOptions.Synchronized)]
+        set
+        {
+            _Status_Label = value;
+        }
+    }
+
+    internal virtual ContextMenuStrip Assignment_ContextMenuStrip1
+    {
+        get
+        {
+            return _Assignment_ContextMenuStrip1;
+        }
+        [MethodImpl(MethodImplOptions.Synchronized)]
+        set
+        {
+            _Assignment_ContextMenuStrip1 = value;
+        }
+    }
+
+    internal virtual ToolStripMenuItem ToolStrip_Up
+    {
+        get
+        {
+            return _ToolStrip_Up;
+        }
+        [MethodImpl(MethodImplOptions.Synchronized)]
+        set
+        {
+            // Swapping the control moves the Click handler from the old item to the new one, so
+            // the handler is never attached twice.
+            EventHandler value2 = ToolStrip_Up_Click;
+            ToolStripMenuItem toolStrip_Up = _ToolStrip_Up;
+            if (toolStrip_Up != null)
+            {
+                ((ToolStripItem)toolStrip_Up).Click -= value2;
+            }
+            _ToolStrip_Up = value;
+            toolStrip_Up = _ToolStrip_Up;
+            if (toolStrip_Up != null)
+            {
+                ((ToolStripItem)toolStrip_Up).Click += value2;
+            }
+        }
+    }
+
+    internal virtual ToolStripMenuItem ToolStrip_Down
+    {
+        get
+        {
+            return _ToolStrip_Down;
+        }
+        [MethodImpl(MethodImplOptions.Synchronized)]
+        set
+        {
+            EventHandler value2 = ToolStripMenuItem25_Click;
+            ToolStripMenuItem toolStrip_Down = _ToolStrip_Down;
+            if (toolStrip_Down != null)
+            {
+                ((ToolStripItem)toolStrip_Down).Click -= value2;
+            }
+            _ToolStrip_Down = value;
+            toolStrip_Down = _ToolStrip_Down;
+            if (toolStrip_Down != null)
+            {
+                ((ToolStripItem)toolStrip_Down).Click += value2;
+            }
+        }
+    }
+
+    internal virtual ToolStripMenuItem ToolStrip_Remove
+    {
+        get
+        {
+            return _ToolStrip_Remove;
+        }
+        [MethodImpl(MethodImplOptions.Synchronized)]
+        set
+        {
+            EventHandler value2 = ToolStripMenuItem26_Click;
+            ToolStripMenuItem toolStrip_Remove = _ToolStrip_Remove;
+            if (toolStrip_Remove != null)
+            {
+                ((ToolStripItem)toolStrip_Remove).Click -= value2;
+            }
+            _ToolStrip_Remove = value;
+            toolStrip_Remove = _ToolStrip_Remove;
+            if (toolStrip_Remove != null)
+            {
+                ((ToolStripItem)toolStrip_Remove).Click += value2;
+            }
+        }
+    }
+
+    internal virtual Button Assign_Down_Button
+    {
+        get
+        {
+            return _Assign_Down_Button;
+        }
+        [MethodImpl(MethodImplOptions.Synchronized)]
+        set
+        {
+            EventHandler value2 = System_Assign_Down_Click;
+            Button assign_Down_Button = _Assign_Down_Button;
+            if (assign_Down_Button != null)
+            {
+                assign_Down_Button.Click -= value2;
+            }
+            _Assign_Down_Button = value;
+            assign_Down_Button = _Assign_Down_Button;
+            if (assign_Down_Button != null)
+            {
+                assign_Down_Button.Click += value2;
+            }
+        }
+    }
+
+    internal virtual Button Assign_Add_Allow_Button
+    {
+        get
+        {
+            return _Assign_Add_Allow_Button;
+        }
+        [MethodImpl(MethodImplOptions.Synchronized)]
+        set
+        {
+            EventHandler value2 = System_Assign_Add_Allow_Click;
+            Button assign_Add_Allow_Button = _Assign_Add_Allow_Button;
+            if (assign_Add_Allow_Button != null)
+            {
+                assign_Add_Allow_Button.Click -= value2;
+            }
+            _Assign_Add_Allow_Button = value;
+            assign_Add_Allow_Button = _Assign_Add_Allow_Button;
+            if (assign_Add_Allow_Button != null)
+            {
+                assign_Add_Allow_Button.Click += value2;
+            }
+        }
+    }
+
+    internal virtual Button Assign_Remove_Button
+    {
+        get
+        {
+            return _Assign_Remove_Button;
+        }
+        [MethodImpl(MethodImplOptions.Synchronized)]
+        set
+        {
+            EventHandler value2 = System_Assign_Remove_Click;
+            Button assign_Remove_Button = _Assign_Remove_Button;
+            if (assign_Remove_Button != null)
+            {
+                assign_Remove_Button.Click -= value2;
+            }
+            _Assign_Remove_Button = value;
+            assign_Remove_Button = _Assign_Remove_Button;
+            if (assign_Remove_Button != null)
+            {
+                assign_Remove_Button.Click += value2;
+            }
+        }
+    }
+
+    internal virtual Button Assign_Up_Button
+    {
+        get
+        {
+            return _Assign_Up_Button;
+        }
+        [MethodImpl(MethodImplOptions.Synchronized)]
+        set
+        {
+            EventHandler value2 = System_Assign_Up_Click;
+            Button assign_Up_Button = _Assign_Up_Button;
+            if (assign_Up_Button != null)
+            {
+                assign_Up_Button.Click -= value2;
+            }
+            _Assign_Up_Button = value;
+            assign_Up_Button = _Assign_Up_Button;
+            if (assign_Up_Button != null)
+            {
+                assign_Up_Button.Click += value2;
+            }
+        }
+    }
+
+    internal virtual Button Assign_Add_Deny_Button
+    {
+        get
+        {
+            return _Assign_Add_Deny_Button;
+        }
+        [MethodImpl(MethodImplOptions.Synchronized)]
+        set
+        {
+            EventHandler value2 = System_Assign_Add_Deny_Click;
+            Button assign_Add_Deny_Button = _Assign_Add_Deny_Button;
+            if (assign_Add_Deny_Button != null)
+            {
+                assign_Add_Deny_Button.Click -= value2;
+            }
+            _Assign_Add_Deny_Button = value;
+            assign_Add_Deny_Button = _Assign_Add_Deny_Button;
+            if (assign_Add_Deny_Button != null)
+            {
+                assign_Add_Deny_Button.Click += value2;
+            }
+        }
+    }
+
+    internal virtual ComboBox Task_Select
+    {
+        get
+        {
+            return _Task_Select;
+        }
+        [MethodImpl(MethodImplOptions.Synchronized)]
+        set
+        {
+            EventHandler value2 = Task_Select_SelectedIndexChanged;
+            ComboBox task_Select = _Task_Select;
+            if (task_Select != null)
+            {
+                task_Select.SelectedIndexChanged -= value2;
+            }
+            _Task_Select = value;
+            task_Select = _Task_Select;
+            if (task_Select != null)
+            {
+                task_Select.SelectedIndexChanged += value2;
+            }
+        }
+    }
+
+    internal virtual Label Label1
+    {
+        get
+        {
+            return _Label1;
+        }
+        [MethodImpl(MethodImplOptions.Synchronized)]
+        set
+        {
+            _Label1 = value;
+        }
+    }
+
+    internal virtual DataGridView DGV
+    {
+        get
+        {
+            return _DGV;
+        }
+        [MethodImpl(MethodImplOptions.Synchronized)]
+        set
+        {
+            DataGridViewSortCompareEventHandler value2 = DGV_SortCompare;
+            EventHandler value3 = DGV_SelectionChanged;
+            DataGridViewCellEventHandler value4 = DGV_RowLeave;
+            DataGridViewCellMouseEventHandler value5 = the_DataGridView_CellContentClick;
+            // The grid's four handlers are detached from the old grid and attached to the new one
+            // as a set.
+            DataGridView dGV = _DGV;
+            if (dGV != null)
+            {
+                dGV.SortCompare -= value2;
+                dGV.SelectionChanged -= value3;
+                dGV.RowLeave -= value4;
+                dGV.CellMouseDown -= value5;
+            }
+
+            _DGV = value;
+            dGV = _DGV;
+            if (dGV != null)
+            {
+                dGV.SortCompare += value2;
+                dGV.SelectionChanged += value3;
+                dGV.RowLeave += value4;
+                dGV.CellMouseDown += value5;
+            }
+        }
+    }
+
+    internal virtual ToolStripMenuItem ToolStrip_Add_Allow
+    {
+        get
+        {
+            return _ToolStrip_Add_Allow;
+        }
+        [MethodImpl(MethodImplOptions.Synchronized)]
+        set
+        {
+            EventHandler value2 = ToolStrip_Add_Allow_Click;
+            ToolStripMenuItem toolStrip_Add_Allow = _ToolStrip_Add_Allow;
+            if (toolStrip_Add_Allow != null)
+            {
+                ((ToolStripItem)toolStrip_Add_Allow).Click -= value2;
+            }
+            _ToolStrip_Add_Allow = value;
+            toolStrip_Add_Allow = _ToolStrip_Add_Allow;
+            if (toolStrip_Add_Allow != null)
+            {
+                ((ToolStripItem)toolStrip_Add_Allow).Click += value2;
+            }
+        }
+    }
+
+    internal virtual ToolStripMenuItem ToolStrip_Add_Deny
+    {
+        get
+        {
+            return _ToolStrip_Add_Deny;
+        }
+        [MethodImpl(MethodImplOptions.Synchronized)]
+        set
+        {
+            EventHandler value2 = ToolStrip_Add_Deny_Click;
+            ToolStripMenuItem toolStrip_Add_Deny = _ToolStrip_Add_Deny;
+            if (toolStrip_Add_Deny != null)
+            {
+                ((ToolStripItem)toolStrip_Add_Deny).Click -= value2;
+            }
+            _ToolStrip_Add_Deny = value;
+            toolStrip_Add_Deny = _ToolStrip_Add_Deny;
+            if (toolStrip_Add_Deny != null)
+            {
+                ((ToolStripItem)toolStrip_Add_Deny).Click += value2;
+            }
+        }
+    }
+
+    internal virtual GroupBox Add_GroupBox
+    {
+        get
+        {
+            return _Add_GroupBox;
+        }
+        [MethodImpl(MethodImplOptions.Synchronized)]
+        set
+        {
+            EventHandler value2 = Add_GroupBox_VisibleChanged;
+            GroupBox add_GroupBox = _Add_GroupBox;
+            if (add_GroupBox != null)
+            {
+                ((Control)add_GroupBox).VisibleChanged -= value2;
+            }
+            _Add_GroupBox = value;
+            add_GroupBox = _Add_GroupBox;
+            if (add_GroupBox != null)
+            {
+                ((Control)add_GroupBox).VisibleChanged += value2;
+            }
+        }
+    }
+
+    internal virtual ComboBox Operators_ComboBox
+    {
+        get
+        {
+            return _Operators_ComboBox;
+        }
+        [MethodImpl(MethodImplOptions.Synchronized)]
+        set
+        {
+            EventHandler value2 = Operators_ComboBox_TextChanged;
+            ComboBox operators_ComboBox = _Operators_ComboBox;
+            if (operators_ComboBox != null)
+            {
+                ((Control)operators_ComboBox).TextChanged -= value2;
+            }
+            _Operators_ComboBox = value;
+            operators_ComboBox = _Operators_ComboBox;
+            if (operators_ComboBox != null)
+            {
+                ((Control)operators_ComboBox).TextChanged += value2;
+            }
+        }
+    }
+
+    internal virtual ComboBox Objects_ComboBox
+    {
+        get
+        {
+            return _Objects_ComboBox;
+        }
+        [MethodImpl(MethodImplOptions.Synchronized)]
+        set
+        {
+            EventHandler value2 = Objects_ComboBox_TextChanged;
+            EventHandler value3 = Objects_ComboBox_SelectedIndexChanged;
+            ComboBox objects_ComboBox = _Objects_ComboBox;
+            if (objects_ComboBox != null)
+            {
+                ((Control)objects_ComboBox).TextChanged -= value2;
+                objects_ComboBox.SelectedIndexChanged -= value3;
+            }
+            _Objects_ComboBox = value;
+            objects_ComboBox = _Objects_ComboBox;
+            if (objects_ComboBox != null)
+            {
+                ((Control)objects_ComboBox).TextChanged += value2;
+                objects_ComboBox.SelectedIndexChanged += value3;
+            }
+        }
+    }
+
+    internal virtual Button Allow_Deny_Button
+    {
+        get
+        {
+            return _Allow_Deny_Button;
+        }
+        [MethodImpl(MethodImplOptions.Synchronized)]
+        set
+        {
+            EventHandler value2 = Allow_Deny_Button_Click;
+            Button allow_Deny_Button = _Allow_Deny_Button;
+            if (allow_Deny_Button != null)
+            {
+                allow_Deny_Button.Click -= value2;
+            }
+            _Allow_Deny_Button = value;
+            allow_Deny_Button = _Allow_Deny_Button;
+            if (allow_Deny_Button != null)
+            {
+                allow_Deny_Button.Click += value2;
+            }
+        }
+    }
+
+    internal virtual Button ADD_Button
+    {
+        get
+        {
+            return _ADD_Button;
+        }
+        [MethodImpl(MethodImplOptions.Synchronized)]
+        set
+        {
+            EventHandler value2 = ADD_Button_Click;
+            Button aDD_Button = _ADD_Button;
+            if (aDD_Button != null)
+            {
+                aDD_Button.Click -= value2;
+            }
+            _ADD_Button = value;
+            aDD_Button = _ADD_Button;
+            if (aDD_Button != null)
+            {
+                aDD_Button.Click += value2;
+            }
+        }
+    }
+
+    internal virtual ComboBox Values_ComboBox
+    {
+        get
+        {
+            return _Values_ComboBox;
+        }
+        [MethodImpl(MethodImplOptions.Synchronized)]
+        set
+        {
+            EventHandler value2 = Values_ComboBox_TextChanged;
+            ComboBox values_ComboBox = _Values_ComboBox;
+            if (values_ComboBox != null)
+            {
+                ((Control)values_ComboBox).TextChanged -= value2;
+            }
+            _Values_ComboBox = value;
+            values_ComboBox = _Values_ComboBox;
+            if (values_ComboBox != null)
+            {
+                ((Control)values_ComboBox).TextChanged += value2;
+            }
+        }
+    }
+
+    internal virtual Label ADD_Label
+    {
+        get
+        {
+            return _ADD_Label;
+        }
+        [MethodImpl(MethodImplOptions.Synchronized)]
+        set
+        {
+            _ADD_Label = value;
+        }
+    }
+
+    internal virtual Button Cancel_Button
+    {
+        get
+        {
+            return _Cancel_Button;
+        }
+        [MethodImpl(MethodImplOptions.Synchronized)]
+        set
+        {
+            EventHandler value2 = Cancel_Button_Click;
+            Button cancel_Button = _Cancel_Button;
+            if (cancel_Button != null)
+            {
+                cancel_Button.Click -= value2;
+            }
+            _Cancel_Button = value;
+            cancel_Button = _Cancel_Button;
+            if (cancel_Button != null)
+            {
+                cancel_Button.Click += value2;
+            }
+        }
+    }
+
+    internal virtual DataGridViewButtonColumn YesNo
+    {
+        get
+        {
+            return _YesNo;
+        }
+        [MethodImpl(MethodImplOptions.Synchronized)]
+        set
+        {
+            _YesNo = value;
+        }
+    }
+
+    internal virtual DataGridViewTextBoxColumn The_Object
+    {
+        get
+        {
+            return _The_Object;
+        }
+        [MethodImpl(MethodImplOptions.Synchronized)]
+        set
+        {
+            _The_Object = value;
+        }
+    }
+
+    internal virtual DataGridViewTextBoxColumn The_Operator
+    {
+        get
+        {
+            return _The_Operator;
+        }
+        [MethodImpl(MethodImplOptions.Synchronized)]
+        set
+        {
+            _The_Operator = value;
+        }
+    }
+
+    internal virtual DataGridViewTextBoxColumn The_Value
+    {
+        get
+        {
+            return _The_Value;
+        }
+        [MethodImpl(MethodImplOptions.Synchronized)]
+        set
+        {
+            _The_Value = value;
+        }
+    }
+
+    internal virtual DataGridViewTextBoxColumn INDEX
+    {
+        get
+        {
+            return _INDEX;
+        }
+        [MethodImpl(MethodImplOptions.Synchronized)]
+        set
+        {
+            _INDEX = value;
+        }
+    }
+
+    private bool System_task
+    {
+        get
+        {
+            return _System_task;
+        }
+        set
+        {
+            _System_task = value;
+        }
+    }
+
+    private string The_Ini
+    {
+        get
+        {
+            return _The_Ini;
+        }
+        set
+        {
+            _The_Ini = value;
+        }
+    }
+
+    public Assign_Class(bool Is_System)
+    {
+        Operators_General = new string[] { "=" };
+        Operators_SW = new string[] { "Installed", "Version =", "Version >=", "Version <=" };
+        Objects = new List<string>();
+        Computers = new List<string>();
+        Users = new List<string>();
+        Groups = new List<string>();
+        Sites = new List<string>();
+        OUs = new List<string>();
+        Tasks = new List<string>();
+        The_New_Index = 0;
+
+        // This call is required by the designer.
+        InitializeComponent();
+
+        System_task = Is_System;
+
+        Status_Label.Text = "";
+
+        // System and user tasks keep their rules in separate INI files. The choice is fixed for
+        // the life of this panel.
+        if (System_task)
+        {
+            The_Ini = Module1.System_Ini;
+        }
+        else
+        {
+            The_Ini = Module1.User_Ini;
+        }
+
+        // The add panel starts hidden. Showing it is what computes the insert index.
+        Add_GroupBox.Visible = false;
+    }
+
+    private static string Escape_Ldap_Filter_Value(string value)
+    {
+        // The backslash must be escaped first. If it came later, the backslashes added for the
+        // other characters would be escaped again, e.g. "*" would become "\5c2a" instead of "\2a".
+        // Example: "a*(b)" becomes "a\2a\28b\29".
+        return value.Replace("\\", "\\5c").Replace("*", "\\2a").Replace("(", "\\28").Replace(")", "\\29").Replace("\0", "\\00");
+    }
+
+    private void DGV_SortCompare(object sender, DataGridViewSortCompareEventArgs e)
+    {
+        try
+        {
+            // The grid would otherwise compare the index column as text, where "1000" sorts before
+            // "200". Handled must be set, or the numeric result is ignored. A value that cannot be
+            // converted leaves that pair to the grid's default comparison.
+            e.SortResult = ((Conversions.ToInteger(e.CellValue1) >= Conversions.ToInteger(e.CellValue2)) ? 1 : (-1));
+            e.Handled = true;
+        }
+        catch (Exception ex)
+        {
+            ProjectData.SetProjectError(ex);
+            ProjectData.ClearProjectError();
+        }
+    }
+
+    public void ReIndex()
+    {
+        // Rows are renumbered 100, 200, 300, ... in display order. This leaves 99 free slots
+        // between neighbours for later midpoint inserts.
+        int num = 100;
+        IEnumerator enumerator = default;
+        try
+        {
+            enumerator = DGV.Rows.GetEnumerator();
+            while (enumerator.MoveNext())
+            {
+                DataGridViewRow dataGridViewRow = (DataGridViewRow)enumerator.Current;
+                // The index is part of the stored key, so each row is deleted under its old index
+                // before the cell is overwritten. It is then saved under the new one. Reversing
+                // these two steps would leave the old entry behind in the INI.
+                Save_Data.Delete_Task_Assignment(System_task, Task_Select.Text, Conversions.ToString(DGV[1, dataGridViewRow.Index].Value), Conversions.ToString(DGV[3, dataGridViewRow.Index].Value), Operators.ConditionalCompareObjectEqual(DGV[0, dataGridViewRow.Index].Value, "ALLOW", TextCompare: true), Conversions.ToInteger(DGV[4, dataGridViewRow.Index].Value));
+                DGV[4, dataGridViewRow.Index].Value = num;
+                Save_Data.Save_Task_Assignment(System_task, Task_Select.Text, Conversions.ToString(DGV[1, dataGridViewRow.Index].Value), Conversions.ToString(DGV[3, dataGridViewRow.Index].Value), Operators.ConditionalCompareObjectEqual(DGV[0, dataGridViewRow.Index].Value, "ALLOW", TextCompare: true), Conversions.ToInteger(DGV[4, dataGridViewRow.Index].Value));
+                // Checked arithmetic, so an overflowing index throws OverflowException rather than
+                // wrapping to a negative number that would sort first.
+                num = checked(num + 100);
+            }
+        }
+        finally
+        {
+            if (enumerator is IDisposable)
+            {
+                (enumerator as IDisposable).Dispose();
+            }
+        }
+    }
+
+    public void Ensure_Space_Between()
+    {
+        IEnumerator enumerator = default;
+        // Required minimum difference between consecutive indexes; see the check below.
+        int num = 2;
+        int num2 = 0;
+        bool flag = false;
+        try
+        {
+            enumerator = DGV.Rows.GetEnumerator();
+            while (enumerator.MoveNext())
+            {
+                DataGridViewRow dataGridViewRow = (DataGridViewRow)enumerator.Current;
+                // A gap of 2 is the least that leaves a free integer between two neighbours for a
+                // midpoint insert. Indexes 100,101 fail (101 < 102), which triggers a full
+                // renumbering. Indexes 100,102 pass. The first row is not checked against
+                // anything.
+                if (dataGridViewRow.Index != 0 && Operators.ConditionalCompareObjectLess(dataGridViewRow.Cells[4].Value, checked(num2 + num), TextCompare: true))
+                {
+                    flag = true;
+                    break;
+                }
+                num2 = Conversions.ToInteger(DGV[4, dataGridViewRow.Index].Value);
+            }
+        }
+        finally
+        {
+            if (enumerator is IDisposable)
+            {
+                (enumerator as IDisposable).Dispose();
+            }
+        }
+        if (flag)
+        {
+            ReIndex();
+        }
+    }
+
+    private void Buttons_Check()
+    {
+        // OK needs an object, an operator and a value.
+        if (Operators.CompareString(Objects_ComboBox.Text, "", TextCompare: true) != 0 & Operators.CompareString(Operators_ComboBox.Text, "", TextCompare: true) != 0 & Operators.CompareString(Values_ComboBox.Text, "", TextCompare: true) != 0)
+        {
+            // For groups, installed tasks and installed software, the value must be picked from
+            // the list; typed text alone keeps OK disabled.
+            if (Operators.CompareString(Objects_ComboBox.Text.ToUpper(), "DOMAIN GROUP", TextCompare: true) == 0 || Operators.CompareString(Objects_ComboBox.Text.ToUpper(), "INSTALLED TASK", TextCompare: true) == 0 || Operators.CompareString(Objects_ComboBox.Text.ToUpper(), "INSTALLED SOFTWARE", TextCompare: true) == 0)
+            {
+                if (Values_ComboBox.SelectedIndex == -1)
+                {
+                    ADD_Button.Enabled = false;
+                }
+                else
+                {
+                    ADD_Button.Enabled = true;
+                }
+            }
+            else
+            {
+                ADD_Button.Enabled = true;
+            }
+        }
+        else
+        {
+            ADD_Button.Enabled = false;
+        }
+
+        // Every row action is disabled first, then enabled only for what the current task and row
+        // allow.
+        ToolStrip_Add_Allow.Enabled = false;
+        ToolStrip_Add_Deny.Enabled = false;
+        ToolStrip_Up.Enabled = false;
+        ToolStrip_Down.Enabled = false;
+        ToolStrip_Remove.Enabled = false;
+
+        Assign_Add_Allow_Button.Enabled = false;
+        Assign_Add_Deny_Button.Enabled = false;
+        Assign_Up_Button.Enabled = false;
+        Assign_Down_Button.Enabled = false;
+        Assign_Remove_Button.Enabled = false;
+
+        if (Operators.CompareString(Task_Select.Text, "", TextCompare: true) != 0)
+        {
+            Assign_Add_Allow_Button.Enabled = true;
+            Assign_Add_Deny_Button.Enabled = true;
+            ToolStrip_Add_Allow.Enabled = true;
+            ToolStrip_Add_Deny.Enabled = true;
+            if (DGV.SelectedRows.Count > 0)
+            {
+                ToolStrip_Remove.Enabled = true;
+                Assign_Remove_Button.Enabled = true;
+                // The first row cannot move up and the last row cannot move down.
+                int index = DGV.CurrentRow.Index;
+                if (index == 0)
+                {
+                    ToolStrip_Up.Enabled = false;
+                    Assign_Up_Button.Enabled = false;
+                    ToolStrip_Down.Enabled = true;
+                    Assign_Down_Button.Enabled = true;
+                }
+                else if (index == checked(DGV.Rows.Count - 1))
+                {
+                    ToolStrip_Up.Enabled = true;
+                    Assign_Up_Button.Enabled = true;
+                    ToolStrip_Down.Enabled = false;
+                    Assign_Down_Button.Enabled = false;
+                }
+                else
+                {
+                    ToolStrip_Up.Enabled = true;
+                    ToolStrip_Down.Enabled = true;
+                    Assign_Up_Button.Enabled = true;
+                    Assign_Down_Button.Enabled = true;
+                }
+
+                // With one row, neither move is possible. This overrides the first-row branch
+                // above.
+                if (DGV.Rows.Count == 1)
+                {
+                    ToolStrip_Up.Enabled = false;
+                    Assign_Up_Button.Enabled = false;
+                    ToolStrip_Down.Enabled = false;
+                    Assign_Down_Button.Enabled = false;
+                }
+            }
+        }
+    }
+
+    private void DGV_SelectionChanged(object sender, EventArgs e)
+    {
+        Buttons_Check();
+    }
+
+    private void Objects_ComboBox_TextChanged(object sender, EventArgs e)
+    {
+        Buttons_Check();
+    }
+
+    private void Operators_ComboBox_TextChanged(object sender, EventArgs e)
+    {
+        Buttons_Check();
+    }
+
+    private void Values_ComboBox_TextChanged(object sender, EventArgs e)
+    {
+        Buttons_Check();
+    }
+
+    public void Load_Assignments_Task()
+    {
+        ListView listView = new ListView();
+        ListView listView2;
+        if (System_task)
+        {
+            listView2 = MyProject.Forms.SOLMEREN_Deploy_Form.Schedule_Object_System_Panel.Schedule_Obj_ListView;
+            listView = MyProject.Forms.SOLMEREN_Deploy_Form.Tasks_System_Panel.Task_ListView;
+        }
+        else
+        {
+            listView2 = MyProject.Forms.SOLMEREN_Deploy_Form.Schedule_Object_User_Panel.Schedule_Obj_ListView;
+            listView = MyProject.Forms.SOLMEREN_Deploy_Form.Tasks_User_Panel.Task_ListView;
+        }
+
+        Task_Select.Items.Clear();
+        Task_Select.Text = "";
+
+        int num = checked(listView.Items.Count - 1);
+        for (int num2 = 0; num2 <= num; num2 = checked(num2 + 1))
+        {
+            string text = listView.Items[num2].Text;
+            Task_Select.Items.Add(text);
+        }
+
+        // Task_Select is sorted, so the first task of the source list is not always its first
+        // item.
+        if (Operators.CompareString(Task_Select.Text, "", TextCompare: true) == 0 & Task_Select.Items.Count != 0)
+        {
+            Task_Select.Text = listView.Items[0].Text;
+        }
+
+        // The object choices come from the schedule object list of the same kind (system or user).
+        Objects.Clear();
+        int num3 = checked(listView2.Items.Count - 1);
+        for (int num4 = 0; num4 <= num3; num4 = checked(num4 + 1))
+        {
+            Objects.Add(listView2.Items[num4].Text);
+        }
+
+        Objects.Sort();
+        Load_Task_Scheduling_Data();
+        Buttons_Check();
+    }
+
+    public void Load_Task_Scheduling_Data()
+    {
+        bool num = false;
+        bool flag = false;
+        DGV.Rows.Clear();
+        // An empty task selection leaves the grid cleared and reads nothing.
+        StringCollection Data_Return = new StringCollection();
+        if (Operators.CompareString(Task_Select.Text, "", TextCompare: true) == 0)
+        {
+            return;
+        }
+
+        Module1.Get_Ini_Keys(Task_Select.Text, ref Data_Return, null, The_Ini);
+        StringEnumerator enumerator = Data_Return.GetEnumerator();
+        while (enumerator.MoveNext())
+        {
+            string text = enumerator.Current;
+            // The test is "> 0", not ">= 0", so a key whose marker starts at position 0 has no
+            // index prefix and is skipped. Keys holding neither marker are other settings of the
+            // task section and are ignored too.
+            num = text.IndexOf("_Exclude_") > 0;
+            flag = text.IndexOf("_Include_") > 0;
+            if (!num && !flag)
+            {
+                continue;
+            }
+
+            DGV.Rows.Add();
+            // Keys look like "300_Include_PC ComputerName". The text before the first underscore
+            // is the sort index ("300"). Nine characters are then skipped for "_Include_" or
+            // "_Exclude_", which are both nine long, so the rest ("PC ComputerName") is the
+            // object. This only works if the index itself holds no underscore.
+            string text2 = checked(text.Substring(text.IndexOf("_") + 9, text.Length - text.IndexOf("_") - 9));
+            string text3 = text.Substring(0, text.IndexOf("_"));
+            string value = Module1.Get_Ini(Task_Select.Text, text, "*", The_Ini);
+            // An object stored as "Is Installed - TaskA" is shown as object "Installed Task" with
+            // value "TaskA". The INI value is ignored in that case, because the task name lives in
+            // the key.
+            if (text2.Contains("Is Installed - "))
+            {
+                value = text2.Substring(checked(text2.IndexOf("- ") + 2));
+                text2 = "Installed Task";
+            }
+
+            if (Operators.CompareString(text2, "Domain Group", TextCompare: true) == 0 || Operators.CompareString(text2, "Domain Group", TextCompare: true) == 0)
+            {
+                try
+                {
+                    value = new SecurityIdentifier(value).Translate(typeof(NTAccount)).ToString();
+                    if (value.IndexOf("\\") > 0)
+                    {
+                        value = Strings.Split(value, "\\")[1];
+                    }
+
+                    using DirectorySearcher directorySearcher = new DirectorySearcher(new DirectoryEntry());
+                    directorySearcher.Filter = "(cn=" + Escape_Ldap_Filter_Value(value) + ")";
+                    IEnumerator enumerator2 = default(IEnumerator);
+                    try
+                    {
+                        enumerator2 = directorySearcher.FindAll().GetEnumerator();
+                        while (enumerator2.MoveNext())
+                        {
+                            value = ((SearchResult)enumerator2.Current).GetDirectoryEntry().Path.Remove(0, "LDAP://".Length);
+                        }
+                    }
+                    finally
+                    {
+                        if (enumerator2 is IDisposable)
+                        {
+                            (enumerator2 as IDisposable).Dispose();
+                        }
+                    }
+                }
+                catch (Exception ex)
+                {
+                    ProjectData.SetProjectError(ex);
+                    Exception ex2 = ex;
+                    ProjectData.ClearProjectError();
+                }
+            }
+
+            if (num)
+            {
+                DGV[0, checked(DGV.Rows.Count - 1)].Value = "DENY";
+                DGV[0, checked(DGV.Rows.Count - 1)].Style.BackColor = Color.LightPink;
+            }
+            else
+            {
+                DGV[0, checked(DGV.Rows.Count - 1)].Value = "ALLOW";
+                DGV[0, checked(DGV.Rows.Count - 1)].Style.BackColor = Color.LightGreen;
+            }
+
+            DGV[1, checked(DGV.Rows.Count - 1)].Value = text2;
+            // Loaded rows always show "=". The stored key holds no operator.
+            DGV[2, checked(DGV.Rows.Count - 1)].Value = "=";
+            DGV[3, checked(DGV.Rows.Count - 1)].Value = value;
+            DGV[4, checked(DGV.Rows.Count - 1)].Value = text3;
+        }
+
+        // Rows are loaded in INI key order. This sort puts them in index order, which is the order
+        // the rules are kept in.
+        DGV.Sort(DGV.Columns[4], ListSortDirection.Ascending);
+    }
+
+    private void Assign_Add(bool Allow, string The_Object, string The_Operator, string The_Value)
+    {
+        int index = 0;
+        // The new row goes directly below the current row, or at the top when no row is current.
+        if (Information.IsNothing(DGV.CurrentRow) == false)
+        {
+            index = checked(DGV.CurrentRow.Index + 1);
+        }
+
+        DGV.Rows.Insert(index);
+        if (Allow)
+        {
+            DGV[0, index].Style.BackColor = Color.LightGreen;
+            DGV[0, index].Value = "ALLOW";
+        }
+        else
+        {
+            DGV[0, index].Style.BackColor = Color.LightPink;
+            DGV[0, index].Value = "DENY";
+        }
+
+        DGV[1, index].Value = The_Object;
+        DGV[2, index].Value = The_Operator;
+        DGV[3, index].Value = The_Value;
+        DGV[4, index].Value = The_New_Index;
+        // The current cell passes through column 0 of the new row and ends on its value cell.
+        DGV.CurrentCell = DGV[0, index];
+        DGV.CurrentCell = DGV[3, index];
+    }
+
+    private void Assign_Up()
+    {
+        if (DGV.RowCount > 0 && DGV.SelectedRows.Count > 0)
+        {
+            Cursor = Cursors.WaitCursor;
+            int index = DGV.SelectedCells[0].OwningRow.Index;
+            DataGridViewRow owningRow = DGV.SelectedCells[0].OwningRow;
+            DataGridViewRow dataGridViewRow = DGV.Rows[checked(index - 1)];
+            // Both rows are deleted under their current indexes before the swap. Afterwards both
+            // are saved under the exchanged indexes. If either delete runs after the swap, the old
+            // INI entries stay.
+            Save_Data.Delete_Task_Assignment(System_task, Task_Select.Text, Conversions.ToString(DGV[1, index].Value), Conversions.ToString(DGV[3, index].Value), Operators.ConditionalCompareObjectEqual(DGV[0, index].Value, "ALLOW", TextCompare: true), Conversions.ToInteger(DGV[4, index].Value));
+            Save_Data.Delete_Task_Assignment(System_task, Task_Select.Text, Conversions.ToString(DGV[1, dataGridViewRow.Index].Value), Conversions.ToString(DGV[3, dataGridViewRow.Index].Value), Operators.ConditionalCompareObjectEqual(DGV[0, dataGridViewRow.Index].Value, "ALLOW", TextCompare: true), Conversions.ToInteger(DGV[4, dataGridViewRow.Index].Value));
+            // Only the index values are exchanged. Each row keeps its own ALLOW/DENY, object and
+            // value.
+            int num = Conversions.ToInteger(DGV[4, index].Value);
+            DGV[4, index].Value = DGV[4, dataGridViewRow.Index].Value;
+            DGV[4, dataGridViewRow.Index].Value = num;
+            Save_Data.Save_Task_Assignment(System_task, Task_Select.Text, Conversions.ToString(DGV[1, index].Value), Conversions.ToString(DGV[3, index].Value), Operators.ConditionalCompareObjectEqual(DGV[0, index].Value, "ALLOW", TextCompare: true), Conversions.ToInteger(DGV[4, index].Value));
+            Save_Data.Save_Task_Assignment(System_task, Task_Select.Text, Conversions.ToString(DGV[1, dataGridViewRow.Index].Value), Conversions.ToString(DGV[3, dataGridViewRow.Index].Value), Operators.ConditionalCompareObjectEqual(DGV[0, dataGridViewRow.Index].Value, "ALLOW", TextCompare: true), Conversions.ToInteger(DGV[4, dataGridViewRow.Index].Value));
+            // Removing the upper row shifts the selected row up to index-1. Re-inserting at index
+            // puts the old upper row just below it, which completes the visual swap.
+            DGV.Rows.Remove(dataGridViewRow);
+            // A frozen row cannot be inserted below non-frozen rows; the grid throws. The flag is
+            // cleared before re-inserting.
+            dataGridViewRow.Frozen = false;
+            DGV.Rows.Insert(index, dataGridViewRow);
+            DGV.ClearSelection();
+            DGV.Rows[checked(index - 1)].Selected = true;
+            Buttons_Check();
+            Cursor = Cursors.Default;
+        }
+    }
+
+    private void Assign_Down()
+    {
+        if (DGV.RowCount > 0 && DGV.SelectedRows.Count > 0)
+        {
+            Cursor = Cursors.WaitCursor;
+            int count = DGV.Rows.Count;
+            int index = DGV.SelectedCells[0].OwningRow.Index;
+            // The last row has nothing below it to swap with, so the whole move is skipped there.
+            if (index != checked(count - 1))
+            {
+                int index2 = DGV.SelectedCells[0].OwningRow.Index;
+                DataGridViewRow owningRow = DGV.SelectedCells[0].OwningRow;
+                DataGridViewRow dataGridViewRow = DGV.Rows[checked(index2 + 1)];
+                Save_Data.Delete_Task_Assignment(System_task, Task_Select.Text, Conversions.ToString(DGV[1, index2].Value), Conversions.ToString(DGV[3, index2].Value), Operators.ConditionalCompareObjectEqual(DGV[0, index2].Value, "ALLOW", TextCompare: true), Conversions.ToInteger(DGV[4, index2].Value));
+                Save_Data.Delete_Task_Assignment(System_task, Task_Select.Text, Conversions.ToString(DGV[1, dataGridViewRow.Index].Value), Conversions.ToString(DGV[3, dataGridViewRow.Index].Value), Operators.ConditionalCompareObjectEqual(DGV[0, dataGridViewRow.Index].Value, "ALLOW", TextCompare: true), Conversions.ToInteger(DGV[4, dataGridViewRow.Index].Value));
+                int num = Conversions.ToInteger(DGV[4, index2].Value);
+                DGV[4, index2].Value = DGV[4, dataGridViewRow.Index].Value;
+                DGV[4, dataGridViewRow.Index].Value = num;
+                Save_Data.Save_Task_Assignment(System_task, Task_Select.Text, Conversions.ToString(DGV[1, index2].Value), Conversions.ToString(DGV[3, index2].Value), Operators.ConditionalCompareObjectEqual(DGV[0, index2].Value, "ALLOW", TextCompare: true), Conversions.ToInteger(DGV[4, index2].Value));
+                Save_Data.Save_Task_Assignment(System_task, Task_Select.Text, Conversions.ToString(DGV[1, dataGridViewRow.Index].Value), Conversions.ToString(DGV[3, dataGridViewRow.Index].Value), Operators.ConditionalCompareObjectEqual(DGV[0, dataGridViewRow.Index].Value, "ALLOW", TextCompare: true), Conversions.ToInteger(DGV[4, dataGridViewRow.Index].Value));
+                DataGridViewRowCollection rows = DGV.Rows;
+                // This is the same row as the neighbour fetched above. It is taken out and
+                // re-inserted above the selected row.
+                dataGridViewRow = rows[checked(index + 1)];
+                rows.Remove(dataGridViewRow);
+                dataGridViewRow.Frozen = false;
+                rows.Insert(index, dataGridViewRow);
+                DGV.ClearSelection();
+                DGV.Rows[checked(index + 1)].Selected = true;
+                Buttons_Check();
+                Cursor = Cursors.Default;
+            }
+        }
+    }
+
+    private void Assign_Remove()
+    {
+        Cursor = Cursors.WaitCursor;
+        IEnumerator enumerator = default;
+        try
+        {
+            enumerator = DGV.SelectedRows.GetEnumerator();
+            while (enumerator.MoveNext())
+            {
+                DataGridViewRow dataGridViewRow = (DataGridViewRow)enumerator.Current;
+                // The grid row is removed only when the INI delete reports success, so grid and
+                // file stay in step. MultiSelect is off, so at most one row is selected here.
+                if (Save_Data.Delete_Task_Assignment(System_task, Task_Select.Text, Conversions.ToString(dataGridViewRow.Cells[1].Value), Conversions.ToString(dataGridViewRow.Cells[3].Value), Operators.ConditionalCompareObjectEqual(dataGridViewRow.Cells[0].Value, "ALLOW", TextCompare: true), Conversions.ToInteger(dataGridViewRow.Cells[4].Value)))
+                {
+                    DGV.Rows.Remove(dataGridViewRow);
+                }
+            }
+        }
+        finally
+        {
+            if (enumerator is IDisposable)
+            {
+                (enumerator as IDisposable).Dispose();
+            }
+        }
+
+        Buttons_Check();
+        Cursor = Cursors.Default;
+    }
+
+    public void Task_Select_SelectedIndexChanged(object sender, EventArgs e)
+    {
+        Load_Task_Scheduling_Data();
+        Buttons_Check();
+    }
+
+    private void System_Assign_Up_Click(object sender, EventArgs e)
+    {
+        Assign_Up();
+    }
+
+    private void ToolStrip_Up_Click(object sender, EventArgs e)
+    {
+        Assign_Up();
+    }
+
+    private void ToolStripMenuItem25_Click(object sender, EventArgs e)
+    {
+        Assign_Down();
+    }
+
+    private void System_Assign_Down_Click(object sender, EventArgs e)
+    {
+        Assign_Down();
+    }
+
+    private void ToolStripMenuItem26_Click(object sender, EventArgs e)
+    {
+        Assign_Remove();
+    }
+
+    private void System_Assign_Remove_Click(object sender, EventArgs e)
+    {
+        Assign_Remove();
+    }
+
+    private void DGV_RowLeave(object sender, DataGridViewCellEventArgs e)
+    {
+    }
+
+    public void Cell_Change()
+    {
+        DataGridViewDataErrorContexts dataErrorContexts = default;
+        // Reads the cell's pending edit text rather than its committed value.
+        string text = Conversions.ToString(DGV.CurrentCell.GetEditedFormattedValue(0, dataErrorContexts));
+        int columnIndex = DGV.CurrentCell.ColumnIndex;
+        if (columnIndex != 1)
+        {
+            return;
+        }
+
+        DataGridViewComboBoxCell operatorCell = (DataGridViewComboBoxCell)DGV[2, DGV.CurrentCell.RowIndex];
+        if (Operators.ConditionalCompareObjectEqual(operatorCell.Value, "Software", TextCompare: true))
+        {
+            operatorCell.DataSource = Operators_SW;
+            operatorCell.Value = "Installed";
+            DGV.RefreshEdit();
+        }
+        else
+        {
+            operatorCell.DataSource = Operators_General;
+            operatorCell.Value = "=";
+        }
+
+        Values_ComboBox.DataSource = null;
+        Values_ComboBox.Items.Clear();
+        string text2 = text.ToUpper();
+        if (Operators.CompareString(text2, "PC_ComputerName".ToUpper(), TextCompare: true) == 0 || Operators.CompareString(text2, "PC ComputerName".ToUpper(), TextCompare: true) == 0)
+        {
+            if (Computers.Count == 0)
+            {
+                // Filled once from the directory cache and reused while it stays non-empty. Blank
+                // entries are skipped and quotes removed.
+                IEnumerator enumerator = default(IEnumerator);
+                try
+                {
+                    enumerator = MyProject.Forms.SOLMEREN_Deploy_Form.AD_Panel.AD_Computer_Cache.Items.GetEnumerator();
+                    while (enumerator.MoveNext())
+                    {
+                        ListViewItem listViewItem = (ListViewItem)enumerator.Current;
+                        if (Operators.CompareString(listViewItem.Text.Trim(), "", TextCompare: true) != 0)
+                        {
+                            Computers.Add(listViewItem.Text.Trim().Replace("\"", ""));
+                        }
+                    }
+                }
+                finally
+                {
+                    if (enumerator is IDisposable)
+                    {
+                        (enumerator as IDisposable).Dispose();
+                    }
+                }
+
+                Computers.Sort();
+            }
+
+            Values_ComboBox.DataSource = Computers;
+            Values_ComboBox.Visible = true;
+        }
+        else if (Operators.CompareString(text2, "Domain Organizational Unit".ToUpper(), TextCompare: true) == 0)
+        {
+            if (OUs.Count == 0)
+            {
+                IEnumerator enumerator2 = default(IEnumerator);
+                try
+                {
+                    enumerator2 = MyProject.Forms.SOLMEREN_Deploy_Form.AD_Panel.AD_OU_Cache.Items.GetEnumerator();
+                    while (enumerator2.MoveNext())
+                    {
+                        ListViewItem listViewItem2 = (ListViewItem)enumerator2.Current;
+                        if (Operators.CompareString(listViewItem2.Text.Trim(), "", TextCompare: true) != 0)
+                        {
+                            OUs.Add(listViewItem2.Text.Trim().Replace("\"", ""));
+                        }
+                    }
+                }
+                finally
+                {
+                    if (enumerator2 is IDisposable)
+                    {
+                        (enumerator2 as IDisposable).Dispose();
+                    }
+                }
+
+                OUs.Sort();
+            }
+
+            Values_ComboBox.DataSource = OUs;
+            Values_ComboBox.Visible = true;
+        }
+        else if (Operators.CompareString(text2, "Domain Group".ToUpper(), TextCompare: true) == 0)
+        {
+            if (Groups.Count == 0)
+            {
+                IEnumerator enumerator3 = default(IEnumerator);
+                try
+                {
+                    enumerator3 = MyProject.Forms.SOLMEREN_Deploy_Form.AD_Panel.AD_Group_Cache.Items.GetEnumerator();
+                    while (enumerator3.MoveNext())
+                    {
+                        ListViewItem listViewItem3 = (ListViewItem)enumerator3.Current;
+                        if (Operators.CompareString(listViewItem3.Text.Trim(), "", TextCompare: true) != 0)
+                        {
+                            Groups.Add(listViewItem3.Text.Trim().Replace("\"", ""));
+                        }
+                    }
+                }
+                finally
+                {
+                    if (enumerator3 is IDisposable)
+                    {
+                        (enumerator3 as IDisposable).Dispose();
+                    }
+                }
+
+                Groups.Sort();
+            }
+
+            Values_ComboBox.DataSource = Groups;
+            Values_ComboBox.Visible = true;
+        }
+        else if (Operators.CompareString(text2, "Domain SiteName".ToUpper(), TextCompare: true) == 0 || Operators.CompareString(text2, "Domain_SiteName".ToUpper(), TextCompare: true) == 0)
+        {
+            if (Sites.Count == 0)
+            {
+                IEnumerator enumerator4 = default(IEnumerator);
+                try
+                {
+                    enumerator4 = MyProject.Forms.SOLMEREN_Deploy_Form.AD_Panel.AD_Site_Cache.Items.GetEnumerator();
+                    while (enumerator4.MoveNext())
+                    {
+                        ListViewItem listViewItem4 = (ListViewItem)enumerator4.Current;
+                        if (Operators.CompareString(listViewItem4.Text.Trim(), "", TextCompare: true) != 0)
+                        {
+                            Sites.Add(listViewItem4.Text.Trim().Replace("\"", ""));
+                        }
+                    }
+                }
+                finally
+                {
+                    if (enumerator4 is IDisposable)
+                    {
+                        (enumerator4 as IDisposable).Dispose();
+                    }
+                }
+
+                Sites.Sort();
+            }
+
+            Values_ComboBox.DataSource = Sites;
+            Values_ComboBox.Visible = true;
+        }
+        else if (Operators.CompareString(text2, "UserName".ToUpper(), TextCompare: true) == 0)
+        {
+            if (Users.Count == 0)
+            {
+                IEnumerator enumerator5 = default(IEnumerator);
+                try
+                {
+                    enumerator5 = MyProject.Forms.SOLMEREN_Deploy_Form.AD_Panel.AD_User_Cache.Items.GetEnumerator();
+                    while (enumerator5.MoveNext())
+                    {
+                        ListViewItem listViewItem5 = (ListViewItem)enumerator5.Current;
+                        if (Operators.CompareString(listViewItem5.Text.Trim(), "", TextCompare: true) != 0)
+                        {
+                            Users.Add(listViewItem5.Text.Trim().Replace("\"", ""));
+                        }
+                    }
+                }
+                finally
+                {
+                    if (enumerator5 is IDisposable)
+                    {
+                        (enumerator5 as IDisposable).Dispose();
+                    }
+                }
+
+                Users.Sort();
+            }
+
+            Values_ComboBox.DataSource = Users;
+            Values_ComboBox.Visible = true;
+        }
+        else
+        {
+            List<string> list = new List<string>();
+            string[] sch_Obj_Available_Values = Module1.Get_Sch_Obj_Available_Values(System_task, text);
+            foreach (string item in sch_Obj_Available_Values)
+            {
+                list.Add(item.Trim());
+            }
+
+            if (list.Count > 0)
+            {
+                Values_ComboBox.DataSource = list;
+                Values_ComboBox.Visible = true;
+            }
+        }
+
+        DGV.CurrentCell = DGV[3, DGV.CurrentRow.Index];
+    }
+
+    public void Add_Allow_Click()
+    {
+        Add_GroupBox.Visible = true;
+        Allow_Deny_Button.BackColor = Color.LightGreen;
+        Allow_Deny_Button.Text = "ALLOW";
+        ADD_Label.Text = "New ALLOW Rule";
+
+        // The object list is bound only on first use. Later opens keep the user's last object
+        // choice.
+        if (Information.IsNothing(Objects_ComboBox.DataSource))
+        {
+            Objects_ComboBox.DataSource = Objects;
+            // System tasks default to the computer name object, user tasks to the installed task
+            // object, but only if that object exists in the list.
+            if (System_task)
+            {
+                if (Objects.Contains("PC ComputerName"))
+                {
+                    Objects_ComboBox.Text = "PC ComputerName";
+                }
+            }
+            else if (Objects.Contains("Installed Task"))
+            {
+                Objects_ComboBox.Text = "Installed Task";
+            }
+        }
+
+        // Every new rule starts with the "=" operator.
+        Operators_ComboBox.DataSource = Operators_General;
+        Values_ComboBox.Text = "";
+
+        Buttons_Check();
+
+        ActiveControl = Values_ComboBox;
+    }
+
+    public void Add_Deny_Click()
+    {
+        Add_GroupBox.Visible = true;
+        Allow_Deny_Button.BackColor = Color.LightPink;
+        Allow_Deny_Button.Text = "DENY";
+        ADD_Label.Text = "New DENY Rule";
+        if (Information.IsNothing(Objects_ComboBox.DataSource))
+        {
+            Objects_ComboBox.DataSource = Objects;
+            if (System_task)
+            {
+                if (Objects.Contains("PC ComputerName"))
+                {
+                    Objects_ComboBox.Text = "PC ComputerName";
+                }
+            }
+            else if (Objects.Contains("Installed Task"))
+            {
+                Objects_ComboBox.Text = "Installed Task";
+            }
+        }
+
+        Operators_ComboBox.DataSource = Operators_General;
+        Values_ComboBox.Text = "";
+
+        Buttons_Check();
+
+        ActiveControl = Values_ComboBox;
+    }
+
+    private void System_Assign_Add_Allow_Click(object sender, EventArgs e)
+    {
+        Add_Allow_Click();
+    }
+
+    private void System_Assign_Add_Deny_Click(object sender, EventArgs e)
+    {
+        Add_Deny_Click();
+    }
+
+    private void ToolStrip_Add_Allow_Click(object sender, EventArgs e)
+    {
+        Add_Allow_Click();
+    }
+
+    private void ToolStrip_Add_Deny_Click(object sender, EventArgs e)
+    {
+        Add_Deny_Click();
+    }
+
+    private void the_DataGridView_CellContentClick(object sender, DataGridViewCellMouseEventArgs e)
+    {
+        if (e.Button == MouseButtons.Right)
+        {
+            try
+            {
+                // A right-click selects the row under the pointer, so the context menu acts on
+                // that row. Clicks on headers have index -1; the exception they cause is
+                // swallowed.
+                DGV.CurrentCell = DGV.Rows[e.RowIndex].Cells[e.ColumnIndex];
+                DGV.Rows[e.RowIndex].Selected = true;
+                DGV.Focus();
+            }
+            catch (Exception ex)
+            {
+                ProjectData.SetProjectError(ex);
+                Exception ex2 = ex;
+                ProjectData.ClearProjectError();
+            }
+        }
+
+        // Runs on every mouse-down, so the menu items match the row just selected.
+        Buttons_Check();
+    }
+
+    private void Objects_ComboBox_SelectedIndexChanged(object sender, EventArgs e)
+    {
+        if (Operators.CompareString(Objects_ComboBox.SelectedText, "Software", TextCompare: true) == 0)
+        {
+            Operators_ComboBox.DataSource = Operators_SW;
+            Operators_ComboBox.Text = "Installed";
+            DGV.RefreshEdit();
+        }
+        else
+        {
+            Operators_ComboBox.DataSource = Operators_General;
+            Operators_ComboBox.Text = "=";
+        }
+
+        Values_ComboBox.DataSource = null;
+        Values_ComboBox.Items.Clear();
+        string text = Objects_ComboBox.Text.ToUpper();
+        if (Operators.CompareString(text, "PC_ComputerName".ToUpper(), TextCompare: true) == 0 || Operators.CompareString(text, "PC ComputerName".ToUpper(), TextCompare: true) == 0)
+        {
+            // The computer list is filled from the directory cache once, on first use, and reused
+            // after that. Blank entries are skipped and double quotes are removed.
+            if (Computers.Count == 0)
+            {
+                IEnumerator enumerator = default;
+                try
+                {
+                    enumerator = MyProject.Forms.SOLMEREN_Deploy_Form.AD_Panel.AD_Computer_Cache.Items.GetEnumerator();
+                    while (enumerator.MoveNext())
+                    {
+                        ListViewItem listViewItem = (ListViewItem)enumerator.Current;
+                        if (Operators.CompareString(listViewItem.Text.Trim(), "", TextCompare: true) != 0)
+                        {
+                            Computers.Add(listViewItem.Text.Trim().Replace("\"", ""));
+                        }
+                    }
+                }
+                finally
+                {
+                    if (enumerator is IDisposable)
+                    {
+                        (enumerator as IDisposable).Dispose();
+                    }
+                }
+
+                Computers.Sort();
+            }
+
+            Values_ComboBox.DataSource = Computers;
+            Values_ComboBox.Visible = true;
+        }
+        else if (Operators.CompareString(text, "Domain Organizational Unit".ToUpper(), TextCompare: true) == 0)
+        {
+            if (OUs.Count == 0)
+            {
+                IEnumerator enumerator2 = default;
+                try
+                {
+                    enumerator2 = MyProject.Forms.SOLMEREN_Deploy_Form.AD_Panel.AD_OU_Cache.Items.GetEnumerator();
+                    while (enumerator2.MoveNext())
+                    {
+                        ListViewItem listViewItem2 = (ListViewItem)enumerator2.Current;
+                        if (Operators.CompareString(listViewItem2.Text.Trim(), "", TextCompare: true) != 0)
+                        {
+                            OUs.Add(listViewItem2.Text.Trim().Replace("\"", ""));
+                        }
+                    }
+                }
+                finally
+                {
+                    if (enumerator2 is IDisposable)
+                    {
+                        (enumerator2 as IDisposable).Dispose();
+                    }
+                }
+
+                OUs.Sort();
+            }
+
+            Values_ComboBox.DataSource = OUs;
+            Values_ComboBox.Visible = true;
+        }
+        else if (Operators.CompareString(text, "Domain Group".ToUpper(), TextCompare: true) == 0)
+        {
+            if (Groups.Count == 0)
+            {
+                IEnumerator enumerator3 = default;
+                try
+                {
+                    enumerator3 = MyProject.Forms.SOLMEREN_Deploy_Form.AD_Panel.AD_Group_Cache.Items.GetEnumerator();
+                    while (enumerator3.MoveNext())
+                    {
+                        ListViewItem listViewItem3 = (ListViewItem)enumerator3.Current;
+                        if (Operators.CompareString(listViewItem3.Text.Trim(), "", TextCompare: true) != 0)
+                        {
+                            Groups.Add(listViewItem3.Text.Trim().Replace("\"", ""));
+                        }
+                    }
+                }
+                finally
+                {
+                    if (enumerator3 is IDisposable)
+                    {
+                        (enumerator3 as IDisposable).Dispose();
+                    }
+                }
+
+                Groups.Sort();
+            }
+
+            Values_ComboBox.DataSource = Groups;
+            Values_ComboBox.Visible = true;
+        }
+        else if (Operators.CompareString(text, "Domain SiteName".ToUpper(), TextCompare: true) == 0 || Operators.CompareString(text, "Domain_SiteName".ToUpper(), TextCompare: true) == 0)
+        {
+            if (Sites.Count == 0)
+            {
+                IEnumerator enumerator4 = default;
+                try
+                {
+                    enumerator4 = MyProject.Forms.SOLMEREN_Deploy_Form.AD_Panel.AD_Site_Cache.Items.GetEnumerator();
+                    while (enumerator4.MoveNext())
+                    {
+                        ListViewItem listViewItem4 = (ListViewItem)enumerator4.Current;
+                        if (Operators.CompareString(listViewItem4.Text.Trim(), "", TextCompare: true) != 0)
+                        {
+                            Sites.Add(listViewItem4.Text.Trim().Replace("\"", ""));
+                        }
+                    }
+                }
+                finally
+                {
+                    if (enumerator4 is IDisposable)
+                    {
+                        (enumerator4 as IDisposable).Dispose();
+                    }
+                }
+
+                Sites.Sort();
+            }
+
+            Values_ComboBox.DataSource = Sites;
+            Values_ComboBox.Visible = true;
+        }
+        else if (Operators.CompareString(text, "UserName".ToUpper(), TextCompare: true) == 0)
+        {
+            if (Users.Count == 0)
+            {
+                IEnumerator enumerator5 = default;
+                try
+                {
+                    enumerator5 = MyProject.Forms.SOLMEREN_Deploy_Form.AD_Panel.AD_User_Cache.Items.GetEnumerator();
+                    while (enumerator5.MoveNext())
+                    {
+                        ListViewItem listViewItem5 = (ListViewItem)enumerator5.Current;
+                        if (Operators.CompareString(listViewItem5.Text.Trim(), "", TextCompare: true) != 0)
+                        {
+                            Users.Add(listViewItem5.Text.Trim().Replace("\"", ""));
+                        }
+                    }
+                }
+                finally
+                {
+                    if (enumerator5 is IDisposable)
+                    {
+                        (enumerator5 as IDisposable).Dispose();
+                    }
+                }
+
+                Users.Sort();
+            }
+
+            Values_ComboBox.DataSource = Users;
+            Values_ComboBox.Visible = true;
+        }
+        else if (Operators.CompareString(text, "Installed Task".ToUpper(), TextCompare: true) == 0)
+        {
+            // The task list is rebuilt on every selection. The other value lists are cached below.
+            Tasks.Clear();
+
+            IEnumerator enumerator6 = default;
+            try
+            {
+                // Always filled from the system task list.
+                enumerator6 = MyProject.Forms.SOLMEREN_Deploy_Form.Tasks_System_Panel.Task_ListView.Items.GetEnumerator();
+                while (enumerator6.MoveNext())
+                {
+                    ListViewItem listViewItem6 = (ListViewItem)enumerator6.Current;
+                    if (Operators.CompareString(listViewItem6.Text.Trim(), "", TextCompare: true) != 0)
+                    {
+                        Tasks.Add(listViewItem6.Text.Trim().Replace("\"", ""));
+                    }
+                }
+            }
+            finally
+            {
+                if (enumerator6 is IDisposable)
+                {
+                    (enumerator6 as IDisposable).Dispose();
+                }
+            }
+
+            Tasks.Sort();
+
+            Values_ComboBox.DataSource = Tasks;
+            Values_ComboBox.Visible = true;
+        }
+        else
+        {
+            List<string> list = new List<string>();
+            // Objects starting with "Is Installed" take only True or False.
+            if (Objects_ComboBox.Text.ToUpper().StartsWith("IS INSTALLED"))
+            {
+                list.Add("True");
+                list.Add("False");
+            }
+            else
+            {
+                string[] sch_Obj_Available_Values = Module1.Get_Sch_Obj_Available_Values(System_task, Objects_ComboBox.Text);
+                foreach (string item in sch_Obj_Available_Values)
+                {
+                    list.Add(item.Trim());
+                }
+            }
+
+            if (list.Count > 0)
+            {
+                Values_ComboBox.DataSource = list;
+                Values_ComboBox.Visible = true;
+            }
+        }
+
+        if (Values_ComboBox.Items.Count > 0)
+        {
+            // Opens the list only when it is bound to a data source. Typed-only values leave it
+            // closed.
+            Values_ComboBox.DroppedDown = Information.IsNothing(Values_ComboBox.DataSource) == false;
+        }
+
+        // The value is cleared, so a value left from the previous object is never reused.
+        Values_ComboBox.Text = "";
+
+        ActiveControl = Values_ComboBox;
+        Buttons_Check();
+    }
+
+    private void Allow_Deny_Button_Click(object sender, EventArgs e)
+    {
+        // The ALLOW/DENY state is held in the button's BackColor and Text. ADD_Button_Click reads
+        // the Text, so both must change together.
+        if (Allow_Deny_Button.BackColor == Color.LightGreen)
+        {
+            Allow_Deny_Button.BackColor = Color.LightPink;
+            Allow_Deny_Button.Text = "DENY";
+            ADD_Label.Text = "New DENY Rule";
+        }
+        else
+        {
+            Allow_Deny_Button.BackColor = Color.LightGreen;
+            Allow_Deny_Button.Text = "ALLOW";
+            ADD_Label.Text = "New ALLOW Rule";
+        }
+
+        Buttons_Check();
+
+        ActiveControl = Values_ComboBox;
+    }
+
+    private void ADD_Button_Click(object sender, EventArgs e)
+    {
+        // The rule is saved first. The grid row is added only if the save succeeds, so a failed
+        // save leaves both unchanged.
+        if (Save_Data.Save_Task_Assignment(System_task, Task_Select.Text, Objects_ComboBox.Text, Values_ComboBox.Text, Operators.CompareString(Allow_Deny_Button.Text, "ALLOW", TextCompare: true) == 0, The_New_Index))
+        {
+            // Assign_Add stamps the row with the same The_New_Index used for the save, keeping
+            // grid and INI keys in step.
+            Assign_Add(Operators.CompareString(Allow_Deny_Button.Text, "ALLOW", TextCompare: true) == 0, Objects_ComboBox.Text, Operators_ComboBox.Text, Values_ComboBox.Text);
+            Add_GroupBox.Visible = false;
+            Buttons_Check();
+        }
+    }
+
+    private void Cancel_Button_Click(object sender, EventArgs e)
+    {
+        Add_GroupBox.Visible = false;
+        Buttons_Check();
+    }
+
+    private void Add_GroupBox_VisibleChanged(object sender, EventArgs e)
+    {
+        if (!Add_GroupBox.Visible)
+        {
+            return;
+        }
+
+        // Runs only when the add panel becomes visible. The index for the next insert is fixed at
+        // that moment from the current row.
+        Ensure_Space_Between();
+        if (Values_ComboBox.Items.Count > 0)
+        {
+            Values_ComboBox.DroppedDown = Information.IsNothing(Values_ComboBox.DataSource) == false;
+        }
+
+        Values_ComboBox.Text = "";
+
+        ActiveControl = Values_ComboBox;
+
+        // Stays 0 when there is no current row or its index cell is not numeric. The exception is
+        // swallowed on purpose.
+        int num = 0;
+        try
+        {
+            num = Conversions.ToInteger(DGV[4, DGV.CurrentRow.Index].Value);
+        }
+        catch (Exception ex)
+        {
+            ProjectData.SetProjectError(ex);
+            Exception ex2 = ex;
+            ProjectData.ClearProjectError();
+        }
+
+        int num2 = checked(num + 1);
+        try
+        {
+            num2 = Conversions.ToInteger(DGV[4, checked(DGV.CurrentRow.Index + 1)].Value);
+        }
+        catch (Exception ex3)
+        {
+            ProjectData.SetProjectError(ex3);
+            Exception ex4 = ex3;
+            num2 = checked(num + 100);
+            ProjectData.ClearProjectError();
+        }
+
+        // The new row's index is the integer midpoint between the current row and the row below
+        // it. Current 200 and next 300 give 250. If the current row is the last one, the next is
+        // taken as current+100, so 300 gives 350. With no current row, both lookups fail, giving 0
+        // and 100, so the new index is 50. Ensure_Space_Between has already made neighbours at
+        // least 2 apart, so the midpoint never equals either neighbour: 100 and 102 give 101.
+        The_New_Index = checked(num + (num2 - num) / 2);
+    }
+
+    public bool Add_Direct_Assignment(bool Add_Allow, string The_Task, string Schedule_Object, string Query_Value)
+    {
+        bool result = default(bool);
+        // The task is selected by text and its rules are reloaded from the INI first. The
+        // placement below then works on current data.
+        Task_Select.Text = The_Task;
+        Load_Task_Scheduling_Data();
+        // Spacing is restored first, so the midpoint placement below has room between neighbours.
+        Ensure_Space_Between();
+        SecurityIdentifier securityIdentifier = null;
+        if (Operators.CompareString(Schedule_Object.ToUpper(), "Domain Group".ToUpper(), TextCompare: true) == 0 || Operators.CompareString(Schedule_Object.ToUpper(), "Domain Group".ToUpper(), TextCompare: true) == 0)
+        {
+            string error_Text = "";
+            try
+            {
+                // error_Text is updated before each step, so the message box names the step that
+                // failed.
+                error_Text = "Error lookup SID for Domain Group: " + Query_Value + "\r\n\r\nAssignment not created";
+                NTAccount nTAccount;
+                // A distinguished name such as "CN=Name,OU=X,DC=Y" is reduced to "Name" for the
+                // account lookup. Anything else is taken as the account name as given.
+                if (Query_Value.ToUpper().StartsWith("CN="))
+                {
+                    nTAccount = new NTAccount(MyProject.Forms.SOLMEREN_Deploy_Form.Preferences_Panel.Deploy_Domain, Strings.Split(Query_Value.Remove(0, 3), ",")[0]);
+                }
+                else
+                {
+                    nTAccount = new NTAccount(MyProject.Forms.SOLMEREN_Deploy_Form.Preferences_Panel.Deploy_Domain, Query_Value);
+                }
+                // The name is resolved in the deploy domain. A name that does not resolve throws,
+                // and no assignment is created.
+                securityIdentifier = (SecurityIdentifier)nTAccount.Translate(typeof(SecurityIdentifier));
+                error_Text = "Error creating directory \"" + Module1.Deploy_ACL_Dir_Gbl + "\"";
+                Directory.CreateDirectory(Module1.Deploy_ACL_Dir_Gbl + "\\");
+                // The marker file is named after the SID, so one group always maps to the same
+                // file and a new assignment overwrites it (append is false).
+                string text = Module1.Deploy_ACL_Dir_Gbl + "\\" + securityIdentifier.ToString() + ".ACL";
+                error_Text = "Error creating file \"" + text + "\"\r\n\r\nAssignment not created";
+                FileSecurity fileSecurity = new FileSecurity();
+                StreamWriter streamWriter = new StreamWriter(text, append: false);
+                try
+                {
+                    // The file holds a "[Domain Group]" section and one "SID=value" line that
+                    // keeps the name as entered.
+                    streamWriter.WriteLine("[Domain Group]");
+                    streamWriter.WriteLine(securityIdentifier.ToString() + "=" + Query_Value);
+                    streamWriter.Close();
+                }
+                finally
+                {
+                    if (streamWriter != null)
+                    {
+                        ((IDisposable)streamWriter).Dispose();
+                    }
+                }
+
+                // The file is written and closed first; only then is the access rule set on it.
+                error_Text = "Error setting ACL on file \"" + text + "\"\r\n\r\nAssignment not created";
+                // The security object is built fresh and holds only this rule: Read is denied to
+                // the group's SID.
+                fileSecurity.AddAccessRule(new FileSystemAccessRule(securityIdentifier, FileSystemRights.Read, AccessControlType.Deny));
+                File.SetAccessControl(text, fileSecurity);
+            }
+            catch (Exception ex)
+            {
+                ProjectData.SetProjectError(ex);
+                Exception ex2 = ex;
+                // On any failure in the group steps the user is told, false is returned, and no
+                // grid row or INI entry is written.
+                Interaction.MsgBox(error_Text + "\r\n\r\n" + ex2.Message, MsgBoxStyle.Critical);
+                result = false;
+                ProjectData.ClearProjectError();
+                return result;
+            }
+        }
+
+        DataGridViewRow dataGridViewRow = new DataGridViewRow();
+        dataGridViewRow.CreateCells(DGV);
+        if (Add_Allow)
+        {
+            dataGridViewRow.Cells[0].Value = "ALLOW";
+            dataGridViewRow.Cells[0].Style.BackColor = Color.LightGreen;
+        }
+        else
+        {
+            dataGridViewRow.Cells[0].Value = "DENY";
+            dataGridViewRow.Cells[0].Style.BackColor = Color.LightPink;
+        }
+
+        dataGridViewRow.Cells[1].Value = Schedule_Object;
+        dataGridViewRow.Cells[2].Value = "=";
+        dataGridViewRow.Cells[3].Value = Query_Value;
+        if (DGV.Rows.Count > 0)
+        {
+            // By default a direct assignment goes ahead of every row, at half the first row's
+            // index. A first index of 100 gives 50. An empty grid starts at 100. The loop below
+            // may move it.
+            dataGridViewRow.Cells[4].Value = Operators.IntDivideObject(DGV[4, 0].Value, 2);
+        }
+        else
+        {
+            dataGridViewRow.Cells[4].Value = 100;
+        }
+
+        if (securityIdentifier != null && dataGridViewRow.Cells.Count > 5)
+        {
+            dataGridViewRow.Cells[5].Value = securityIdentifier;
+        }
+
+        int num = 0;
+        IEnumerator enumerator = default;
+        IEnumerator enumerator2 = default;
+        // ALLOW rules only scan the leading run of ALLOW rows, stopping at the first DENY. Within
+        // that run, a rule is placed among rows of the same object so their values stay in text
+        // order.
+        if (Add_Allow)
+        {
+            try
+            {
+                enumerator = DGV.Rows.GetEnumerator();
+                while (enumerator.MoveNext())
+                {
+                    DataGridViewRow dataGridViewRow2 = (DataGridViewRow)enumerator.Current;
+                    if (Operators.ConditionalCompareObjectEqual(dataGridViewRow2.Cells[0].Value, "DENY", TextCompare: true))
+                    {
+                        break;
+                    }
+
+                    // Only rows of the same object type affect placement. Rows of other objects
+                    // just advance the previous index.
+                    if (Operators.ConditionalCompareObjectEqual(dataGridViewRow2.Cells[1].Value, dataGridViewRow.Cells[1].Value, TextCompare: true))
+                    {
+                        if (Operators.ConditionalCompareObjectGreaterEqual(dataGridViewRow2.Cells[3].Value, dataGridViewRow.Cells[3].Value, TextCompare: true))
+                        {
+                            // The existing value sorts at or after the new one, so the new row
+                            // goes halfway between the previous row and this one. Previous 100 and
+                            // this 200 give 200 - (200-100)/2 = 150.
+                            dataGridViewRow.Cells[4].Value = Operators.SubtractObject(dataGridViewRow2.Cells[4].Value, Operators.IntDivideObject(Operators.SubtractObject(dataGridViewRow2.Cells[4].Value, num), 2));
+                            break;
+                        }
+
+                        int num2;
+                        try
+                        {
+                            // When the matched row is last, the next index is taken as its
+                            // index+100, so 200 yields 300 and the new row gets 250.
+                            num2 = Conversions.ToInteger(DGV[4, checked(dataGridViewRow2.Index + 1)].Value);
+                        }
+                        catch (Exception ex3)
+                        {
+                            ProjectData.SetProjectError(ex3);
+                            Exception ex4 = ex3;
+                            num2 = Conversions.ToInteger(Operators.AddObject(dataGridViewRow2.Cells[4].Value, 100));
+                            ProjectData.ClearProjectError();
+                        }
+
+                        // Tentatively place after the matched row, halfway to the next row. A
+                        // later same-object row in the run can still override this.
+                        dataGridViewRow.Cells[4].Value = Operators.AddObject(dataGridViewRow2.Cells[4].Value, Operators.IntDivideObject(Operators.SubtractObject(num2, dataGridViewRow2.Cells[4].Value), 2));
+                    }
+
+                    num = Conversions.ToInteger(dataGridViewRow2.Cells[4].Value);
+                }
+            }
+            finally
+            {
+                if (enumerator is IDisposable)
+                {
+                    (enumerator as IDisposable).Dispose();
+                }
+            }
+        }
+        else
+        {
+            try
+            {
+                // DENY rules scan the leading run of DENY rows, stopping at the first ALLOW, and
+                // use the same midpoint placement against same-object rows.
+                enumerator2 = DGV.Rows.GetEnumerator();
+                while (enumerator2.MoveNext())
+                {
+                    DataGridViewRow dataGridViewRow3 = (DataGridViewRow)enumerator2.Current;
+                    if (Operators.ConditionalCompareObjectEqual(dataGridViewRow3.Cells[0].Value, "ALLOW", TextCompare: true))
+                    {
+                        break;
+                    }
+
+                    num = Conversions.ToInteger(dataGridViewRow3.Cells[4].Value);
+                    if (Operators.ConditionalCompareObjectEqual(dataGridViewRow3.Cells[1].Value, dataGridViewRow.Cells[1].Value, TextCompare: true))
+                    {
+                        if (Operators.ConditionalCompareObjectGreaterEqual(dataGridViewRow3.Cells[3].Value, dataGridViewRow.Cells[3].Value, TextCompare: true))
+                        {
+                            dataGridViewRow.Cells[4].Value = Operators.SubtractObject(dataGridViewRow3.Cells[4].Value, Operators.IntDivideObject(Operators.SubtractObject(dataGridViewRow3.Cells[4].Value, num), 2));
+                            break;
+                        }
+
+                        int num2;
+                        try
+                        {
+                            num2 = Conversions.ToInteger(DGV[4, checked(dataGridViewRow3.Index + 1)].Value);
+                        }
+                        catch (Exception ex5)
+                        {
+                            ProjectData.SetProjectError(ex5);
+                            Exception ex6 = ex5;
+                            num2 = Conversions.ToInteger(Operators.AddObject(dataGridViewRow3.Cells[4].Value, 100));
+                            ProjectData.ClearProjectError();
+                        }
+
+                        dataGridViewRow.Cells[4].Value = Operators.AddObject(dataGridViewRow3.Cells[4].Value, Operators.IntDivideObject(Operators.SubtractObject(num2, dataGridViewRow3.Cells[4].Value), 2));
+                    }
+                }
+            }
+            finally
+            {
+                if (enumerator2 is IDisposable)
+                {
+                    (enumerator2 as IDisposable).Dispose();
+                }
+            }
+        }
+
+        // The row is appended and saved with its computed index. The sort then moves it into
+        // place, so its grid position comes only from the index.
+        DGV.Rows.Add(dataGridViewRow);
+        Save_Data.Save_Task_Assignment(System_task, The_Task, Conversions.ToString(dataGridViewRow.Cells[1].Value), Conversions.ToString(dataGridViewRow.Cells[3].Value), Operators.ConditionalCompareObjectEqual(dataGridViewRow.Cells[0].Value, "ALLOW", TextCompare: true), Conversions.ToInteger(dataGridViewRow.Cells[4].Value));
+        DGV.Sort(DGV.Columns[4], ListSortDirection.Ascending);
+        return result;
+    }
+}

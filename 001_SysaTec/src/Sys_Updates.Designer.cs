@@ -1,0 +1,4 @@
+namespace SysaTec
+{
+    public partial class Sys_Updates { }
+}
