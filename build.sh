@@ -1,0 +1,33 @@
+#!/usr/bin/env bash
+# Builds every project that compiles and runs all tests under Mono (windows under Xvfb).
+# Ends with a line "N passed, N failed"; exits non-zero when a build or a test fails.
+set -uo pipefail
+cd "$(dirname "$0")"
+export MONO_IOMAP=all
+PROJECTS=(
+  003_GalnoNia/src/GalnoNia.vbproj
+)
+TESTS=(
+  003_GalnoNia/tests/GalnoNia.Tests.vbproj
+)
+if [ -f stubs/win32/Makefile ]; then make -C stubs/win32 || exit 1; fi
+for p in "${PROJECTS[@]}" "${TESTS[@]}"; do
+  dotnet build -c Release -nologo -v q "$p" || { echo "BUILD FAILED: $p"; exit 1; }
+done
+RUNNER="${NUGET_PACKAGES:-$HOME/.nuget/packages}/xunit.runner.console/2.9.3/tools/net472/xunit.console.exe"
+passed=0; failed=0; rc=0
+for t in "${TESTS[@]}"; do
+  dll="$(dirname "$t")/bin/Release/net48/$(basename "${t%.*proj}").dll"
+  log=$(mktemp)
+  xvfb-run -a mono "$RUNNER" "$dll" -noshadow 2>&1 | tee "$log"
+  [ "${PIPESTATUS[0]}" -eq 0 ] || rc=1
+  sum=$(grep -E 'Total: [0-9]+, Errors: [0-9]+, Failed: [0-9]+' "$log" | tail -n 1)
+  total=$(sed -E 's/.*Total: ([0-9]+).*/\1/' <<<"$sum"); fail=$(sed -E 's/.*Failed: ([0-9]+).*/\1/' <<<"$sum")
+  errs=$(sed -E 's/.*Errors: ([0-9]+).*/\1/' <<<"$sum"); skip=$(sed -E 's/.*Skipped: ([0-9]+).*/\1/' <<<"$sum")
+  if [ -z "$sum" ]; then rc=1; failed=$((failed + 1)); continue; fi
+  passed=$((passed + total - fail - skip)); failed=$((failed + fail + errs))
+  rm -f "$log"
+done
+[ "$failed" -eq 0 ] || rc=1
+echo "$passed passed, $failed failed"
+exit $rc
