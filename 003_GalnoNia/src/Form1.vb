@@ -534,7 +534,7 @@ Public Class Form1
 
     Public Function Do_Task_Item_Stop(ByRef The_Experience As Experience_Type, The_Status As Status_Type, The_Task_Name As String, The_Task_Item_Name As String)
         Dim Result As Boolean = True
-        If The_Experience.TrayIcon_Work_Style = True Then
+        If The_Experience.TrayIcon_Work_Style Then
             AppendText("  ")
             ' Severity 0 logs success; 1 and 2 log failure, and 2 adds a line saying the deploy
             ' continues with errors accepted.
@@ -1228,7 +1228,7 @@ Public Class Form1
             Process_Name = Get_Native_ProgramFiles() & "\SOLMEREN-Deploy\SOLMEREN-Agent.Exe"
             If Not System.IO.File.Exists(Process_Name) Then
                 AppendText("Error file not found: " & Process_Name)
-            End If
+            Else
             Dim My_Start_Info As New ProcessStartInfo(Process_Name)
             My_Start_Info.ErrorDialog = False
             My_Start_Info.UseShellExecute = True
@@ -1247,6 +1247,7 @@ Public Class Form1
                 Result = True
 
                 If Debug_Flag Then AppendText("User agent started " & Process_Name & " " & Parameters)
+            End If
             End If
 
         Else
