@@ -812,7 +812,7 @@ public partial class Assign_Class : UserControl
         IEnumerator enumerator = default;
         try
         {
-            enumerator = DGV.Rows.GetEnumerator();
+            enumerator = ((IEnumerable)DGV.Rows).GetEnumerator();
             while (enumerator.MoveNext())
             {
                 DataGridViewRow dataGridViewRow = (DataGridViewRow)enumerator.Current;
@@ -845,7 +845,7 @@ public partial class Assign_Class : UserControl
         bool flag = false;
         try
         {
-            enumerator = DGV.Rows.GetEnumerator();
+            enumerator = ((IEnumerable)DGV.Rows).GetEnumerator();
             while (enumerator.MoveNext())
             {
                 DataGridViewRow dataGridViewRow = (DataGridViewRow)enumerator.Current;
@@ -2075,7 +2075,7 @@ public partial class Assign_Class : UserControl
         {
             try
             {
-                enumerator = DGV.Rows.GetEnumerator();
+                enumerator = ((IEnumerable)DGV.Rows).GetEnumerator();
                 while (enumerator.MoveNext())
                 {
                     DataGridViewRow dataGridViewRow2 = (DataGridViewRow)enumerator.Current;
@@ -2134,7 +2134,7 @@ public partial class Assign_Class : UserControl
             {
                 // DENY rules scan the leading run of DENY rows, stopping at the first ALLOW, and
                 // use the same midpoint placement against same-object rows.
-                enumerator2 = DGV.Rows.GetEnumerator();
+                enumerator2 = ((IEnumerable)DGV.Rows).GetEnumerator();
                 while (enumerator2.MoveNext())
                 {
                     DataGridViewRow dataGridViewRow3 = (DataGridViewRow)enumerator2.Current;

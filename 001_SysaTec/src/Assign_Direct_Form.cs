@@ -857,7 +857,7 @@ namespace SysaTec {
                 // Status_Label is a property and cannot be passed by ref. It goes through a local
                 // and is written back, which runs its synchronized setter on each pass.
                 Label The_Status_Label = Status_Label;
-                Clients.Initiate_Action(true, Target, Clients.Client_Actions.Install_Agent, ref The_Status_Label);
+                Clients.Initiate_Action(true, Target, Clients.Client_Actions.Agent_Install, ref The_Status_Label);
                 Status_Label = The_Status_Label;
             }
         }
@@ -870,7 +870,7 @@ namespace SysaTec {
             {
                 string Target = en.Current;
                 Label The_Status_Label = Status_Label;
-                Clients.Initiate_Action(true, Target, Clients.Client_Actions.Remove_Agent, ref The_Status_Label);
+                Clients.Initiate_Action(true, Target, Clients.Client_Actions.Agent_Uninstall, ref The_Status_Label);
                 Status_Label = The_Status_Label;
             }
         }
@@ -883,7 +883,7 @@ namespace SysaTec {
             {
                 string Target = en.Current;
                 Label The_Status_Label = Status_Label;
-                Clients.Initiate_Action(true, Target, Clients.Client_Actions.Restart_Agent, ref The_Status_Label);
+                Clients.Initiate_Action(true, Target, Clients.Client_Actions.Agent_Restart, ref The_Status_Label);
                 Status_Label = The_Status_Label;
             }
         }
@@ -898,7 +898,7 @@ namespace SysaTec {
                 Label The_Status_Label = Status_Label;
                 // Only the user affinity action passes Is_System; the other actions always pass
                 // true.
-                Clients.Initiate_Action(Is_System, Target, Clients.Client_Actions.Do_User_Affinity, ref The_Status_Label);
+                Clients.Initiate_Action(Is_System, Target, Clients.Client_Actions.Toggle_Affinity, ref The_Status_Label);
                 Status_Label = The_Status_Label;
             }
         }
@@ -962,7 +962,7 @@ namespace SysaTec {
             {
                 string Target = en.Current;
                 Label The_Status_Label = Status_Label;
-                Clients.Initiate_Action(true, Target, Clients.Client_Actions.Computer_Management, ref The_Status_Label);
+                Clients.Initiate_Action(true, Target, Clients.Client_Actions.MMC, ref The_Status_Label);
                 Status_Label = The_Status_Label;
             }
         }
@@ -975,7 +975,7 @@ namespace SysaTec {
             {
                 string Target = en.Current;
                 Label The_Status_Label = Status_Label;
-                Clients.Initiate_Action(true, Target, Clients.Client_Actions.Remote_Commands, ref The_Status_Label);
+                Clients.Initiate_Action(true, Target, Clients.Client_Actions.Remote_Command, ref The_Status_Label);
                 Status_Label = The_Status_Label;
             }
         }
@@ -1001,7 +1001,7 @@ namespace SysaTec {
             {
                 string Target = en.Current;
                 Label The_Status_Label = Status_Label;
-                Clients.Initiate_Action(true, Target, Clients.Client_Actions.Restart, ref The_Status_Label);
+                Clients.Initiate_Action(true, Target, Clients.Client_Actions.Reboot, ref The_Status_Label);
                 Status_Label = The_Status_Label;
             }
         }
@@ -1047,7 +1047,7 @@ namespace SysaTec {
             {
                 string Target = en.Current;
                 Label The_Status_Label = Status_Label;
-                Clients.Initiate_Action(true, Target, Clients.Client_Actions.Copy_Assignments, ref The_Status_Label);
+                Clients.Initiate_Action(true, Target, Clients.Client_Actions.Copy, ref The_Status_Label);
                 Status_Label = The_Status_Label;
             }
         }
@@ -1060,7 +1060,7 @@ namespace SysaTec {
             {
                 string Target = en.Current;
                 Label The_Status_Label = Status_Label;
-                Clients.Initiate_Action(true, Target, Clients.Client_Actions.Paste_Assignments, ref The_Status_Label);
+                Clients.Initiate_Action(true, Target, Clients.Client_Actions.Paste, ref The_Status_Label);
                 Status_Label = The_Status_Label;
             }
         }
@@ -1073,7 +1073,7 @@ namespace SysaTec {
             {
                 string Target = en.Current;
                 Label The_Status_Label = Status_Label;
-                Clients.Initiate_Action(true, Target, Clients.Client_Actions.View_Log, ref The_Status_Label);
+                Clients.Initiate_Action(true, Target, Clients.Client_Actions.Log, ref The_Status_Label);
                 Status_Label = The_Status_Label;
             }
         }

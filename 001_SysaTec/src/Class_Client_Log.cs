@@ -1625,7 +1625,7 @@ namespace SysaTec
             // A property cannot be passed by ref, so the label goes through a local. Whatever
             // label Initiate_Action leaves in Status is stored back into Status_Label. Every
             // toolbar handler below follows the same pattern.
-            Clients.Initiate_Action(true, The_Client, Clients.Client_Actions.Install_Agent, ref Status);
+            Clients.Initiate_Action(true, The_Client, Clients.Client_Actions.Agent_Install, ref Status);
             Status_Label = Status;
             this.Cursor = Cursors.Default;
         }
@@ -1634,7 +1634,7 @@ namespace SysaTec
         {
             this.Cursor = Cursors.WaitCursor;
             Label Status = Status_Label;
-            Clients.Initiate_Action(true, The_Client, Clients.Client_Actions.Uninstall_Agent, ref Status);
+            Clients.Initiate_Action(true, The_Client, Clients.Client_Actions.Agent_Uninstall, ref Status);
             Status_Label = Status;
             this.Cursor = Cursors.Default;
         }
@@ -1643,7 +1643,7 @@ namespace SysaTec
         {
             this.Cursor = Cursors.WaitCursor;
             Label Status = Status_Label;
-            Clients.Initiate_Action(true, The_Client, Clients.Client_Actions.Reboot_Agent, ref Status);
+            Clients.Initiate_Action(true, The_Client, Clients.Client_Actions.Agent_Restart, ref Status);
             Status_Label = Status;
             this.Cursor = Cursors.Default;
         }
@@ -1652,7 +1652,7 @@ namespace SysaTec
         {
             this.Cursor = Cursors.WaitCursor;
             Label Status = Status_Label;
-            Clients.Initiate_Action(true, The_Client, Clients.Client_Actions.Set_User_Affinity, ref Status);
+            Clients.Initiate_Action(true, The_Client, Clients.Client_Actions.Toggle_Affinity, ref Status);
             Status_Label = Status;
             this.Cursor = Cursors.Default;
         }
@@ -1661,7 +1661,7 @@ namespace SysaTec
         {
             this.Cursor = Cursors.WaitCursor;
             Label Status = Status_Label;
-            Clients.Initiate_Action(true, The_Client, Clients.Client_Actions.VNC_Remote_Control, ref Status);
+            Clients.Initiate_Action(true, The_Client, Clients.Client_Actions.Remote_Control, ref Status);
             Status_Label = Status;
             this.Cursor = Cursors.Default;
         }
@@ -1670,7 +1670,7 @@ namespace SysaTec
         {
             this.Cursor = Cursors.WaitCursor;
             Label Status = Status_Label;
-            Clients.Initiate_Action(true, The_Client, Clients.Client_Actions.MS_Remote_Desktop, ref Status);
+            Clients.Initiate_Action(true, The_Client, Clients.Client_Actions.Remote_Desktop, ref Status);
             Status_Label = Status;
             this.Cursor = Cursors.Default;
         }
@@ -1688,7 +1688,7 @@ namespace SysaTec
         {
             this.Cursor = Cursors.WaitCursor;
             Label Status = Status_Label;
-            Clients.Initiate_Action(true, The_Client, Clients.Client_Actions.Local_Registry, ref Status);
+            Clients.Initiate_Action(true, The_Client, Clients.Client_Actions.Registry, ref Status);
             Status_Label = Status;
             this.Cursor = Cursors.Default;
         }
@@ -1697,7 +1697,7 @@ namespace SysaTec
         {
             this.Cursor = Cursors.WaitCursor;
             Label Status = Status_Label;
-            Clients.Initiate_Action(true, The_Client, Clients.Client_Actions.Computer_Management, ref Status);
+            Clients.Initiate_Action(true, The_Client, Clients.Client_Actions.MMC, ref Status);
             Status_Label = Status;
             this.Cursor = Cursors.Default;
         }
@@ -1715,7 +1715,7 @@ namespace SysaTec
         {
             this.Cursor = Cursors.WaitCursor;
             Label Status = Status_Label;
-            Clients.Initiate_Action(true, The_Client, Clients.Client_Actions.Wake_Up_Lan, ref Status);
+            Clients.Initiate_Action(true, The_Client, Clients.Client_Actions.WOL, ref Status);
             Status_Label = Status;
             this.Cursor = Cursors.Default;
         }
@@ -1724,7 +1724,7 @@ namespace SysaTec
         {
             this.Cursor = Cursors.WaitCursor;
             Label Status = Status_Label;
-            Clients.Initiate_Action(true, The_Client, Clients.Client_Actions.Restart_Client, ref Status);
+            Clients.Initiate_Action(true, The_Client, Clients.Client_Actions.Reboot, ref Status);
             Status_Label = Status;
             this.Cursor = Cursors.Default;
         }
@@ -1733,7 +1733,7 @@ namespace SysaTec
         {
             this.Cursor = Cursors.WaitCursor;
             Label Status = Status_Label;
-            Clients.Initiate_Action(true, The_Client, Clients.Client_Actions.Shutdown_Client, ref Status);
+            Clients.Initiate_Action(true, The_Client, Clients.Client_Actions.Shutdown, ref Status);
             Status_Label = Status;
             this.Cursor = Cursors.Default;
         }
@@ -1742,7 +1742,7 @@ namespace SysaTec
         {
             this.Cursor = Cursors.WaitCursor;
             Label Status = Status_Label;
-            Clients.Initiate_Action(true, The_Client, Clients.Client_Actions.Assign_Task_Direct, ref Status);
+            Clients.Initiate_Action(true, The_Client, Clients.Client_Actions.Assign_Direct, ref Status);
             Status_Label = Status;
             this.Cursor = Cursors.Default;
         }
@@ -1751,7 +1751,7 @@ namespace SysaTec
         {
             this.Cursor = Cursors.WaitCursor;
             Label Status = Status_Label;
-            Clients.Initiate_Action(true, The_Client, Clients.Client_Actions.Redeploy_Task, ref Status);
+            Clients.Initiate_Action(true, The_Client, Clients.Client_Actions.Redeploy, ref Status);
             Status_Label = Status;
             this.Cursor = Cursors.Default;
         }
@@ -1760,7 +1760,7 @@ namespace SysaTec
         {
             this.Cursor = Cursors.WaitCursor;
             Label Status = Status_Label;
-            Clients.Initiate_Action(true, The_Client, Clients.Client_Actions.Copy_Assignment, ref Status);
+            Clients.Initiate_Action(true, The_Client, Clients.Client_Actions.Copy, ref Status);
             Status_Label = Status;
             this.Cursor = Cursors.Default;
         }
@@ -1769,7 +1769,7 @@ namespace SysaTec
         {
             this.Cursor = Cursors.WaitCursor;
             Label Status = Status_Label;
-            Clients.Initiate_Action(true, The_Client, Clients.Client_Actions.Paste_Assignment, ref Status);
+            Clients.Initiate_Action(true, The_Client, Clients.Client_Actions.Paste, ref Status);
             Status_Label = Status;
             this.Cursor = Cursors.Default;
         }
@@ -1778,7 +1778,7 @@ namespace SysaTec
         {
             this.Cursor = Cursors.WaitCursor;
             Label Status = Status_Label;
-            Clients.Initiate_Action(true, The_Client, Clients.Client_Actions.Client_Log, ref Status);
+            Clients.Initiate_Action(true, The_Client, Clients.Client_Actions.Log, ref Status);
             Status_Label = Status;
             this.Cursor = Cursors.Default;
         }
@@ -1787,7 +1787,7 @@ namespace SysaTec
         {
             this.Cursor = Cursors.WaitCursor;
             Label Status = Status_Label;
-            Clients.Initiate_Action(true, The_Client, Clients.Client_Actions.Client_Info, ref Status);
+            Clients.Initiate_Action(true, The_Client, Clients.Client_Actions.Inventory, ref Status);
             Status_Label = Status;
             this.Cursor = Cursors.Default;
         }

@@ -555,28 +555,28 @@ namespace SysaTec
         private void Agent_Restart_Button_Click(object sender, EventArgs e)
         {
             var argText = Status_Txt;
-            Clients.Initiate_Action(true, The_Client, Clients.Client_Actions.Remote_Restart, ref argText);
+            Clients.Initiate_Action(true, The_Client, Clients.Client_Actions.Agent_Restart, ref argText);
             Status_Txt = argText;
         }
 
         private void User_Affinity_Button_Click(object sender, EventArgs e)
         {
             var argText = Status_Txt;
-            Clients.Initiate_Action(true, The_Client, Clients.Client_Actions.User_Affinity, ref argText);
+            Clients.Initiate_Action(true, The_Client, Clients.Client_Actions.Toggle_Affinity, ref argText);
             Status_Txt = argText;
         }
 
         private void VNC_Button_Click(object sender, EventArgs e)
         {
             var argText = Status_Txt;
-            Clients.Initiate_Action(true, The_Client, Clients.Client_Actions.VNC, ref argText);
+            Clients.Initiate_Action(true, The_Client, Clients.Client_Actions.Remote_Control, ref argText);
             Status_Txt = argText;
         }
 
         private void MSTSC_Button_Click(object sender, EventArgs e)
         {
             var argText = Status_Txt;
-            Clients.Initiate_Action(true, The_Client, Clients.Client_Actions.MSTSC, ref argText);
+            Clients.Initiate_Action(true, The_Client, Clients.Client_Actions.Remote_Desktop, ref argText);
             Status_Txt = argText;
         }
 
@@ -618,7 +618,7 @@ namespace SysaTec
         private void Restart_Button_Click(object sender, EventArgs e)
         {
             var argText = Status_Txt;
-            Clients.Initiate_Action(true, The_Client, Clients.Client_Actions.Restart, ref argText);
+            Clients.Initiate_Action(true, The_Client, Clients.Client_Actions.Reboot, ref argText);
             Status_Txt = argText;
         }
 
@@ -632,28 +632,28 @@ namespace SysaTec
         private void Assign_Button_Click(object sender, EventArgs e)
         {
             var argText = Status_Txt;
-            Clients.Initiate_Action(true, The_Client, Clients.Client_Actions.Assign_Task, ref argText);
+            Clients.Initiate_Action(true, The_Client, Clients.Client_Actions.Assign_Direct, ref argText);
             Status_Txt = argText;
         }
 
         private void Redeploy_Button_Click(object sender, EventArgs e)
         {
             var argText = Status_Txt;
-            Clients.Initiate_Action(true, The_Client, Clients.Client_Actions.Redeploy_Task, ref argText);
+            Clients.Initiate_Action(true, The_Client, Clients.Client_Actions.Redeploy, ref argText);
             Status_Txt = argText;
         }
 
         private void Copy_Assign_Button_Click(object sender, EventArgs e)
         {
             var argText = Status_Txt;
-            Clients.Initiate_Action(true, The_Client, Clients.Client_Actions.Assignment_Copy, ref argText);
+            Clients.Initiate_Action(true, The_Client, Clients.Client_Actions.Copy, ref argText);
             Status_Txt = argText;
         }
 
         private void PAste_Assign_Button_Click(object sender, EventArgs e)
         {
             var argText = Status_Txt;
-            Clients.Initiate_Action(true, The_Client, Clients.Client_Actions.Assignment_Paste, ref argText);
+            Clients.Initiate_Action(true, The_Client, Clients.Client_Actions.Paste, ref argText);
             Status_Txt = argText;
         }
 
@@ -669,7 +669,7 @@ namespace SysaTec
             var argText = Status_Txt;
             // Inventory_Button is disabled in the designer, so this handler only runs if the
             // button is enabled elsewhere.
-            Clients.Initiate_Action(true, The_Client, Clients.Client_Actions.Refresh, ref argText);
+            Clients.Initiate_Action(true, The_Client, Clients.Client_Actions.Inventory, ref argText);
             Status_Txt = argText;
         }
 

@@ -1619,6 +1619,21 @@ namespace SysaTec
                 }
             }
 
+            public void DO_Client_Log()
+            {
+                var Log_Form = new Class_Client_Log();
+                Log_Form.The_Client = The_Client;
+                Log_Form.Visible = true;
+                Log_Form.Focus();
+                // Same message loop as DO_User_Info. The thread ends when the log form's handle
+                // is destroyed.
+                while (Log_Form.IsHandleCreated)
+                {
+                    Application.DoEvents();
+                    Thread.Sleep(5);
+                }
+            }
+
             public void DO_Client_Remote_Command()
             {
                 var Remote_Command_Form = new Class_Remote_Command();

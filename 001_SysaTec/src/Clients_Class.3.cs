@@ -20,7 +20,6 @@ using Microsoft.VisualBasic.CompilerServices;
 
 namespace SysaTec
 {
-    [DesignerGenerated()]
     public partial class Clients_Class : System.Windows.Forms.UserControl
     {
         internal virtual System.Windows.Forms.ToolStripMenuItem Clients_Computer_Management_Button

@@ -490,6 +490,21 @@ namespace SysaTec
         }
 
         /// <summary>
+        /// A right click selects the node under the mouse, so the context menu acts on it.
+        /// </summary>
+        private void Clients_TreeView_MouseDown(object sender, MouseEventArgs e)
+        {
+            if (e.Button == MouseButtons.Right)
+            {
+                TreeNode The_Node = Clients_TreeView.GetNodeAt(e.X, e.Y);
+                if (The_Node != null)
+                {
+                    Clients_TreeView.SelectedNode = The_Node;
+                }
+            }
+        }
+
+        /// <summary>
         /// Tree modes act on the tree's checked clients. Inventory modes act on
         /// Module1.SystemName_Gbl with confirmation. Any other flag does nothing.
         /// </summary>

@@ -203,11 +203,11 @@ namespace SysaTec
         public ListView AD_Site_Cache;
         public ListView AD_OU_Cache;
         private string The_Client_Type = "";
-        private Forest_InventoryControl oForest = new Forest_InventoryControl();
-        private Domain_InventoryControl oDomain = new Domain_InventoryControl();
+        private Forest_InventoryControl oForest = null;
+        private Domain_InventoryControl oDomain = null;
         private System_InventoryControl oSystem = new System_InventoryControl();
         public User_InventoryControl oUser = new User_InventoryControl();
-        private Group_InventoryControl oGroup = new Group_InventoryControl();
+        private Group_InventoryControl oGroup = null;
     }
 
 

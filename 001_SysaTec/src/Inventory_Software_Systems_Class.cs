@@ -237,7 +237,7 @@ public partial class Inventory_Software_Systems_Class : UserControl
                     // Initiate_Action takes the label by ref, and a property cannot be passed by
                     // ref. So it goes through a local and is written back.
                     var status_Label = Status_Label;
-                    Clients.Initiate_Action(true, Conversions.ToString(The_DataGridView["SystemName", e.RowIndex].Value), Clients.Client_Actions.Ping_action, ref status_Label);
+                    Clients.Initiate_Action(true, Conversions.ToString(The_DataGridView["SystemName", e.RowIndex].Value), Clients.Client_Actions.Inventory, ref status_Label);
                     Status_Label = status_Label;
                 }
                 else if (Column_Number == The_DataGridView.Columns["MoreInfoUrl"].Index)

@@ -266,7 +266,7 @@ namespace SysaTec {
                     {
                         bool selecx = true;
                         string SystemName = Conversions.ToString(The_DataGridView["SystemName", e.RowIndex].Value);
-                        int Panel = (int)Clients.Client_Actions.get_More_Info_by_SystemName;
+                        int Panel = (int)Clients.Client_Actions.Inventory;
                         // A property cannot be passed by ref, so the label is copied to a local
                         // and written back afterwards.
                         var withBlock = Status_Label;
@@ -299,7 +299,7 @@ namespace SysaTec {
                     {
                         bool selecx = false;
                         string UserName = Conversions.ToString(Affinity_User_DataGridView["UserNameColumn", e.RowIndex].Value);
-                        int Panel = (int)Clients.Client_Actions.get_More_Info_by_SystemName;
+                        int Panel = (int)Clients.Client_Actions.Inventory;
                         var withBlock = Status_Label;
                         Clients.Initiate_Action(selecx, UserName, (Clients.Client_Actions)Panel, ref withBlock);
                         Status_Label = withBlock;

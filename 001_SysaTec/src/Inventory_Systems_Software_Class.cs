@@ -1056,7 +1056,7 @@ namespace SysaTec
 							// local because a property cannot be passed by ref, and it is written
 							// back afterwards.
 							var argStatus_Label = Status_Label;
-							Clients.Initiate_Action(MenuCtrl, System_Name, Clients.Client_Actions.System_Info, ref argStatus_Label);
+							Clients.Initiate_Action(MenuCtrl, System_Name, Clients.Client_Actions.Inventory, ref argStatus_Label);
 							Status_Label = argStatus_Label;
 
 							break;

@@ -175,7 +175,7 @@ namespace SysaTec
                         var Status_Label_Local = Status_Label;
                         // A property cannot be passed by ref, so the label goes through a local
                         // and is assigned back afterwards.
-                        Clients.Initiate_Action(true, Pc_Name, Clients.Client_Actions.Show_Task_Item_Details, ref Status_Label_Local);
+                        Clients.Initiate_Action(true, Pc_Name, Clients.Client_Actions.Inventory, ref Status_Label_Local);
                         Status_Label = Status_Label_Local;
                     }
                     else if (Index_Local == The_DataGridView.Columns["TaskName"].Index)

@@ -806,7 +806,7 @@ namespace SysaTec
 
         // Windows API call
         [DllImport("Kernel32", EntryPoint = "GetPrivateProfileStringA", SetLastError = true, CharSet = CharSet.Ansi, ExactSpelling = true)]
-        private static extern int GetPrivateProfileString([MarshalAs(UnmanagedType.VBByRefStr)]ref string lpApplicationName, [MarshalAs(UnmanagedType.VBByRefStr)]ref string lpKeyName, [MarshalAs(UnmanagedType.VBByRefStr)]ref string lpDefault, [MarshalAs(UnmanagedType.VBByRefStr)]ref string lpReturnedString, int nSize, [MarshalAs(UnmanagedType.VBByRefStr)]ref string lpFileName);
+        private static extern int GetPrivateProfileString(string lpApplicationName, string lpKeyName, string lpDefault, [MarshalAs(UnmanagedType.VBByRefStr)]ref string lpReturnedString, int nSize, string lpFileName);
 
         // retrieve a "Value"
         public static string Get_Ini(string sSection, string sKeyName, string sDefValue, string sInifile)
@@ -831,7 +831,7 @@ namespace SysaTec
                 lenBuffer = Strings.Len(sBuffer);
 
                 // Retrieve the string from the INI file.
-                n = GetPrivateProfileString(ref sSection, ref sKeyName, ref sDefValue, ref sBuffer, lenBuffer, ref sInifile);
+                n = GetPrivateProfileString(sSection, sKeyName, sDefValue, ref sBuffer, lenBuffer, sInifile);
 
             } while (!(((lenBuffer + 2) > n) | n == 0));
 
@@ -871,7 +871,7 @@ namespace SysaTec
 
                 // Retrieve the string from the INI file.
                 // (A NULL value for sKeyName says to return all the keys in the section, in a list separated by chr$(0))
-                n = GetPrivateProfileString(ref sSection, ref sKeyName, ref sDefValue, ref sBuffer, lenBuffer, ref sInifile);
+                n = GetPrivateProfileString(sSection, sKeyName, sDefValue, ref sBuffer, lenBuffer, sInifile);
             } while (!(((n + 2) < lenBuffer) | n == 0));
 
             // return the list of strings in the string collection
@@ -929,7 +929,7 @@ namespace SysaTec
                 sSection = null; sKeyName = null; sDefValue = null;
 
                 // Retrieve the string from the INI file for all sections (A NULL sSection and two NULLs sDefualtValue will return a list of Sections seperated by  )
-                n = GetPrivateProfileString(ref sSection, ref sKeyName, ref sDefValue, ref sBuffer, lenBuffer, ref sInifile);
+                n = GetPrivateProfileString(sSection, sKeyName, sDefValue, ref sBuffer, lenBuffer, sInifile);
             } while (!(((n + 2) < lenBuffer) | n == 0));
 
             if (n > 0)
@@ -1297,6 +1297,14 @@ namespace SysaTec
         }
 
 
+
+        /// <summary>
+        /// True when the path names an existing file or folder.
+        /// </summary>
+        public static bool FileOrDirExists(string Path_Name)
+        {
+            return File.Exists(Path_Name) || Directory.Exists(Path_Name);
+        }
 
         public static string RTF_To_HTML(string sRTF)
         {

@@ -2295,7 +2295,7 @@ namespace SysaTec
             foreach (string The_Target in The_Targets)
             {
                 var The_Label = Status_Label;
-                Clients.Initiate_Action(true, The_Target, Clients.Client_Actions.Client_Action_OnlineRemoteAgentInstall, ref The_Label);
+                Clients.Initiate_Action(true, The_Target, Clients.Client_Actions.Agent_Install, ref The_Label);
                 Status_Label = The_Label;
             }
         }
@@ -2306,7 +2306,7 @@ namespace SysaTec
             foreach (string The_Target in The_Targets)
             {
                 var The_Label = Status_Label;
-                Clients.Initiate_Action(true, The_Target, Clients.Client_Actions.Client_Action_OnlineRemoteAgentDelete, ref The_Label);
+                Clients.Initiate_Action(true, The_Target, Clients.Client_Actions.Agent_Uninstall, ref The_Label);
                 Status_Label = The_Label;
             }
         }
@@ -2317,7 +2317,7 @@ namespace SysaTec
             foreach (string The_Target in The_Targets)
             {
                 var The_Label = Status_Label;
-                Clients.Initiate_Action(true, The_Target, Clients.Client_Actions.Client_Action_RestartRemoteAgent, ref The_Label);
+                Clients.Initiate_Action(true, The_Target, Clients.Client_Actions.Agent_Restart, ref The_Label);
                 Status_Label = The_Label;
             }
         }
@@ -2328,7 +2328,7 @@ namespace SysaTec
             foreach (string The_Target in The_Targets)
             {
                 var The_Label = Status_Label;
-                Clients.Initiate_Action(true, The_Target, Clients.Client_Actions.Client_Action_Affinity_Change, ref The_Label);
+                Clients.Initiate_Action(true, The_Target, Clients.Client_Actions.Toggle_Affinity, ref The_Label);
                 Status_Label = The_Label;
             }
         }
@@ -2338,7 +2338,7 @@ namespace SysaTec
             foreach (string The_Target in The_Targets)
             {
                 var The_Label = Status_Label;
-                Clients.Initiate_Action(true, The_Target, Clients.Client_Actions.Client_Action_VNC, ref The_Label);
+                Clients.Initiate_Action(true, The_Target, Clients.Client_Actions.Remote_Control, ref The_Label);
                 Status_Label = The_Label;
             }
         }
@@ -2348,7 +2348,7 @@ namespace SysaTec
             foreach (string The_Target in The_Targets)
             {
                 var The_Label = Status_Label;
-                Clients.Initiate_Action(true, The_Target, Clients.Client_Actions.Client_Action_MSTERM, ref The_Label);
+                Clients.Initiate_Action(true, The_Target, Clients.Client_Actions.Remote_Desktop, ref The_Label);
                 Status_Label = The_Label;
             }
         }
@@ -2358,7 +2358,7 @@ namespace SysaTec
             foreach (string The_Target in The_Targets)
             {
                 var The_Label = Status_Label;
-                Clients.Initiate_Action(true, The_Target, Clients.Client_Actions.Client_Action_AdminShare, ref The_Label);
+                Clients.Initiate_Action(true, The_Target, Clients.Client_Actions.Admin_Share, ref The_Label);
                 Status_Label = The_Label;
             }
         }
@@ -2368,7 +2368,7 @@ namespace SysaTec
             foreach (string The_Target in The_Targets)
             {
                 var The_Label = Status_Label;
-                Clients.Initiate_Action(true, The_Target, Clients.Client_Actions.Client_Action_Registry, ref The_Label);
+                Clients.Initiate_Action(true, The_Target, Clients.Client_Actions.Registry, ref The_Label);
                 Status_Label = The_Label;
             }
         }
@@ -2378,7 +2378,7 @@ namespace SysaTec
             foreach (string The_Target in The_Targets)
             {
                 var The_Label = Status_Label;
-                Clients.Initiate_Action(true, The_Target, Clients.Client_Actions.Client_Action_Computer_Management, ref The_Label);
+                Clients.Initiate_Action(true, The_Target, Clients.Client_Actions.MMC, ref The_Label);
                 Status_Label = The_Label;
             }
         }
@@ -2388,7 +2388,7 @@ namespace SysaTec
             foreach (string The_Target in The_Targets)
             {
                 var The_Label = Status_Label;
-                Clients.Initiate_Action(true, The_Target, Clients.Client_Actions.Client_Action_Computer_Remote_Command, ref The_Label);
+                Clients.Initiate_Action(true, The_Target, Clients.Client_Actions.Remote_Command, ref The_Label);
                 Status_Label = The_Label;
             }
         }
@@ -2398,7 +2398,7 @@ namespace SysaTec
             foreach (string The_Target in The_Targets)
             {
                 var The_Label = Status_Label;
-                Clients.Initiate_Action(true, The_Target, Clients.Client_Actions.Client_Action_WOL, ref The_Label);
+                Clients.Initiate_Action(true, The_Target, Clients.Client_Actions.WOL, ref The_Label);
                 Status_Label = The_Label;
             }
         }
@@ -2408,7 +2408,7 @@ namespace SysaTec
             foreach (string The_Target in The_Targets)
             {
                 var The_Label = Status_Label;
-                Clients.Initiate_Action(true, The_Target, Clients.Client_Actions.Client_Action_Restart, ref The_Label);
+                Clients.Initiate_Action(true, The_Target, Clients.Client_Actions.Reboot, ref The_Label);
                 Status_Label = The_Label;
             }
         }
@@ -2418,7 +2418,7 @@ namespace SysaTec
             foreach (string The_Target in The_Targets)
             {
                 var The_Label = Status_Label;
-                Clients.Initiate_Action(true, The_Target, Clients.Client_Actions.Client_Action_Shutdown, ref The_Label);
+                Clients.Initiate_Action(true, The_Target, Clients.Client_Actions.Shutdown, ref The_Label);
                 Status_Label = The_Label;
             }
         }
@@ -2446,7 +2446,7 @@ namespace SysaTec
             foreach (string The_Target in The_Targets)
             {
                 var The_Label = Status_Label;
-                Clients.Initiate_Action(true, The_Target, Clients.Client_Actions.Client_Action_CopyTasks, ref The_Label);
+                Clients.Initiate_Action(true, The_Target, Clients.Client_Actions.Copy, ref The_Label);
                 Status_Label = The_Label;
             }
         }
@@ -2456,7 +2456,7 @@ namespace SysaTec
             foreach (string The_Target in The_Targets)
             {
                 var The_Label = Status_Label;
-                Clients.Initiate_Action(true, The_Target, Clients.Client_Actions.Client_Action_PasteTasks, ref The_Label);
+                Clients.Initiate_Action(true, The_Target, Clients.Client_Actions.Paste, ref The_Label);
                 Status_Label = The_Label;
             }
         }
@@ -2466,7 +2466,7 @@ namespace SysaTec
             foreach (string The_Target in The_Targets)
             {
                 var The_Label = Status_Label;
-                Clients.Initiate_Action(true, The_Target, Clients.Client_Actions.Client_Action_Logs, ref The_Label);
+                Clients.Initiate_Action(true, The_Target, Clients.Client_Actions.Log, ref The_Label);
                 Status_Label = The_Label;
             }
         }

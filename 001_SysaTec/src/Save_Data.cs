@@ -16,7 +16,7 @@ using System.Security.AccessControl;
 internal static class Save_Data
 {
 	[DllImport("Kernel32", EntryPoint="WritePrivateProfileStringA", SetLastError=true, CharSet=CharSet.Ansi, ExactSpelling=true)]
-	private static extern bool WritePrivateProfileString([MarshalAs(UnmanagedType.VBByRefStr)] ref string lpAppName, [MarshalAs(UnmanagedType.VBByRefStr)] ref string lpKeyName, [MarshalAs(UnmanagedType.VBByRefStr)] ref string lpString, [MarshalAs(UnmanagedType.VBByRefStr)] ref string lpFileName);
+	private static extern bool WritePrivateProfileString(string lpAppName, string lpKeyName, string lpString, string lpFileName);
 	/// <summary>
 	/// Writes one key through the Win32 profile API. A null key removes the whole section and a
 	/// null value removes just the key; the delete helpers below depend on this.
@@ -31,7 +31,7 @@ internal static class Save_Data
 		while (IO_Return == 0)
 		{
 			TryCount = TryCount + 1;
-			IO_Return = (WritePrivateProfileString(ref sSection, ref sKeyName, ref sValue, ref sInifile) ? 1 : 0);
+			IO_Return = (WritePrivateProfileString(sSection, sKeyName, sValue, sInifile) ? 1 : 0);
 			if (IO_Return != 0)
 			{
 				Put_Ini = true;

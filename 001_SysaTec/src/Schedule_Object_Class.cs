@@ -154,6 +154,21 @@ namespace SysaTec
             Buttoms_Check();
         }
 
+        /// <summary>
+        /// Details and Delete act on the selected object, so they are enabled only while one is
+        /// selected; Add always is.
+        /// </summary>
+        public void Buttoms_Check()
+        {
+            bool Selected = Schedule_Obj_ListView.SelectedItems.Count > 0;
+            Sch_Obj_Add.Enabled = true;
+            Sch_Obj_Details.Enabled = Selected;
+            Sch_Obj_Delete.Enabled = Selected;
+            Sch_Obj_Add_ToolStripMenuItem.Enabled = true;
+            Sch_Obj_Details_ToolStripMenuItem.Enabled = Selected;
+            Sch_Obj_Delete_ToolStripMenuItem.Enabled = Selected;
+        }
+
         private void Sch_Obj_Add_Click(object sender, EventArgs e)
         {
             Add_Schedule_Object();

@@ -1168,6 +1168,26 @@ namespace SysaTec
 
         #region Control functions
 
+        /// <summary>
+        /// Removes the task from the [Tasks] list and drops its section, after the user confirms;
+        /// then the task lists and the assignment panels' task choices are reloaded.
+        /// </summary>
+        public void Task_Delete(string Task_Name)
+        {
+            if (Interaction.MsgBox("Delete task \"" + Task_Name + "\" ?", MsgBoxStyle.YesNo | MsgBoxStyle.Question, "Delete Task") != MsgBoxResult.Yes)
+            {
+                return;
+            }
+
+            Save_Data.Save_Task_Delete(The_Ini, Task_Name);
+            var tempLoad_Tasks = Task_ListView;
+            Module1.Load_Tasks(System_Task, ref tempLoad_Tasks);
+            Task_ListView = tempLoad_Tasks;
+            My.MyProject.Forms.SOLMEREN_Deploy_Form.Assign_System_Panel.Load_Assignments_Task();
+            My.MyProject.Forms.SOLMEREN_Deploy_Form.Assign_User_Panel.Load_Assignments_Task();
+            Buttoms_Check();
+        }
+
         public void Buttoms_Check()
         {
             // Start from the no-selection state, where only Add and Import are enabled. The block

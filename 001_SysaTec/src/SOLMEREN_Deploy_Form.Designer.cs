@@ -1,0 +1,187 @@
+using System;
+using System.Diagnostics;
+using Microsoft.VisualBasic.CompilerServices;
+
+namespace SysaTec
+{
+    [DesignerGenerated()]
+    public partial class SOLMEREN_Deploy_Form : System.Windows.Forms.Form
+    {
+        // Form overrides dispose to clean up the component list.
+        [DebuggerNonUserCode()]
+        protected override void Dispose(bool disposing)
+        {
+            try
+            {
+                if (disposing && components != null)
+                {
+                    components.Dispose();
+                }
+            }
+            finally
+            {
+                base.Dispose(disposing);
+            }
+        }
+
+        // Required by the Windows Form Designer
+        private System.ComponentModel.IContainer components;
+
+        internal System.Windows.Forms.SplitContainer SplitContainer1;
+        internal System.Windows.Forms.TreeView TreeView1;
+        internal System.Windows.Forms.ImageList Menu_ImageList;
+        internal System.Windows.Forms.StatusStrip StatusStrip1;
+        internal System.Windows.Forms.ToolStripStatusLabel Active_Clients;
+        internal System.Windows.Forms.ToolStripProgressBar Clients_ProgressBar;
+        internal Clients_Class Systems_Panel;
+        internal Clients_Class Users_Panel;
+        internal Clients_Class AD_Panel;
+        internal Tasks_Class Tasks_System_Panel;
+        internal Tasks_Class Tasks_User_Panel;
+        internal Assign_Class Assign_System_Panel;
+        internal Assign_Class Assign_User_Panel;
+        internal Schedule_Object_Class Schedule_Object_System_Panel;
+        internal Schedule_Object_Class Schedule_Object_User_Panel;
+        internal Preferences_Class Preferences_Panel;
+
+        // NOTE: The following procedure is required by the Windows Form Designer
+        // It can be modified using the Windows Form Designer.
+        // Do not modify it using the code editor.
+        [DebuggerStepThrough()]
+        private void InitializeComponent()
+        {
+            components = new System.ComponentModel.Container();
+            var TreeNode1 = new System.Windows.Forms.TreeNode("Systems") { Name = "Systems" };
+            var TreeNode2 = new System.Windows.Forms.TreeNode("Users") { Name = "Users" };
+            var TreeNode3 = new System.Windows.Forms.TreeNode("Active Directory") { Name = "AD" };
+            var TreeNode4 = new System.Windows.Forms.TreeNode("Clients", new[] { TreeNode1, TreeNode2, TreeNode3 }) { Name = "Clients" };
+            var TreeNode5 = new System.Windows.Forms.TreeNode("System Tasks") { Name = "Tasks_System" };
+            var TreeNode6 = new System.Windows.Forms.TreeNode("User Tasks") { Name = "Tasks_User" };
+            var TreeNode7 = new System.Windows.Forms.TreeNode("Tasks", new[] { TreeNode5, TreeNode6 }) { Name = "Tasks" };
+            var TreeNode8 = new System.Windows.Forms.TreeNode("System Assignments") { Name = "Assign_Systems" };
+            var TreeNode9 = new System.Windows.Forms.TreeNode("User Assignments") { Name = "Assign_Users" };
+            var TreeNode10 = new System.Windows.Forms.TreeNode("System Assignment Objects") { Name = "Schedule_Objects_Systems" };
+            var TreeNode11 = new System.Windows.Forms.TreeNode("User Assignment Objects") { Name = "Schedule_Objects_Users" };
+            var TreeNode12 = new System.Windows.Forms.TreeNode("Assignments", new[] { TreeNode8, TreeNode9, TreeNode10, TreeNode11 }) { Name = "Assignments" };
+            var TreeNode13 = new System.Windows.Forms.TreeNode("Preferences") { Name = "Preferences" };
+            var TreeNode14 = new System.Windows.Forms.TreeNode("Settings", new[] { TreeNode13 }) { Name = "Settings" };
+            SplitContainer1 = new System.Windows.Forms.SplitContainer();
+            TreeView1 = new System.Windows.Forms.TreeView();
+            Menu_ImageList = new System.Windows.Forms.ImageList(components);
+            StatusStrip1 = new System.Windows.Forms.StatusStrip();
+            Active_Clients = new System.Windows.Forms.ToolStripStatusLabel();
+            Clients_ProgressBar = new System.Windows.Forms.ToolStripProgressBar();
+            // The preferences come first: they point the program at its deploy share.
+            Preferences_Panel = new Preferences_Class();
+            Systems_Panel = new Clients_Class("Client_Type_System");
+            Users_Panel = new Clients_Class("Client_Type_User");
+            AD_Panel = new Clients_Class("Client_Type_AD");
+            Tasks_System_Panel = new Tasks_Class(true);
+            Tasks_User_Panel = new Tasks_Class(false);
+            Assign_System_Panel = new Assign_Class(true);
+            Assign_User_Panel = new Assign_Class(false);
+            Schedule_Object_System_Panel = new Schedule_Object_Class(true);
+            Schedule_Object_User_Panel = new Schedule_Object_Class(false);
+            ((System.ComponentModel.ISupportInitialize)SplitContainer1).BeginInit();
+            SplitContainer1.Panel1.SuspendLayout();
+            SplitContainer1.Panel2.SuspendLayout();
+            SplitContainer1.SuspendLayout();
+            StatusStrip1.SuspendLayout();
+            SuspendLayout();
+            // 
+            // SplitContainer1
+            // 
+            SplitContainer1.Dock = System.Windows.Forms.DockStyle.Fill;
+            SplitContainer1.Location = new System.Drawing.Point(0, 0);
+            SplitContainer1.Name = "SplitContainer1";
+            SplitContainer1.Panel1.Controls.Add(TreeView1);
+            SplitContainer1.Panel2.Controls.Add(Systems_Panel);
+            SplitContainer1.Panel2.Controls.Add(Users_Panel);
+            SplitContainer1.Panel2.Controls.Add(AD_Panel);
+            SplitContainer1.Panel2.Controls.Add(Tasks_System_Panel);
+            SplitContainer1.Panel2.Controls.Add(Tasks_User_Panel);
+            SplitContainer1.Panel2.Controls.Add(Assign_System_Panel);
+            SplitContainer1.Panel2.Controls.Add(Assign_User_Panel);
+            SplitContainer1.Panel2.Controls.Add(Schedule_Object_System_Panel);
+            SplitContainer1.Panel2.Controls.Add(Schedule_Object_User_Panel);
+            SplitContainer1.Panel2.Controls.Add(Preferences_Panel);
+            SplitContainer1.Size = new System.Drawing.Size(984, 639);
+            SplitContainer1.SplitterDistance = 220;
+            SplitContainer1.TabIndex = 0;
+            // 
+            // TreeView1
+            // 
+            TreeView1.Dock = System.Windows.Forms.DockStyle.Fill;
+            TreeView1.HideSelection = false;
+            TreeView1.Location = new System.Drawing.Point(0, 0);
+            TreeView1.Name = "TreeView1";
+            TreeView1.Nodes.AddRange(new[] { TreeNode4, TreeNode7, TreeNode12, TreeNode14 });
+            TreeView1.Size = new System.Drawing.Size(220, 639);
+            TreeView1.TabIndex = 0;
+            TreeView1.AfterSelect += TreeView1_AfterSelect;
+            // 
+            // Menu_ImageList
+            // 
+            Menu_ImageList.ColorDepth = System.Windows.Forms.ColorDepth.Depth32Bit;
+            Menu_ImageList.ImageSize = new System.Drawing.Size(16, 16);
+            Menu_ImageList.TransparentColor = System.Drawing.Color.Transparent;
+            // 
+            // Panels
+            // 
+            foreach (System.Windows.Forms.Control Panel in SplitContainer1.Panel2.Controls)
+            {
+                Panel.Dock = System.Windows.Forms.DockStyle.Fill;
+                Panel.Visible = false;
+            }
+            Systems_Panel.Name = "Systems_Panel";
+            Users_Panel.Name = "Users_Panel";
+            AD_Panel.Name = "AD_Panel";
+            Tasks_System_Panel.Name = "Tasks_System_Panel";
+            Tasks_User_Panel.Name = "Tasks_User_Panel";
+            Assign_System_Panel.Name = "Assign_System_Panel";
+            Assign_User_Panel.Name = "Assign_User_Panel";
+            Schedule_Object_System_Panel.Name = "Schedule_Object_System_Panel";
+            Schedule_Object_User_Panel.Name = "Schedule_Object_User_Panel";
+            Preferences_Panel.Name = "Preferences_Panel";
+            // 
+            // StatusStrip1
+            // 
+            StatusStrip1.Items.AddRange(new System.Windows.Forms.ToolStripItem[] { Active_Clients, Clients_ProgressBar });
+            StatusStrip1.Location = new System.Drawing.Point(0, 639);
+            StatusStrip1.Name = "StatusStrip1";
+            StatusStrip1.Size = new System.Drawing.Size(984, 22);
+            StatusStrip1.TabIndex = 1;
+            // 
+            // Active_Clients
+            // 
+            Active_Clients.Name = "Active_Clients";
+            Active_Clients.Size = new System.Drawing.Size(90, 17);
+            Active_Clients.Text = "Active Clients: 0";
+            // 
+            // Clients_ProgressBar
+            // 
+            Clients_ProgressBar.Name = "Clients_ProgressBar";
+            Clients_ProgressBar.Size = new System.Drawing.Size(200, 16);
+            Clients_ProgressBar.Visible = false;
+            // 
+            // SOLMEREN_Deploy_Form
+            // 
+            AutoScaleDimensions = new System.Drawing.SizeF(6f, 13f);
+            AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font;
+            ClientSize = new System.Drawing.Size(984, 661);
+            Controls.Add(SplitContainer1);
+            Controls.Add(StatusStrip1);
+            Name = "SOLMEREN_Deploy_Form";
+            StartPosition = System.Windows.Forms.FormStartPosition.CenterScreen;
+            Text = "SOLMEREN-Deploy";
+            SplitContainer1.Panel1.ResumeLayout(false);
+            SplitContainer1.Panel2.ResumeLayout(false);
+            ((System.ComponentModel.ISupportInitialize)SplitContainer1).EndInit();
+            SplitContainer1.ResumeLayout(false);
+            StatusStrip1.ResumeLayout(false);
+            StatusStrip1.PerformLayout();
+            ResumeLayout(false);
+            PerformLayout();
+        }
+    }
+}

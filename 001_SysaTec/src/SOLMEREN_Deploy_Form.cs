@@ -1,0 +1,67 @@
+using System;
+using System.Windows.Forms;
+using SysaTec.My.Resources;
+
+namespace SysaTec
+{
+    /// <summary>
+    /// The main window: the tree on the left chooses which panel fills the right side.
+    /// </summary>
+    public partial class SOLMEREN_Deploy_Form
+    {
+        public SOLMEREN_Deploy_Form()
+        {
+            Load += SOLMEREN_Deploy_Form_Load;
+            InitializeComponent();
+
+            // The client trees show these images by index: 0 domain, 2 system, 3 user, 4 group,
+            // 5 OU, 9 forest, 10, 12 and 14 the user affinity codes.
+            Menu_ImageList.Images.AddRange(new System.Drawing.Image[] { Resources.AD, Resources.Users, Resources.Computer, Resources.User, Resources.Group, Resources.folder, Resources.Users, Resources.Computer_Disabled, Resources.User_Gray, Resources.AD, Resources.User_Green, Resources.User_Green_Disabled, Resources.User_Yelow, Resources.User_Yelow_Disabled, Resources.User_Pink, Resources.User_Pink_Disabled, Resources.User_Gray, Resources.User_Gray_Disabled });
+
+            TreeView1.Nodes["Clients"].Nodes["Systems"].Tag = Systems_Panel;
+            TreeView1.Nodes["Clients"].Nodes["Users"].Tag = Users_Panel;
+            TreeView1.Nodes["Clients"].Nodes["AD"].Tag = AD_Panel;
+            TreeView1.Nodes["Tasks"].Nodes["Tasks_System"].Tag = Tasks_System_Panel;
+            TreeView1.Nodes["Tasks"].Nodes["Tasks_User"].Tag = Tasks_User_Panel;
+            TreeView1.Nodes[2].Nodes["Assign_Systems"].Tag = Assign_System_Panel;
+            TreeView1.Nodes[2].Nodes["Assign_Users"].Tag = Assign_User_Panel;
+            TreeView1.Nodes[2].Nodes["Schedule_Objects_Systems"].Tag = Schedule_Object_System_Panel;
+            TreeView1.Nodes[2].Nodes["Schedule_Objects_Users"].Tag = Schedule_Object_User_Panel;
+            TreeView1.Nodes["Settings"].Nodes["Preferences"].Tag = Preferences_Panel;
+        }
+
+        private void SOLMEREN_Deploy_Form_Load(object sender, EventArgs e)
+        {
+            TreeView1.ExpandAll();
+            Module1.Load_ALL();
+        }
+
+        /// <summary>
+        /// Shows the panel of the chosen node and hides the others; a group node shows none.
+        /// </summary>
+        private void TreeView1_AfterSelect(object sender, TreeViewEventArgs e)
+        {
+            foreach (Control Panel in SplitContainer1.Panel2.Controls)
+            {
+                if (!ReferenceEquals(Panel, e.Node.Tag))
+                {
+                    Panel.Visible = false;
+                }
+            }
+            if (e.Node.Tag is Control The_Panel)
+            {
+                The_Panel.Visible = true;
+            }
+        }
+
+        /// <summary>
+        /// Reloads the Systems and Users trees, as after an affinity change.
+        /// </summary>
+        public void Refresh_User()
+        {
+            var Load_Clients = new Module1.oLoad_Clients();
+            Load_Clients.Force_Load = true;
+            Load_Clients.Load_Clients();
+        }
+    }
+}
