@@ -13,7 +13,6 @@ Partial Public Module Module1
 #Region " GLOBAL DECLARATIONS AND TYPES "
 
 
-    Const KEY_NOTIFY = 16
 
 #End Region
 

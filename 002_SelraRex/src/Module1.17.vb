@@ -2,7 +2,6 @@ Imports System.Collections.Specialized
 Imports System.Management
 
 Partial Public Module Module1
-    Const KEY_NOTIFY = 16
 
     Public Function ShowSystemEnclosure()
 

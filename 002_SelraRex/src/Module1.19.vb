@@ -12,9 +12,6 @@ Imports Ionic.Zip
 Partial Module Module1
 
     ' Security named constants
-    Const KEY_NOTIFY = 16
-    Const KEY_WOW64_64KEY = 256
-    Const ERROR_NO_MORE_ITEMS = 259
 
     ''' <summary>
     ''' Returns 0 on any failure, and callers test for 0 rather than reading the status.

@@ -3,7 +3,6 @@ Option Explicit On
 Imports Microsoft.Win32
 Partial Public Module Module1
 
-    Declare Auto Function RegCloseKey Lib "advapi32.dll" (ByVal handle As IntPtr) As Integer
 
     Sub Get_Software()
         Dim HKEY_Hdl As Long

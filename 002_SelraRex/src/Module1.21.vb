@@ -7,8 +7,6 @@ Imports Microsoft.Win32
 
 Partial Public Module Module1
 
-    Declare Function MakeSureDirectoryPathExists Lib "imagehlp.dll" _
-      (ByVal lpPath As String) As Long
 
     Public Sub Main()
         Dim file, i As Integer, arg As String

@@ -4,7 +4,6 @@ Imports System.IO
 Imports System.Reflection
 Imports System.ServiceProcess
 Imports System.Data.SqlClient
-Imports System.Data.SqlDbType
 Imports System.Net
 Imports System.Text
 Imports System.Security.Cryptography.X509Certificates

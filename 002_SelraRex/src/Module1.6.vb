@@ -3,7 +3,6 @@ Option Explicit On
 
 Partial Module Module1
 
-	Private Const KEY_NOTIFY As Integer = 16
 
 
 

@@ -1,7 +1,6 @@
 Imports System.Collections.Specialized
 
 Partial Public Module Module1
-    Const KEY_NOTIFY As Int32 = 16
 
 
     ''' <summary>
@@ -181,7 +180,7 @@ Partial Public Module Module1
             Str = Str & GetRow("Device ID", Mgmt_Obj("DeviceID").ToString())
             Str = Str & GetRow("Availability", PctOperation(Mgmt_Obj("Availability")))
 
-            For Each Devices In Mgmt_Obj("CapabilityDescriptions")
+            For Each Devices As Object In Mgmt_Obj("CapabilityDescriptions")
                 Str = Str & GetRow("CapabilityDescriptions", Devices.ToString())
             Next
             Str = Str & GetRow("OS Auto Discovered", Mgmt_Obj("OSAutoDiscovered").ToString())

@@ -2,7 +2,6 @@ Imports System.Management
 
 Partial Public Module Module1
 
-    Private Const KEY_NOTIFY As Integer = 16
 
     'The following sub will display Port Connector information
     Public Function ShowPortConnectorInfo()
