@@ -353,9 +353,9 @@ Partial Public Module Module1
         Ws.Software_ID = 0
         Ws.Systems_Software_ID = 0
         Ws.UninstallString = ""
-        ' Always grows the array, unlike the registry appends, so this record never overwrites
-        ' slot 0.
-        ReDim Preserve SW_Rec_Array(SW_Rec_Array.Length)
+        ' Like the registry appends, this record fills slot 0 when no entry was found, so the
+        ' sort below never meets an empty record.
+        If Not IsNothing(SW_Rec_Array(0).DisplayName) Then ReDim Preserve SW_Rec_Array(SW_Rec_Array.Length)
         SW_Rec_Array(SW_Rec_Array.Length - 1) = Ws
 
         'Sort software list
