@@ -19,6 +19,7 @@ namespace SysaTec.Tests
             Directory.CreateDirectory(Path.Combine(Share, "Status", "PC01"));
             File.WriteAllText(Path.Combine(Share, "Schedule", "System.Ini"), "[Deploy-Product-Information]\r\nDeploy_Share=" + Share + "\r\n");
             File.WriteAllText(Path.Combine(Share, "Status", "PC01", "System.Ini"), "[Tasks]\r\n");
+            File.WriteAllText(Path.Combine(Share, "Status", "PC01", "User_alice.Ini"), "[Tasks]\r\n");
             // The program reads its INI files from the folder it starts in; the test runner starts
             // elsewhere.
             Module1.System_Ini = Share + @"\Schedule\System.Ini";
@@ -33,6 +34,7 @@ namespace SysaTec.Tests
             Assert.True(Main.Systems_Panel.Visible);
             Assert.False(Main.Users_Panel.Visible);
             Assert.Equal(new[] { "PC01" }, Main.Systems_Panel.Clients_TreeView.Nodes.Cast<TreeNode>().Select(Node => Node.Text));
+            Assert.Equal(new[] { "alice" }, Main.Users_Panel.Clients_TreeView.Nodes.Cast<TreeNode>().Select(Node => Node.Name));
             Assert.Equal("Active Clients: 1", Main.Active_Clients.Text);
             Assert.Equal(Preferences_Class.License_Types.DEMO, Main.Preferences_Panel.License_Type);
             Assert.Equal(30, Main.Preferences_Panel.License_Count);
