@@ -5,9 +5,11 @@ set -uo pipefail
 cd "$(dirname "$0")"
 export MONO_IOMAP=all
 PROJECTS=(
+  002_SelraRex/src/SelraRex.vbproj
   003_GalnoNia/src/GalnoNia.vbproj
 )
 TESTS=(
+  002_SelraRex/tests/SelraRex.Tests.vbproj
   003_GalnoNia/tests/GalnoNia.Tests.vbproj
 )
 if [ -f stubs/win32/Makefile ]; then make -C stubs/win32 || exit 1; fi
