@@ -1242,6 +1242,44 @@ namespace SysaTec
             }
         }
 
+        /// <summary>
+        /// Each write to the run's log on the target shows the whole file in the log box, which
+        /// then looks for the return status line. The remote command still holds the file open,
+        /// so it is read with sharing; a read that fails waits for the next write.
+        /// </summary>
+        private void Log_FileSystemWatcher_Changed(object sender, FileSystemEventArgs e)
+        {
+            try
+            {
+                using (var Reader = new StreamReader(new FileStream(e.FullPath, FileMode.Open, FileAccess.Read, FileShare.ReadWrite)))
+                {
+                    Log_RichTextBox.Text = Reader.ReadToEnd();
+                }
+            }
+            catch (IOException ex)
+            {
+            }
+        }
+
+        /// <summary>
+        /// Stops watching and removes this window's run logs from the target; a finished run's
+        /// log is already in the client's System.Log.
+        /// </summary>
+        private void Class_Remote_Uninstall_FormClosing(object sender, FormClosingEventArgs e)
+        {
+            Log_FileSystemWatcher.EnableRaisingEvents = false;
+            foreach (string The_File in The_Logs)
+            {
+                try
+                {
+                    File.Delete(The_File);
+                }
+                catch (Exception ex)
+                {
+                }
+            }
+        }
+
         private void Log_RichTextBox_TextChanged(object sender, EventArgs e)
         {
             string testabc = "";

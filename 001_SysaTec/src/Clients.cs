@@ -795,6 +795,18 @@ namespace SysaTec
 
                 case Client_Actions.Remote_Uninstall:
                     {
+                        if (System)
+                        {
+                            // Like the remote command: the window runs on its own thread, and the
+                            // user picks the command there.
+                            var Remote_Uninstall = new Class_Remote_Uninstall();
+                            Remote_Uninstall.The_Target = The_Name;
+                            var T = new Thread(Remote_Uninstall.DO_Client_Remote_Uninstall);
+                            T.IsBackground = true;
+                            T.TrySetApartmentState(ApartmentState.STA);
+                            T.Start();
+                        }
+
                         break;
                     }
 
