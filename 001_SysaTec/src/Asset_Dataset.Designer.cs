@@ -20,6 +20,354 @@ namespace SysaTec
     [XmlRoot("Asset_Dataset")]
     public partial class Asset_Dataset : DataSet
     {
+        // The tables, their relations and the row types that the console's panels bind to. The
+        // tables are looked up by name, so a Copy or Clone of the DataSet keeps working.
+        [DebuggerNonUserCode()]
+        [GeneratedCode("System.Data.Design.TypedDataSetGenerator", "16.0.0.0")]
+        public Asset_Dataset()
+        {
+            this.BeginInit();
+            this.InitClass();
+            this.EndInit();
+        }
+
+        [DebuggerNonUserCode()]
+        [GeneratedCode("System.Data.Design.TypedDataSetGenerator", "16.0.0.0")]
+        private void InitClass()
+        {
+            this.DataSetName = "Asset_Dataset";
+            this.Namespace = "http://tempuri.org/Asset_Dataset.xsd";
+            this.EnforceConstraints = true;
+            this.SchemaSerializationMode = SchemaSerializationMode.IncludeSchema;
+            this.Tables.AddRange(new DataTable[] {
+                new SystemsDataTable(), new Systems_UsersDataTable(), new CostCentersDataTable(), new PurchasesDataTable(),
+                new ManufacturersDataTable(), new VendorsDataTable(), new TasksDataTable(), new Sys_TaskActionsDataTable(),
+                new Distinct_SoftwareDataTable(), new SW_Installations_1DataTable(), new SW_Updates_1DataTable(),
+                new SW_Sys_Installations_1DataTable(), new Systems_SoftwareDataTable(), new WU_SysDataTable() });
+            // As the designer makes them: relations for navigation and binding, no constraints.
+            this.Relations.Add(new DataRelation("Systems_Users_FK00", this.Systems.Columns["Systems_ID"], this.Systems_Users.Columns["Systems_ID"], false));
+            this.Relations.Add(new DataRelation("Systems_Software_FK02", this.Systems.Columns["Systems_ID"], this.Systems_Software.Columns["Systems_ID"], false));
+            this.Relations.Add(new DataRelation("Purchases_Systems_FK1", this.Purchases.Columns["Purchases_ID"], this.Systems.Columns["Purchases_ID"], false));
+            this.Relations.Add(new DataRelation("Systems_FK00", this.CostCenters.Columns["CostCenters_ID"], this.Systems.Columns["Costcenters_ID"], false));
+            this.Relations.Add(new DataRelation("Systems_FK01", this.Manufacturers.Columns["Manufacturers_ID"], this.Systems.Columns["Manufacturers_ID"], false));
+        }
+
+        public SystemsDataTable Systems { get { return (SystemsDataTable)this.Tables["Systems"]; } }
+        public Systems_UsersDataTable Systems_Users { get { return (Systems_UsersDataTable)this.Tables["Systems_Users"]; } }
+        public CostCentersDataTable CostCenters { get { return (CostCentersDataTable)this.Tables["CostCenters"]; } }
+        public PurchasesDataTable Purchases { get { return (PurchasesDataTable)this.Tables["Purchases"]; } }
+        public ManufacturersDataTable Manufacturers { get { return (ManufacturersDataTable)this.Tables["Manufacturers"]; } }
+        public VendorsDataTable Vendors { get { return (VendorsDataTable)this.Tables["Vendors"]; } }
+        public TasksDataTable Tasks { get { return (TasksDataTable)this.Tables["Tasks"]; } }
+        public Sys_TaskActionsDataTable Sys_TaskActions { get { return (Sys_TaskActionsDataTable)this.Tables["Sys_TaskActions"]; } }
+        public Distinct_SoftwareDataTable Distinct_Software { get { return (Distinct_SoftwareDataTable)this.Tables["Distinct_Software"]; } }
+        public SW_Installations_1DataTable SW_Installations_1 { get { return (SW_Installations_1DataTable)this.Tables["SW_Installations_1"]; } }
+        public SW_Updates_1DataTable SW_Updates_1 { get { return (SW_Updates_1DataTable)this.Tables["SW_Updates_1"]; } }
+        public SW_Sys_Installations_1DataTable SW_Sys_Installations_1 { get { return (SW_Sys_Installations_1DataTable)this.Tables["SW_Sys_Installations_1"]; } }
+        public Systems_SoftwareDataTable Systems_Software { get { return (Systems_SoftwareDataTable)this.Tables["Systems_Software"]; } }
+        public WU_SysDataTable WU_Sys { get { return (WU_SysDataTable)this.Tables["WU_Sys"]; } }
+
+        /// <summary>
+        /// Adds columns of one type to a table, in the order given.
+        /// </summary>
+        private static void Add_Columns(DataTable table, Type type, params string[] names)
+        {
+            foreach (string name in names)
+            {
+                table.Columns.Add(new DataColumn(name, type, null, MappingType.Element));
+            }
+        }
+
+        /// <summary>
+        /// The IDENTITY key of a table: numbered -1, -2, … until the database gives the real value.
+        /// </summary>
+        private static void Add_Key(DataTable table, string name)
+        {
+            DataColumn column = new DataColumn(name, typeof(int), null, MappingType.Element);
+            table.Columns.Add(column);
+            table.Constraints.Add(new UniqueConstraint("Constraint1", new DataColumn[] { column }, true));
+            column.AutoIncrement = true;
+            column.AutoIncrementSeed = -1;
+            column.AutoIncrementStep = -1;
+            column.AllowDBNull = false;
+            column.ReadOnly = true;
+        }
+
+        /// <summary>
+        /// What every table of this DataSet shares: its name, its columns from InitClass and its row type.
+        /// </summary>
+        public abstract class Asset_DataTable<TRow> : TypedTableBase<TRow> where TRow : DataRow
+        {
+            protected Asset_DataTable(string name)
+            {
+                this.TableName = name;
+                this.BeginInit();
+                this.InitClass();
+                this.EndInit();
+            }
+
+            protected abstract void InitClass();
+
+            protected override Type GetRowType()
+            {
+                return typeof(TRow);
+            }
+
+            protected override DataTable CreateInstance()
+            {
+                return (DataTable)Activator.CreateInstance(this.GetType());
+            }
+        }
+
+        public class Systems_UsersDataTable : Asset_DataTable<Systems_UsersRow>
+        {
+            public Systems_UsersDataTable() : base("Systems_Users") { }
+            protected override void InitClass()
+            {
+                Add_Key(this, "Systems_Users_ID");
+                Add_Columns(this, typeof(int), "Users_ID", "Systems_ID");
+                Add_Columns(this, typeof(string), "UserName", "Affinity_Code");
+                Add_Columns(this, typeof(DateTime), "Affinity_Time", "First_ScanTime", "Last_ScanTime");
+                Add_Columns(this, typeof(string), "SystemName");
+                Add_Columns(this, typeof(bool), "Blacklist");
+            }
+            protected override DataRow NewRowFromBuilder(DataRowBuilder builder) { return new Systems_UsersRow(builder); }
+            public DataColumn Systems_Users_IDColumn { get { return this.Columns["Systems_Users_ID"]; } }
+            public DataColumn Users_IDColumn { get { return this.Columns["Users_ID"]; } }
+            public DataColumn Systems_IDColumn { get { return this.Columns["Systems_ID"]; } }
+            public DataColumn UserNameColumn { get { return this.Columns["UserName"]; } }
+            public DataColumn Affinity_CodeColumn { get { return this.Columns["Affinity_Code"]; } }
+            public DataColumn Affinity_TimeColumn { get { return this.Columns["Affinity_Time"]; } }
+            public DataColumn First_ScanTimeColumn { get { return this.Columns["First_ScanTime"]; } }
+            public DataColumn Last_ScanTimeColumn { get { return this.Columns["Last_ScanTime"]; } }
+            public DataColumn SystemNameColumn { get { return this.Columns["SystemName"]; } }
+            public DataColumn BlacklistColumn { get { return this.Columns["Blacklist"]; } }
+        }
+
+        public class CostCentersDataTable : Asset_DataTable<CostCentersRow>
+        {
+            public CostCentersDataTable() : base("CostCenters") { }
+            protected override void InitClass()
+            {
+                Add_Key(this, "CostCenters_ID");
+                Add_Columns(this, typeof(string), "CenterName");
+            }
+            protected override DataRow NewRowFromBuilder(DataRowBuilder builder) { return new CostCentersRow(builder); }
+        }
+
+        public class PurchasesDataTable : Asset_DataTable<PurchasesRow>
+        {
+            public PurchasesDataTable() : base("Purchases") { }
+            protected override void InitClass()
+            {
+                Add_Key(this, "Purchases_ID");
+                Add_Columns(this, typeof(DateTime), "Date");
+                Add_Columns(this, typeof(string), "Purchaser");
+                Add_Columns(this, typeof(int), "Units");
+                Add_Columns(this, typeof(double), "CostUnit", "CostTotal");
+                Add_Columns(this, typeof(int), "WarrantyMonths");
+            }
+            protected override DataRow NewRowFromBuilder(DataRowBuilder builder) { return new PurchasesRow(builder); }
+        }
+
+        /// <summary>
+        /// The address and contact columns of a manufacturer or vendor, after its name; the key
+        /// comes last (AddSystemsRow reads a manufacturer's key at index 18).
+        /// </summary>
+        private static readonly string[] Contact_Columns = { "Street", "City", "State", "Zip", "Country", "WebPage", "OfficePhone",
+            "KeyAccount", "KeyAccountPhone", "KeyAccountCellPhone", "KeyAccountEMail", "KeyAccountIM",
+            "TechContact", "TechContactPhone", "TechContactCellPhone", "TechContactEMail", "TechAccountIM" };
+
+        public class ManufacturersDataTable : Asset_DataTable<ManufacturersRow>
+        {
+            public ManufacturersDataTable() : base("Manufacturers") { }
+            protected override void InitClass()
+            {
+                Add_Columns(this, typeof(string), "Manufacturer_Name");
+                Add_Columns(this, typeof(string), Contact_Columns);
+                Add_Key(this, "Manufacturers_ID");
+            }
+            protected override DataRow NewRowFromBuilder(DataRowBuilder builder) { return new ManufacturersRow(builder); }
+        }
+
+        public class VendorsDataTable : Asset_DataTable<DataRow>
+        {
+            public VendorsDataTable() : base("Vendors") { }
+            protected override void InitClass()
+            {
+                Add_Columns(this, typeof(string), "VendorName");
+                Add_Columns(this, typeof(string), Contact_Columns);
+                Add_Key(this, "Vendors_ID");
+            }
+        }
+
+        public class TasksDataTable : Asset_DataTable<DataRow>
+        {
+            public TasksDataTable() : base("Tasks") { }
+            protected override void InitClass()
+            {
+                Add_Key(this, "Tasks_ID");
+                Add_Columns(this, typeof(string), "Name", "Description");
+            }
+        }
+
+        public class Sys_TaskActionsDataTable : Asset_DataTable<DataRow>
+        {
+            public Sys_TaskActionsDataTable() : base("Sys_TaskActions") { }
+            protected override void InitClass()
+            {
+                Add_Columns(this, typeof(string), "SystemName", "TaskName", "TaskDescription", "ItemName", "ItemDescription", "Action", "ExitCode", "ExitString");
+                Add_Columns(this, typeof(DateTime), "StartTime", "EndTime");
+                Add_Columns(this, typeof(string), "DurationTime", "TaskDurationTime");
+            }
+        }
+
+        public class Distinct_SoftwareDataTable : Asset_DataTable<DataRow>
+        {
+            public Distinct_SoftwareDataTable() : base("Distinct_Software") { }
+            protected override void InitClass()
+            {
+                Add_Columns(this, typeof(string), "DisplayName");
+            }
+        }
+
+        /// <summary>
+        /// Installations of software on systems, as the three software grids show them.
+        /// </summary>
+        private static void Add_Installation_Columns(DataTable table, string Last_ScanTime)
+        {
+            Add_Columns(table, typeof(string), "SystemName", "DisplayName", "DisplayVersion", "ProductCode", "Manufacturer",
+                "InstallDate", "InstallLocation", "InstallSource", "UninstallString", "Profile");
+            Add_Columns(table, typeof(DateTime), "First_ScanTime", Last_ScanTime);
+        }
+
+        public class SW_Installations_1DataTable : Asset_DataTable<DataRow>
+        {
+            public SW_Installations_1DataTable() : base("SW_Installations_1") { }
+            protected override void InitClass() { Add_Installation_Columns(this, "Last_ScanTime"); }
+        }
+
+        public class SW_Updates_1DataTable : Asset_DataTable<DataRow>
+        {
+            public SW_Updates_1DataTable() : base("SW_Updates_1") { }
+            protected override void InitClass() { Add_Installation_Columns(this, "Last_ScanTime"); }
+        }
+
+        public class SW_Sys_Installations_1DataTable : Asset_DataTable<SW_Sys_Installations_1Row>
+        {
+            public SW_Sys_Installations_1DataTable() : base("SW_Sys_Installations_1") { }
+            protected override void InitClass() { Add_Installation_Columns(this, "Last_scanTime"); }
+            protected override DataRow NewRowFromBuilder(DataRowBuilder builder) { return new SW_Sys_Installations_1Row(builder); }
+            public DataColumn ManufacturerColumn { get { return this.Columns["Manufacturer"]; } }
+            public DataColumn First_ScanTimeColumn { get { return this.Columns["First_ScanTime"]; } }
+            public DataColumn Last_scanTimeColumn { get { return this.Columns["Last_scanTime"]; } }
+            public DataColumn ProfileColumn { get { return this.Columns["Profile"]; } }
+        }
+
+        public class Systems_SoftwareDataTable : Asset_DataTable<DataRow>
+        {
+            public Systems_SoftwareDataTable() : base("Systems_Software") { }
+            protected override void InitClass()
+            {
+                Add_Key(this, "Systems_Software_ID");
+                Add_Columns(this, typeof(int), "Systems_ID", "Software_ID");
+                Add_Columns(this, typeof(DateTime), "First_ScanTime", "Last_ScanTime");
+                Add_Columns(this, typeof(string), "InstallDate", "InstallLocation", "InstallSource", "LocalInstallSource", "UninstallString", "Profile");
+                Add_Columns(this, typeof(bool), "Active");
+            }
+        }
+
+        public class WU_SysDataTable : Asset_DataTable<DataRow>
+        {
+            public WU_SysDataTable() : base("WU_Sys") { }
+            protected override void InitClass()
+            {
+                Add_Columns(this, typeof(string), "SystemName", "Title", "Category");
+                Add_Columns(this, typeof(int), "Revision");
+                Add_Columns(this, typeof(string), "KBArticles", "Description", "MoreInfoUrl");
+                Add_Columns(this, typeof(DateTime), "LastDeploymentChangeTime", "Deadline");
+                Add_Columns(this, typeof(bool), "IsInstalled", "IsManagedServer", "IsWindowsUpdate");
+                Add_Columns(this, typeof(DateTime), "Last_ScanTime");
+            }
+        }
+
+        /// <summary>
+        /// The table of Sys_WU_POSSIBLY_NOT_USEDRow; no query fills it and the DataSet holds none.
+        /// </summary>
+        public class Sys_WU_POSSIBLY_NOT_USEDDataTable : Asset_DataTable<Sys_WU_POSSIBLY_NOT_USEDRow>
+        {
+            public Sys_WU_POSSIBLY_NOT_USEDDataTable() : base("Sys_WU_POSSIBLY_NOT_USED") { }
+            protected override void InitClass()
+            {
+                Add_Columns(this, typeof(int), "Systems_ID", "Costcenters_ID", "Purchases_ID", "OperatingSystems_ID", "Manufacturers_ID", "Systems_WU_ID");
+                Add_Columns(this, typeof(string), "SystemName", "Manufacturer", "ChassisType", "Serial", "Model", "Version", "OperatingSystem",
+                    "ServicePack", "OSArchitecture", "IEVersion", "CostCenter", "Location");
+            }
+            protected override DataRow NewRowFromBuilder(DataRowBuilder builder) { return new Sys_WU_POSSIBLY_NOT_USEDRow(builder); }
+            public DataColumn Systems_IDColumn { get { return this.Columns["Systems_ID"]; } }
+            public DataColumn Costcenters_IDColumn { get { return this.Columns["Costcenters_ID"]; } }
+            public DataColumn Purchases_IDColumn { get { return this.Columns["Purchases_ID"]; } }
+            public DataColumn OperatingSystems_IDColumn { get { return this.Columns["OperatingSystems_ID"]; } }
+            public DataColumn Manufacturers_IDColumn { get { return this.Columns["Manufacturers_ID"]; } }
+            public DataColumn Systems_WU_IDColumn { get { return this.Columns["Systems_WU_ID"]; } }
+            public DataColumn SystemNameColumn { get { return this.Columns["SystemName"]; } }
+            public DataColumn ManufacturerColumn { get { return this.Columns["Manufacturer"]; } }
+            public DataColumn ChassisTypeColumn { get { return this.Columns["ChassisType"]; } }
+            public DataColumn SerialColumn { get { return this.Columns["Serial"]; } }
+            public DataColumn ModelColumn { get { return this.Columns["Model"]; } }
+            public DataColumn VersionColumn { get { return this.Columns["Version"]; } }
+            public DataColumn OperatingSystemColumn { get { return this.Columns["OperatingSystem"]; } }
+            public DataColumn ServicePackColumn { get { return this.Columns["ServicePack"]; } }
+            public DataColumn OSArchitectureColumn { get { return this.Columns["OSArchitecture"]; } }
+            public DataColumn IEVersionColumn { get { return this.Columns["IEVersion"]; } }
+            public DataColumn CostCenterColumn { get { return this.Columns["CostCenter"]; } }
+            public DataColumn LocationColumn { get { return this.Columns["Location"]; } }
+        }
+
+        public class SystemsRow : DataRow
+        {
+            internal SystemsRow(DataRowBuilder rb) : base(rb) { }
+        }
+
+        public class CostCentersRow : DataRow
+        {
+            internal CostCentersRow(DataRowBuilder rb) : base(rb) { }
+        }
+
+        public class PurchasesRow : DataRow
+        {
+            internal PurchasesRow(DataRowBuilder rb) : base(rb) { }
+        }
+
+        public class ManufacturersRow : DataRow
+        {
+            internal ManufacturersRow(DataRowBuilder rb) : base(rb) { }
+        }
+
+        public delegate void SystemsRowChangeEventHandler(object sender, SystemsRowChangeEvent e);
+
+        public class SystemsRowChangeEvent : EventArgs
+        {
+            public SystemsRowChangeEvent(SystemsRow row, DataRowAction action)
+            {
+                this.Row = row;
+                this.Action = action;
+            }
+
+            public SystemsRow Row { get; }
+            public DataRowAction Action { get; }
+        }
+
+        public partial class SW_Sys_Installations_1Row
+        {
+            private SW_Sys_Installations_1DataTable tableSW_Sys_Installations_1;
+
+            internal SW_Sys_Installations_1Row(DataRowBuilder rb) : base(rb)
+            {
+                this.tableSW_Sys_Installations_1 = (SW_Sys_Installations_1DataTable)this.Table;
+            }
+        }
+
         public partial class SW_Sys_Installations_1Row : DataRow
         {
             [DebuggerNonUserCode()]

@@ -12,6 +12,60 @@ namespace SysaTec
     {
         public partial class SystemsDataTable : TypedTableBase<SystemsRow>
         {
+            private DataColumn columnSystems_ID;
+            private DataColumn columnMemo;
+            private DataColumn columnOperatingSystem;
+            private DataColumn columnSystemName;
+            private DataColumn columnPurchases_ID;
+            private DataColumn columnCostcenters_ID;
+            private DataColumn columnManufacturers_ID;
+            private DataColumn columnOperatingSystems_ID;
+            private DataColumn columnFirst_ScanTime;
+            private DataColumn columnLast_ScanTime;
+            private DataColumn columnRebootRequestTime;
+            private DataColumn columnChassisType;
+            private DataColumn columnLocation;
+            private DataColumn columnSerial;
+            private DataColumn columnModel;
+            private DataColumn columnIEVersion;
+            private DataColumn columnVersion;
+            private DataColumn columnMemory;
+            private DataColumn columnMemoryMax;
+            private DataColumn columnMemoryBanks;
+            private DataColumn columnMemoryBanks_Used;
+            private DataColumn columnMemoryBanks_Free;
+            private DataColumn columnOSArchitecture;
+            private DataColumn columnOSVersion;
+            private DataColumn columnOSReleaseID;
+            private DataColumn columnServicePack;
+            private DataColumn columnCostCenter;
+            private DataColumn columnManufacturer;
+            private DataColumn columnPurchDate;
+            private DataColumn columnWU_All_Missing;
+            private DataColumn columnWU_All_Missing_MS;
+            private DataColumn columnWU_All_Missing_WSUS;
+            private DataColumn columnWU_Critical_Missing;
+            private DataColumn columnWU_Critical_Missing_MS;
+            private DataColumn columnWU_Critical_Missing_WSUS;
+            private DataColumn columnWU_Security_Missing;
+            private DataColumn columnWU_Security_Missing_MS;
+            private DataColumn columnWU_Security_Missing_WSUS;
+            private DataColumn columnBlacklist;
+            private DataColumn columnAD_Description;
+            private DataColumn columnOS_Description;
+            private DataColumn columnDomainRole;
+            private DataColumn columnProductKey;
+            private DataColumn columnProductKeyOEM;
+            [System.Diagnostics.DebuggerNonUserCode]
+            [System.CodeDom.Compiler.GeneratedCode("System.Data.Design.TypedDataSetGenerator", "16.0.0.0")]
+            public SystemsDataTable()
+            {
+                this.TableName = "Systems";
+                this.BeginInit();
+                this.InitClass();
+                this.EndInit();
+            }
+
             [System.CodeDom.Compiler.GeneratedCode("System.Data.Design.TypedDataSetGenerator", "16.0.0.0")]
             public event SystemsRowChangeEventHandler SystemsRowChanging;
 

@@ -43,6 +43,19 @@ namespace SysaTec
         internal Schedule_Object_Class Schedule_Object_System_Panel;
         internal Schedule_Object_Class Schedule_Object_User_Panel;
         internal Preferences_Class Preferences_Panel;
+        // The inventory's DataSet and the adapters the inventory panels and forms share.
+        internal Asset_Dataset Asset_Dataset;
+        internal Asset_DatasetTableAdapters.SystemsTableAdapter SystemsTableAdapter;
+        internal Asset_DatasetTableAdapters.Systems_UsersTableAdapter Systems_UsersTableAdapter;
+        internal Asset_DatasetTableAdapters.CostCentersTableAdapter CostCentersTableAdapter;
+        internal Asset_DatasetTableAdapters.PurchasesTableAdapter PurchasesTableAdapter;
+        internal Asset_DatasetTableAdapters.ManufacturersTableAdapter ManufacturersTableAdapter;
+        internal Asset_DatasetTableAdapters.VendorsTableAdapter VendorsTableAdapter;
+        internal Asset_DatasetTableAdapters.TasksTableAdapter TasksTableAdapter;
+        internal Asset_DatasetTableAdapters.SW_Installations_1TableAdapter SW_Installations_1TableAdapter;
+        internal Asset_DatasetTableAdapters.SW_Updates_1TableAdapter SW_Updates_1TableAdapter;
+        internal Asset_DatasetTableAdapters.SW_Sys_Installations_1TableAdapter SW_Sys_Installations_1TableAdapter;
+        internal Asset_DatasetTableAdapters.TableAdapterManager TableAdapterManager;
 
         // NOTE: The following procedure is required by the Windows Form Designer
         // It can be modified using the Windows Form Designer.
@@ -82,6 +95,25 @@ namespace SysaTec
             Assign_User_Panel = new Assign_Class(false);
             Schedule_Object_System_Panel = new Schedule_Object_Class(true);
             Schedule_Object_User_Panel = new Schedule_Object_Class(false);
+            Asset_Dataset = new Asset_Dataset();
+            SystemsTableAdapter = new Asset_DatasetTableAdapters.SystemsTableAdapter();
+            Systems_UsersTableAdapter = new Asset_DatasetTableAdapters.Systems_UsersTableAdapter();
+            CostCentersTableAdapter = new Asset_DatasetTableAdapters.CostCentersTableAdapter();
+            PurchasesTableAdapter = new Asset_DatasetTableAdapters.PurchasesTableAdapter();
+            ManufacturersTableAdapter = new Asset_DatasetTableAdapters.ManufacturersTableAdapter();
+            VendorsTableAdapter = new Asset_DatasetTableAdapters.VendorsTableAdapter();
+            TasksTableAdapter = new Asset_DatasetTableAdapters.TasksTableAdapter();
+            SW_Installations_1TableAdapter = new Asset_DatasetTableAdapters.SW_Installations_1TableAdapter();
+            SW_Updates_1TableAdapter = new Asset_DatasetTableAdapters.SW_Updates_1TableAdapter();
+            SW_Sys_Installations_1TableAdapter = new Asset_DatasetTableAdapters.SW_Sys_Installations_1TableAdapter();
+            TableAdapterManager = new Asset_DatasetTableAdapters.TableAdapterManager();
+            TableAdapterManager.CostCentersTableAdapter = CostCentersTableAdapter;
+            TableAdapterManager.ManufacturersTableAdapter = ManufacturersTableAdapter;
+            TableAdapterManager.PurchasesTableAdapter = PurchasesTableAdapter;
+            TableAdapterManager.SystemsTableAdapter = SystemsTableAdapter;
+            TableAdapterManager.Systems_UsersTableAdapter = Systems_UsersTableAdapter;
+            TableAdapterManager.TasksTableAdapter = TasksTableAdapter;
+            TableAdapterManager.VendorsTableAdapter = VendorsTableAdapter;
             ((System.ComponentModel.ISupportInitialize)SplitContainer1).BeginInit();
             SplitContainer1.Panel1.SuspendLayout();
             SplitContainer1.Panel2.SuspendLayout();

@@ -1,5 +1,65 @@
 namespace SysaTec.Asset_DatasetTableAdapters {
     public partial class SystemsTableAdapter : global::System.ComponentModel.Component {
+        private global::System.Data.SqlClient.SqlDataAdapter _adapter;
+        private global::System.Data.SqlClient.SqlConnection _connection;
+
+        // The columns as Insert and Update take them; all but Memo are compared on update.
+        private static readonly string[] Write_Columns = { "SystemName", "Purchases_ID", "Costcenters_ID", "Manufacturers_ID", "OperatingSystems_ID",
+            "First_ScanTime", "Last_ScanTime", "RebootRequestTime", "ChassisType", "Location", "Serial", "Model", "IEVersion", "Version",
+            "Memory", "MemoryMax", "MemoryBanks", "MemoryBanks_Used", "MemoryBanks_Free", "OSArchitecture", "Memo", "OperatingSystem",
+            "OSVersion", "OSReleaseID", "ServicePack", "CostCenter", "Manufacturer", "PurchDate", "WU_All_Missing", "WU_All_Missing_MS",
+            "WU_All_Missing_WSUS", "WU_Critical_Missing", "WU_Critical_Missing_MS", "WU_Critical_Missing_WSUS", "WU_Security_Missing",
+            "WU_Security_Missing_MS", "WU_Security_Missing_WSUS", "Blacklist", "AD_Description", "OS_Description", "DomainRole",
+            "ProductKey", "ProductKeyOEM" };
+
+        [global::System.Diagnostics.DebuggerNonUserCodeAttribute()]
+        public SystemsTableAdapter() {
+            this.ClearBeforeFill = true;
+        }
+
+        public bool ClearBeforeFill { get; set; }
+
+        internal global::System.Data.SqlClient.SqlConnection Connection {
+            get { return this._connection ?? (this._connection = Table_Commands.New_Connection()); }
+        }
+
+        internal global::System.Data.SqlClient.SqlDataAdapter Adapter {
+            get {
+                if ((this._adapter == null)) {
+                    this._adapter = new global::System.Data.SqlClient.SqlDataAdapter();
+                    Table_Commands.Build(this._adapter, this.Connection, new Asset_Dataset.SystemsDataTable(), "Systems_ID", Write_Columns,
+                        global::System.Linq.Enumerable.ToArray(global::System.Linq.Enumerable.Where(Write_Columns, c => c != "Memo")));
+                }
+                return this._adapter;
+            }
+        }
+
+        [global::System.Diagnostics.DebuggerNonUserCodeAttribute()]
+        [global::System.ComponentModel.DataObjectMethodAttribute(global::System.ComponentModel.DataObjectMethodType.Fill, true)]
+        public virtual int Fill(Asset_Dataset.SystemsDataTable dataTable) {
+            return Table_Commands.Fill(this.Adapter, this.Connection, dataTable, this.ClearBeforeFill, Table_Commands.Select(dataTable, "[Systems]"));
+        }
+
+        [global::System.Diagnostics.DebuggerNonUserCodeAttribute()]
+        public virtual int Update(Asset_Dataset.SystemsDataTable dataTable) {
+            return this.Adapter.Update(dataTable);
+        }
+
+        private static int Execute(global::System.Data.SqlClient.SqlCommand command) {
+            global::System.Data.ConnectionState previousConnectionState = command.Connection.State;
+            if (((command.Connection.State & global::System.Data.ConnectionState.Open) != global::System.Data.ConnectionState.Open)) {
+                command.Connection.Open();
+            }
+            try {
+                return command.ExecuteNonQuery();
+            }
+            finally {
+                if ((previousConnectionState == global::System.Data.ConnectionState.Closed)) {
+                    command.Connection.Close();
+                }
+            }
+        }
+
         [global::System.Diagnostics.DebuggerNonUserCodeAttribute()]
         [global::System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "16.0.0.0")]
         [global::System.ComponentModel.Design.HelpKeywordAttribute("vs.data.TableAdapter")]
