@@ -762,7 +762,10 @@ namespace SysaTec
                     // load ends without a message, and the items already added stay in the cache.
                     foreach (SearchResult Machine_Linker in mySearcher.FindAll())
                     {
-                        The_Computer = Machine_Linker.Path.Split(',')[0].Remove(0, "LDAP://CN=".Length);
+                        // The first RDN's value: "LDAP://CN=PC01,OU=..." and, when the setting
+                        // names a server, "LDAP://dc1:389/CN=PC01,OU=..." both give "PC01".
+                        The_Computer = Machine_Linker.Path.Split(',')[0];
+                        The_Computer = The_Computer.Substring(The_Computer.IndexOf('=') + 1);
                         ResultPropertyValueCollection Listing;
                         Listing = Machine_Linker.Properties["primaryGroupID"];
                         // If primaryGroupID holds several values, only the last one is kept.
