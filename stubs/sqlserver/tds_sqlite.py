@@ -346,7 +346,8 @@ def map_error(db, e):
     for pat, num, text in ((r"FOREIGN KEY constraint failed", 547, "The statement conflicted with a FOREIGN KEY constraint."),
                            (r"no such table: (?:\w+\.)?(\w+)", 208, "Invalid object name '%s'."),
                            (r"no such column: (?:\w+\.)?(\w+)", 207, "Invalid column name '%s'."),
-                           (r"table \"?(\w+)\"? already exists", 2714, "There is already an object named '%s' in the database."),
+                           (r'table [\["]?(\w+)[\]"]? already exists', 2714, "There is already an object named '%s' in the database."),
+                           (r"duplicate column name: (\w+)", 2705, "Column names in each table must be unique. Column name '%s' is specified more than once."),
                            (r"near \"([^\"]*)\": syntax error", 102, "Incorrect syntax near '%s'.")):
         r = re.search(pat, m)
         if r:
@@ -417,6 +418,13 @@ class Session:
             toks, table = rewrite_create_table(toks)
         elif kw == "ALTER" and len(toks) > 2:
             table = toks[2].name() if toks[2].name().lower() != "dbo" else toks[4].name()
+            add = next((n for n, t in enumerate(toks) if t.up == "ADD"), None)
+            commas = [n for n, t in enumerate(toks) if t.text == "," and add and n > add and
+                      sum((x.text == "(") - (x.text == ")") for x in toks[add:n]) == 0]
+            if commas:      # ALTER TABLE t ADD a ..., b ...: one column at a time
+                for s, e in zip([add] + commas, commas + [len(toks)]):
+                    self.run_statement(toks[:add + 1] + toks[s + 1:e])
+                return
         if toks[-1].text.upper() == "[PRIMARY]" and toks[-2].up == "ON":
             toks = toks[:-2]
         try:
