@@ -366,11 +366,25 @@ class Session:
         self.db.create_function("ts_date", 1, to_datetime_text, deterministic=True)
         self.db.create_function("ts_date", 2, to_datetime_text, deterministic=True)
         self.db.execute("PRAGMA foreign_keys=ON")
-        self.tx = 0
+        self.tx, self.pending, self.wrote = 0, False, False
 
     def rollback(self):
+        self.pending = False
         if self.db.in_transaction:
             self.db.execute("ROLLBACK")
+
+    def begin_for(self, write):
+        """A client transaction starts on SQLite at its first statement: reads take a snapshot, the
+        first write takes the write lock (waiting for other writers) and a fresh snapshot."""
+        if not self.pending:
+            return
+        if not self.db.in_transaction:
+            self.db.execute("BEGIN IMMEDIATE" if write else "BEGIN")
+            self.wrote = write
+        elif write and not self.wrote:
+            self.db.execute("COMMIT")
+            self.db.execute("BEGIN IMMEDIATE")
+            self.wrote = True
 
     def run(self, text, params, out, in_proc):
         """Runs a T-SQL batch; writes result, ERROR and DONE tokens to out."""
@@ -428,6 +442,7 @@ class Session:
         if toks[-1].text.upper() == "[PRIMARY]" and toks[-2].up == "ON":
             toks = toks[:-2]
         try:
+            self.begin_for(kw not in ("SELECT",))
             cur = self.db.execute(render(toks, self.rowcount), self.vars)
             rows = cur.fetchall() if cur.description else None
         except sqlite3.IntegrityError as e:   # statement-level error: the batch and the transaction go on
@@ -730,10 +745,11 @@ class Handler(socketserver.BaseRequestHandler):
             try:
                 if req == 5:
                     s.rollback()
-                    s.db.execute("BEGIN")
+                    s.pending = True
                     s.tx += 1
                     out += envchange(8, struct.pack("<Q", s.tx))
                 elif req in (7, 8):
+                    s.pending = False
                     if s.db.in_transaction:
                         s.db.execute("COMMIT" if req == 7 else "ROLLBACK")
                     out += envchange(9 if req == 7 else 10, b"", struct.pack("<Q", s.tx))
