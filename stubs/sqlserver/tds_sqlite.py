@@ -306,9 +306,9 @@ def rewrite_create_table(toks):
 def refresh_triggers(db, table):
     """Triggers that convert written values the way SQL Server does ('True' -> 1, '' -> 0, dates)."""
     sets = []
-    for _, col, decl, *_ in db.execute("SELECT * FROM pragma_table_info(?)", (table,)).fetchall():
+    for col, decl, pk in db.execute("SELECT name, type, pk FROM pragma_table_info(?)", (table,)).fetchall():
         t, q = sql_type(decl), '"%s"' % col
-        fn = {"int": "ts_int", "bigint": "ts_int", "bit": "ts_bit", "datetime": "ts_date"}.get(t)
+        fn = None if pk else {"int": "ts_int", "bigint": "ts_int", "bit": "ts_bit", "datetime": "ts_date"}.get(t)
         if fn:
             sets.append("%s=%s(%s%s)" % (q, fn, q, ",1" if decl.lower() == "date" else ""))
     for kind in ("INSERT", "UPDATE"):
