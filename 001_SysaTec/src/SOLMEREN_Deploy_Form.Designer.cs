@@ -43,6 +43,19 @@ namespace SysaTec
         internal Schedule_Object_Class Schedule_Object_System_Panel;
         internal Schedule_Object_Class Schedule_Object_User_Panel;
         internal Preferences_Class Preferences_Panel;
+        internal Inventory_Systems_Class Inventory_Systems_Panel;
+        internal Inventory_Systems_Software_Class inventory_Systems_Software_Panel;
+        internal Inventory_Software_Systems_Class Inventory_Software_Systems_Panel;
+        internal Updates_Missing Inventory_Updates_Missing_Panel;
+        internal Inventory_Updates_Title_Class Inventory_Updates_Title_Panel;
+        internal Inventory_Updates_KB_Class Inventory_Updates_KB_Panel;
+        internal Inventory_Windows_10_Build_Versions_Class Inventory_Windows_10_Build_Versions_Panel;
+        internal Inventory_Systems_Tasks_Class Inventory_Systems_Tasks_Panel;
+        internal Inventory_Tasks_Systems_Class Inventory_Tasks_Systems_Panel;
+        internal Inventory_Manufacturers_Class Inventory_Manufacturers_Panel;
+        internal Inventory_Vendors_Class Inventory_Vendors_Panel;
+        internal Inventory_CostCenters_Class Inventory_CostCenters_Panel;
+        internal Inventory_HWPurchases_Class inventory_HWPurchases_Panel;
         // The inventory's DataSet and the adapters the inventory panels and forms share.
         internal Asset_Dataset Asset_Dataset;
         internal Asset_DatasetTableAdapters.SystemsTableAdapter SystemsTableAdapter;
@@ -78,6 +91,22 @@ namespace SysaTec
             var TreeNode12 = new System.Windows.Forms.TreeNode("Assignments", new[] { TreeNode8, TreeNode9, TreeNode10, TreeNode11 }) { Name = "Assignments" };
             var TreeNode13 = new System.Windows.Forms.TreeNode("Preferences") { Name = "Preferences" };
             var TreeNode14 = new System.Windows.Forms.TreeNode("Settings", new[] { TreeNode13 }) { Name = "Settings" };
+            // The inventory nodes are named by the client type (Module1.Client_Type_Inventory_*)
+            // that the Systems context menu acts under while their panel shows.
+            var TreeNode15 = new System.Windows.Forms.TreeNode("Inventory", new[] {
+                new System.Windows.Forms.TreeNode("Systems") { Name = "Client_Type_Inventory_Systems" },
+                new System.Windows.Forms.TreeNode("Systems -> Software") { Name = "Client_Type_Inventory_Systems_SW" },
+                new System.Windows.Forms.TreeNode("Software -> Systems") { Name = "Client_Type_Inventory_SW_Systems" },
+                new System.Windows.Forms.TreeNode("Missing Updates") { Name = "Client_Type_Inventory_UpdMIS" },
+                new System.Windows.Forms.TreeNode("Updates by Title") { Name = "Client_Type_Inventory_UpdSys" },
+                new System.Windows.Forms.TreeNode("Updates by KB") { Name = "Client_Type_Inventory_UpdKB" },
+                new System.Windows.Forms.TreeNode("Windows 10 Builds") { Name = "Client_Type_Inventory_Windows_Versions" },
+                new System.Windows.Forms.TreeNode("Systems -> Tasks") { Name = "Client_Type_Inventory_SysTasks" },
+                new System.Windows.Forms.TreeNode("Tasks -> Systems") { Name = "Client_Type_Inventory_TasksSys" },
+                new System.Windows.Forms.TreeNode("Manufacturers") { Name = "Manufacturers" },
+                new System.Windows.Forms.TreeNode("Vendors") { Name = "Vendors" },
+                new System.Windows.Forms.TreeNode("Cost Centers") { Name = "CostCenters" },
+                new System.Windows.Forms.TreeNode("Purchases") { Name = "Purchases" } }) { Name = "Inventory" };
             SplitContainer1 = new System.Windows.Forms.SplitContainer();
             TreeView1 = new System.Windows.Forms.TreeView();
             Menu_ImageList = new System.Windows.Forms.ImageList(components);
@@ -95,6 +124,19 @@ namespace SysaTec
             Assign_User_Panel = new Assign_Class(false);
             Schedule_Object_System_Panel = new Schedule_Object_Class(true);
             Schedule_Object_User_Panel = new Schedule_Object_Class(false);
+            Inventory_Systems_Panel = new Inventory_Systems_Class();
+            inventory_Systems_Software_Panel = new Inventory_Systems_Software_Class();
+            Inventory_Software_Systems_Panel = new Inventory_Software_Systems_Class();
+            Inventory_Updates_Missing_Panel = new Updates_Missing();
+            Inventory_Updates_Title_Panel = new Inventory_Updates_Title_Class();
+            Inventory_Updates_KB_Panel = new Inventory_Updates_KB_Class();
+            Inventory_Windows_10_Build_Versions_Panel = new Inventory_Windows_10_Build_Versions_Class();
+            Inventory_Systems_Tasks_Panel = new Inventory_Systems_Tasks_Class();
+            Inventory_Tasks_Systems_Panel = new Inventory_Tasks_Systems_Class();
+            Inventory_Manufacturers_Panel = new Inventory_Manufacturers_Class();
+            Inventory_Vendors_Panel = new Inventory_Vendors_Class();
+            Inventory_CostCenters_Panel = new Inventory_CostCenters_Class();
+            inventory_HWPurchases_Panel = new Inventory_HWPurchases_Class();
             Asset_Dataset = new Asset_Dataset();
             SystemsTableAdapter = new Asset_DatasetTableAdapters.SystemsTableAdapter();
             Systems_UsersTableAdapter = new Asset_DatasetTableAdapters.Systems_UsersTableAdapter();
@@ -137,6 +179,10 @@ namespace SysaTec
             SplitContainer1.Panel2.Controls.Add(Schedule_Object_System_Panel);
             SplitContainer1.Panel2.Controls.Add(Schedule_Object_User_Panel);
             SplitContainer1.Panel2.Controls.Add(Preferences_Panel);
+            SplitContainer1.Panel2.Controls.AddRange(new System.Windows.Forms.Control[] { Inventory_Systems_Panel, inventory_Systems_Software_Panel,
+                Inventory_Software_Systems_Panel, Inventory_Updates_Missing_Panel, Inventory_Updates_Title_Panel, Inventory_Updates_KB_Panel,
+                Inventory_Windows_10_Build_Versions_Panel, Inventory_Systems_Tasks_Panel, Inventory_Tasks_Systems_Panel, Inventory_Manufacturers_Panel,
+                Inventory_Vendors_Panel, Inventory_CostCenters_Panel, inventory_HWPurchases_Panel });
             SplitContainer1.Size = new System.Drawing.Size(984, 639);
             SplitContainer1.SplitterDistance = 220;
             SplitContainer1.TabIndex = 0;
@@ -147,7 +193,7 @@ namespace SysaTec
             TreeView1.HideSelection = false;
             TreeView1.Location = new System.Drawing.Point(0, 0);
             TreeView1.Name = "TreeView1";
-            TreeView1.Nodes.AddRange(new[] { TreeNode4, TreeNode7, TreeNode12, TreeNode14 });
+            TreeView1.Nodes.AddRange(new[] { TreeNode4, TreeNode7, TreeNode12, TreeNode15, TreeNode14 });
             TreeView1.Size = new System.Drawing.Size(220, 639);
             TreeView1.TabIndex = 0;
             TreeView1.AfterSelect += TreeView1_AfterSelect;

@@ -28,6 +28,20 @@ namespace SysaTec
             TreeView1.Nodes[2].Nodes["Schedule_Objects_Systems"].Tag = Schedule_Object_System_Panel;
             TreeView1.Nodes[2].Nodes["Schedule_Objects_Users"].Tag = Schedule_Object_User_Panel;
             TreeView1.Nodes["Settings"].Nodes["Preferences"].Tag = Preferences_Panel;
+            var Inventory_Nodes = TreeView1.Nodes["Inventory"].Nodes;
+            Inventory_Nodes["Client_Type_Inventory_Systems"].Tag = Inventory_Systems_Panel;
+            Inventory_Nodes["Client_Type_Inventory_Systems_SW"].Tag = inventory_Systems_Software_Panel;
+            Inventory_Nodes["Client_Type_Inventory_SW_Systems"].Tag = Inventory_Software_Systems_Panel;
+            Inventory_Nodes["Client_Type_Inventory_UpdMIS"].Tag = Inventory_Updates_Missing_Panel;
+            Inventory_Nodes["Client_Type_Inventory_UpdSys"].Tag = Inventory_Updates_Title_Panel;
+            Inventory_Nodes["Client_Type_Inventory_UpdKB"].Tag = Inventory_Updates_KB_Panel;
+            Inventory_Nodes["Client_Type_Inventory_Windows_Versions"].Tag = Inventory_Windows_10_Build_Versions_Panel;
+            Inventory_Nodes["Client_Type_Inventory_SysTasks"].Tag = Inventory_Systems_Tasks_Panel;
+            Inventory_Nodes["Client_Type_Inventory_TasksSys"].Tag = Inventory_Tasks_Systems_Panel;
+            Inventory_Nodes["Manufacturers"].Tag = Inventory_Manufacturers_Panel;
+            Inventory_Nodes["Vendors"].Tag = Inventory_Vendors_Panel;
+            Inventory_Nodes["CostCenters"].Tag = Inventory_CostCenters_Panel;
+            Inventory_Nodes["Purchases"].Tag = inventory_HWPurchases_Panel;
         }
 
         private void SOLMEREN_Deploy_Form_Load(object sender, EventArgs e)
@@ -50,6 +64,11 @@ namespace SysaTec
             }
             if (e.Node.Tag is Control The_Panel)
             {
+                // An inventory grid's context menu acts on the row's system under this type.
+                if (e.Node.Name.StartsWith("Client_Type_Inventory"))
+                {
+                    Module1.Flag_Client_Type = e.Node.Name;
+                }
                 The_Panel.Visible = true;
             }
         }

@@ -307,7 +307,7 @@ namespace SysaTec.Asset_DatasetTableAdapters
     /// The items a task ran on each system; DurationTime is an item's run time, TaskDurationTime
     /// the time from the first item's start to the last item's end on that system.
     /// </summary>
-    public class Sys_TaskActionsTableAdapter : Asset_TableAdapter
+    public partial class Sys_TaskActionsTableAdapter : Asset_TableAdapter
     {
         public virtual int FillBy_TaskName(Asset_Dataset.Sys_TaskActionsDataTable dataTable, string TaskName)
         {
@@ -335,7 +335,7 @@ namespace SysaTec.Asset_DatasetTableAdapters
     /// <summary>
     /// The Windows updates of one system.
     /// </summary>
-    public class WU_SysTableAdapter : Asset_TableAdapter
+    public partial class WU_SysTableAdapter : Asset_TableAdapter
     {
         public virtual int FillBy_SystemName(Asset_Dataset.WU_SysDataTable dataTable, string SystemName)
         {
