@@ -20,7 +20,7 @@ namespace SysaTec
         public string The_Target;
 
         private readonly List<string> The_Logs = new List<string>();
-        private string The_Log;
+        internal string The_Log;
 
         internal Label Header_Label = new Label { Dock = DockStyle.Top, Height = 40, TextAlign = ContentAlignment.MiddleCenter };
         internal TextBox Command_TextBox = new TextBox { Location = new Point(12, 52), Width = 560 };
@@ -118,7 +118,7 @@ namespace SysaTec
         {
             try
             {
-                using (var Reader = new StreamReader(new FileStream(e.FullPath, FileMode.Open, FileAccess.Read, FileShare.ReadWrite)))
+                using (var Reader = new StreamReader(new FileStream(Get_RemoteLogDir() + @"\" + The_Log, FileMode.Open, FileAccess.Read, FileShare.ReadWrite)))
                 {
                     Log_RichTextBox.Text = Reader.ReadToEnd();
                 }

@@ -1251,7 +1251,7 @@ namespace SysaTec
         {
             try
             {
-                using (var Reader = new StreamReader(new FileStream(e.FullPath, FileMode.Open, FileAccess.Read, FileShare.ReadWrite)))
+                using (var Reader = new StreamReader(new FileStream(Get_RemoteLogDir() + @"\" + The_Log, FileMode.Open, FileAccess.Read, FileShare.ReadWrite)))
                 {
                     Log_RichTextBox.Text = Reader.ReadToEnd();
                 }

@@ -1,0 +1,113 @@
+using System;
+using System.Diagnostics;
+using System.IO;
+using System.Linq;
+using System.Net;
+using System.Net.Sockets;
+using System.Windows.Forms;
+using Xunit;
+
+namespace SysaTec.Tests
+{
+    /// <summary>
+    /// Issue 9, job 2: the remote client actions from the console's own classes to the call on the
+    /// client, with "localhost" as the client. Its admin share \\localhost\C$ is, under Mono's
+    /// path mapping, the folder /localhost/C$ of this machine.
+    /// </summary>
+    public class RemoteActionsTests
+    {
+        private const string Remote_Temp = @"\\localhost\C$\Program Files\SOLMEREN-Deploy\Temp";
+
+        private static string New_Share()
+        {
+            string Share = Path.Combine(Path.GetTempPath(), "SysaTec-" + Guid.NewGuid().ToString("N"));
+            Directory.CreateDirectory(Path.Combine(Share, "Status", "localhost"));
+            Directory.CreateDirectory(Path.Combine(Share, "Library"));
+            File.WriteAllText(Path.Combine(Share, "Status", "localhost", "System.Log"), "");
+            Module1.Deploy_Share_Gbl = Share;
+            Module1.Deploy_Status_Dir_Gbl = Share + @"\Status";
+            Module1.SQL_Data_OK = false;
+            return Share;
+        }
+
+        private static string Wait_For(Func<string> Read, string Text, int Seconds = 20)
+        {
+            var Clock = Stopwatch.StartNew();
+            while (!Read().Contains(Text) && Clock.Elapsed.TotalSeconds < Seconds)
+            {
+                Application.DoEvents();
+                System.Threading.Thread.Sleep(50);
+            }
+            return Read();
+        }
+
+        [Fact]
+        public void Wake_On_Lan_Sends_The_Magic_Packet_To_The_Broadcast_Of_The_Inventory_Subnet()
+        {
+            string Share = New_Share();
+            Directory.CreateDirectory(Path.Combine(Share, "Status", "PC01"));
+            File.WriteAllText(Path.Combine(Share, "Status", "PC01", "Inventory.Ini"), "[Inventory]\r\nNet_MAC=00:14:D1:FF:FA:C3\r\nNet_IP=127.0.0.1\r\nNet_IP_Subnet=255.255.255.255\r\n");
+            using (var Listener = new UdpClient(new IPEndPoint(IPAddress.Loopback, 9)))
+            {
+                Listener.Client.ReceiveTimeout = 5000;
+                var Status = new Label();
+                Assert.True(Clients.Initiate_Action(true, "PC01", Clients.Client_Actions.WOL, ref Status));
+                IPEndPoint From = null;
+                byte[] Packet = Listener.Receive(ref From);
+                byte[] Mac = { 0x00, 0x14, 0xD1, 0xFF, 0xFA, 0xC3 };
+                Assert.Equal(Enumerable.Repeat((byte)0xFF, 6).Concat(Enumerable.Repeat(Mac, 16).SelectMany(Bytes => Bytes)), Packet);
+            }
+        }
+
+        /// <summary>
+        /// The agent install stages its files on the client's admin share; with no setup files in
+        /// the share it logs the copy it could not make, to the path built from the client name.
+        /// </summary>
+        [Fact]
+        public void Agent_Install_Copies_To_The_Clients_Admin_Share_And_Logs_The_Failure()
+        {
+            string Share = New_Share();
+            Module1.Agent_Install_Bat = Share + @"\Tasks\System\SOLMEREN-Deploy Agent\Setup\SOLMEREN-Agent Install.Bat";
+            var Status = new Label();
+            Assert.True(Clients.Initiate_Action(true, "localhost", Clients.Client_Actions.Agent_Install, ref Status));
+            Assert.Equal("Remote action starting", Status.Text);
+
+            string Log = Wait_For(() => File.ReadAllText(Path.Combine(Share, "Status", "localhost", "System.Log")), "File Copy Error");
+            Assert.Contains("Ping OK", Log);
+            Assert.Contains("To: " + Remote_Temp + @"\SOLMEREN-Agent Install.Bat", Log);
+            Assert.True(Directory.Exists(Remote_Temp));
+        }
+
+        /// <summary>
+        /// The remote command window copies the library's batch to the client, logs the header,
+        /// and (WMI being out of reach here) shows the failed start; the run log written on the
+        /// client then ends the run through the watcher.
+        /// </summary>
+        [Fact]
+        public void Remote_Command_Copies_The_Batch_Starts_Through_Wmi_And_Follows_The_Run_Log()
+        {
+            string Share = New_Share();
+            File.WriteAllText(Path.Combine(Share, "Library", "SOLMEREN-RemoteCommand.Bat"), "@echo off\r\n");
+            var Window = new Class_Remote_Command();
+            Window.The_Target = "localhost";
+            Window.Show();
+            Window.Command_TextBox.Text = "ipconfig /all";
+            Window.Start_Button.PerformClick();
+
+            Assert.True(File.Exists(Remote_Temp + @"\SOLMEREN-RemoteCommand.Bat"));
+            Assert.StartsWith("Remote Status: ", Window.Status_Label.Text);
+            Assert.True(Window.Start_Button.Enabled);
+            Func<string> System_Log = () => File.ReadAllText(Path.Combine(Share, "Status", "localhost", "System.Log"));
+            Assert.Contains("    Command     : ipconfig /all", System_Log());
+
+            // The command's output is appended to the run log on the client.
+            string Run_Log = Remote_Temp + @"\" + Window.The_Log;
+            File.WriteAllText(Run_Log, "");
+            Wait_For(() => "", "(a while)", 2);
+            File.AppendAllText(Run_Log, "Windows IP Configuration\r\nRemote Command Return Status 0\r\n");
+            Assert.Contains("Remote Command Return Status 0", Wait_For(System_Log, "Remote Command Finish"));
+            Window.Close();
+            Assert.False(File.Exists(Remote_Temp + @"\" + Window.The_Log));
+        }
+    }
+}
