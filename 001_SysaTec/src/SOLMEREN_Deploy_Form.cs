@@ -28,6 +28,14 @@ namespace SysaTec
             TreeView1.Nodes[2].Nodes["Schedule_Objects_Systems"].Tag = Schedule_Object_System_Panel;
             TreeView1.Nodes[2].Nodes["Schedule_Objects_Users"].Tag = Schedule_Object_User_Panel;
             TreeView1.Nodes["Settings"].Nodes["Preferences"].Tag = Preferences_Panel;
+            // Each settings page of Global_Preferences has a node under Preferences.
+            Add_Settings_Page(Global_Preferences.Content_Types.Windows, "Maintenance Windows");
+            Add_Settings_Page(Global_Preferences.Content_Types.SMTP, "SMTP");
+            Add_Settings_Page(Global_Preferences.Content_Types.eMail, "eMail");
+            Add_Settings_Page(Global_Preferences.Content_Types.User_Experience, "End User Experience");
+            Add_Settings_Page(Global_Preferences.Content_Types.LDAP, "LDAP");
+            Add_Settings_Page(Global_Preferences.Content_Types.UserRoles, "User Roles");
+            Add_Settings_Page(Global_Preferences.Content_Types.UserAffinity, "User Affinity");
             var Inventory_Nodes = TreeView1.Nodes["Inventory"].Nodes;
             Inventory_Nodes["Client_Type_Inventory_Systems"].Tag = Inventory_Systems_Panel;
             Inventory_Nodes["Client_Type_Inventory_Systems_SW"].Tag = inventory_Systems_Software_Panel;
@@ -44,6 +52,11 @@ namespace SysaTec
             Inventory_Nodes["Purchases"].Tag = inventory_HWPurchases_Panel;
         }
 
+        private void Add_Settings_Page(Global_Preferences.Content_Types Page, string Text)
+        {
+            TreeView1.Nodes["Settings"].Nodes["Preferences"].Nodes.Add(new System.Windows.Forms.TreeNode(Text) { Name = Page.ToString(), Tag = Page });
+        }
+
         private void SOLMEREN_Deploy_Form_Load(object sender, EventArgs e)
         {
             TreeView1.ExpandAll();
@@ -55,6 +68,15 @@ namespace SysaTec
         /// </summary>
         private void TreeView1_AfterSelect(object sender, TreeViewEventArgs e)
         {
+            // A settings page opens its dialog; the selection goes back to Preferences, so the
+            // page can be chosen again.
+            if (e.Node.Tag is Global_Preferences.Content_Types Page)
+            {
+                My.MyProject.Forms.Global_Preferences.Content = Page;
+                My.MyProject.Forms.Global_Preferences.Show();
+                BeginInvoke((Action)(() => TreeView1.SelectedNode = e.Node.Parent));
+                return;
+            }
             foreach (Control Panel in SplitContainer1.Panel2.Controls)
             {
                 if (!ReferenceEquals(Panel, e.Node.Tag))
