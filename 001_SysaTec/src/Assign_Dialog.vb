@@ -75,10 +75,10 @@ Public Class Assign_Dialog
         ' Standard licences cannot target directory groups or organizational units; the licence
         ' form is shown instead and nothing is saved. A selected item is required here, as in
         ' Load.
-        If SOLMEREN_Deploy_Form.Preferences_Panel.License_Type = Preferences_Class.License_Types.STD And _
+        If My.Forms.SOLMEREN_Deploy_Form.Preferences_Panel.License_Type = Preferences_Class.License_Types.STD And _
         (The_Select_ListView.SelectedItems(0).Text.ToUpper = "Domain Group".ToUpper Or The_Select_ListView.SelectedItems(0).Text.ToUpper = "Domain Group".ToUpper Or The_Select_ListView.SelectedItems(0).Text.ToUpper = "Domain Organizational Unit".ToUpper) Then
 
-            License.Visible = True
+            My.Forms.License.Visible = True
             Close()
 
         Else
@@ -86,17 +86,20 @@ Public Class Assign_Dialog
             ' System_Assignment picks which panel reloads its scheduling data and which side every
             ' call below works on.
             If System_Assignment = True Then
-                SOLMEREN_Deploy_Form.Assign_System_Panel.Load_Task_Scheduling_Data()
+                My.Forms.SOLMEREN_Deploy_Form.Assign_System_Panel.Load_Task_Scheduling_Data()
             Else
-                SOLMEREN_Deploy_Form.Assign_User_Panel.Load_Task_Scheduling_Data()
+                My.Forms.SOLMEREN_Deploy_Form.Assign_User_Panel.Load_Task_Scheduling_Data()
             End If
 
-            ' The value is saved as typed, so it may be a wildcard pattern such as "*".
-            Add_Assignment(System_Assignment, Add_Allow, The_Task, The_Select_ListView.SelectedItems(0).Text, Available_Values_ComboBox.Text, The_Assignments_ListView)
-            ' The stored assignments for the task are wiped first, then rewritten from the full
-            ' list, so the saved set mirrors the list view. Swapping these two calls would erase
-            ' what was just written.
-            Save_Delete_All_Task_Assignments(System_Assignment, The_Task)
+            ' The value is saved as typed, so it may be a wildcard pattern such as "*". The panel
+            ' adds the rule to its grid of the task's assignments.
+            If System_Assignment = True Then
+                My.Forms.SOLMEREN_Deploy_Form.Assign_System_Panel.Add_Direct_Assignment(Add_Allow, The_Task, The_Select_ListView.SelectedItems(0).Text, Available_Values_ComboBox.Text)
+            Else
+                My.Forms.SOLMEREN_Deploy_Form.Assign_User_Panel.Add_Direct_Assignment(Add_Allow, The_Task, The_Select_ListView.SelectedItems(0).Text, Available_Values_ComboBox.Text)
+            End If
+            ' The stored assignments for the task are wiped first, then rewritten from the grid,
+            ' so the saved set mirrors the grid.
             Save_All_Task_Assignments(System_Assignment, The_Task)
 
             ' OK is returned only after the assignments are saved.
@@ -120,10 +123,10 @@ Public Class Assign_Dialog
     ''' </summary>
     Private Sub Assign_Dialog_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         'Re-enable SOLMEREN_Deploy form when this form closes
-        If Import_Task_Form.Visible = True Then
-            Import_Task_Form.Enabled = True
+        If My.Forms.Import_Task_Form.Visible = True Then
+            My.Forms.Import_Task_Form.Enabled = True
         Else
-            SOLMEREN_Deploy_Form.Enabled = True
+            My.Forms.SOLMEREN_Deploy_Form.Enabled = True
         End If
     End Sub
 
@@ -138,10 +141,10 @@ Public Class Assign_Dialog
         'Optionally position the form at the form that called it
         Me.Cursor = Cursors.WaitCursor
         ' The main form is disabled only when it is visible. FormClosing re-enables it.
-        If SOLMEREN_Deploy_Form.Visible = True Then
-            Me.Top = SOLMEREN_Deploy_Form.Top + 30
-            Me.Left = SOLMEREN_Deploy_Form.Left
-            SOLMEREN_Deploy_Form.Enabled = False
+        If My.Forms.SOLMEREN_Deploy_Form.Visible = True Then
+            Me.Top = My.Forms.SOLMEREN_Deploy_Form.Top + 30
+            Me.Left = My.Forms.SOLMEREN_Deploy_Form.Left
+            My.Forms.SOLMEREN_Deploy_Form.Enabled = False
         End If
 
         Me.Visible = True
@@ -195,7 +198,7 @@ Public Class Assign_Dialog
                     Available_Values_ComboBox.Items.Clear()
                     Instruction_Label.Text = Instruction_Text
 
-                    For Each Temp_ListViewItem As ListViewItem In SOLMEREN_Deploy_Form.AD_Panel.AD_Group_Cache.Items
+                    For Each Temp_ListViewItem As ListViewItem In My.Forms.SOLMEREN_Deploy_Form.AD_Panel.AD_Group_Cache.Items
                         ' Blank cache entries are skipped so no empty choice is offered.
                         If Temp_ListViewItem.Text.Trim <> "" Then
                             Available_Values_ComboBox.Items.Add(Temp_ListViewItem.Text)
@@ -207,7 +210,7 @@ Public Class Assign_Dialog
                     Available_Values_ComboBox.Items.Clear()
                     Instruction_Label.Text = Instruction_Text
 
-                    For Each Temp_ListViewItem As ListViewItem In SOLMEREN_Deploy_Form.AD_Panel.AD_Group_Cache.Items
+                    For Each Temp_ListViewItem As ListViewItem In My.Forms.SOLMEREN_Deploy_Form.AD_Panel.AD_Group_Cache.Items
                         If Temp_ListViewItem.Text.Trim <> "" Then
                             Available_Values_ComboBox.Items.Add(Temp_ListViewItem.Text)
                         End If
@@ -218,7 +221,7 @@ Public Class Assign_Dialog
                     Available_Values_ComboBox.Items.Clear()
                     Instruction_Label.Text = Instruction_Text
 
-                    For Each Temp_ListViewItem As ListViewItem In SOLMEREN_Deploy_Form.AD_Panel.AD_OU_Cache.Items
+                    For Each Temp_ListViewItem As ListViewItem In My.Forms.SOLMEREN_Deploy_Form.AD_Panel.AD_OU_Cache.Items
                         If Temp_ListViewItem.Text.Trim <> "" Then
                             Available_Values_ComboBox.Items.Add(Temp_ListViewItem.Text)
                         End If
@@ -229,7 +232,7 @@ Public Class Assign_Dialog
                     ' "*" matches every computer and keeps OK enabled when the user types nothing.
                     Available_Values_ComboBox.Text = "*"
 
-                    For Each Temp_ListViewItem As ListViewItem In SOLMEREN_Deploy_Form.AD_Panel.AD_Computer_Cache.Items
+                    For Each Temp_ListViewItem As ListViewItem In My.Forms.SOLMEREN_Deploy_Form.AD_Panel.AD_Computer_Cache.Items
                         If Temp_ListViewItem.Text.Trim <> "" Then
                             Available_Values_ComboBox.Items.Add(Temp_ListViewItem.Text)
                         End If
@@ -239,7 +242,7 @@ Public Class Assign_Dialog
 
                     Available_Values_ComboBox.Text = "*"
 
-                    For Each Temp_ListViewItem As ListViewItem In SOLMEREN_Deploy_Form.AD_Panel.AD_User_Cache.Items
+                    For Each Temp_ListViewItem As ListViewItem In My.Forms.SOLMEREN_Deploy_Form.AD_Panel.AD_User_Cache.Items
                         If Temp_ListViewItem.Text.Trim <> "" Then
                             Available_Values_ComboBox.Items.Add(Temp_ListViewItem.Text)
                         End If

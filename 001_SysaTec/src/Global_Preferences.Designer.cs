@@ -398,6 +398,16 @@ namespace SysaTec
 
                 case Content_Types.Remote_Control:
                     {
+                        Text = "SOLMEREN-Deploy    Remote Control";
+                        Header_Label.Text = "Remote Control";
+                        SubHeader_Label.Text = "\rRemote control sessions that end users may start\rVNC repeaters and ports the agent uses";
+                        // The page is the Visual Basic control of App.dll, which is built on this
+                        // assembly, so it is made by its full name from the program's folder.
+                        System_Info_Content = Activator.CreateInstance(Type.GetType("SysaTec.Remote_Control_Control, App", true));
+                        User_Info_Content = Activator.CreateInstance(Type.GetType("SysaTec.Remote_Control_Control, App", true));
+                        NewLateBinding.LateCall(System_Info_Content, null, "Load_Data", new object[] { }, null, null, null, true);
+                        System_User_TabControl.Visible = false;
+                        System_User_TabControl.Enabled = false;
                         break;
                     }
 

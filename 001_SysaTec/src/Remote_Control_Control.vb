@@ -72,7 +72,7 @@ Public Class Remote_Control_Control
 
         ' Delete runs first so that keys from an earlier save do not survive. With the box
         ' unchecked nothing more is written, and the next load falls back to the defaults.
-        MakeSureDirectoryPathExists(The_Ini)
+        System.IO.Directory.CreateDirectory(New System.IO.FileInfo(The_Ini).DirectoryName)
         Delete()
 
         '##################################################
