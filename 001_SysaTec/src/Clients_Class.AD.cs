@@ -65,8 +65,8 @@ namespace SysaTec
                     foreach (SearchResult Result in Searcher.FindAll())
                     {
                         var Classes = Result.Properties["objectClass"].Cast<object>().Select(Class => Class.ToString().ToLower()).ToList();
-                        bool Disabled = Result.Properties["userAccountControl"].Count > 0 && (Conversions.ToInteger(Result.Properties["userAccountControl"][0]) & ACCOUNTDISABLE) != 0;
-                        string Name = Result.Properties[Classes.Contains("organizationalunit") ? "ou" : "cn"][0].ToString();
+                        bool Disabled = (Conversions.ToInteger("0" + First_Value(Result, "userAccountControl")) & ACCOUNTDISABLE) != 0;
+                        string Name = First_Value(Result, Classes.Contains("organizationalunit") ? "ou" : "cn");
                         var Sub = new TreeNode(Name) { Name = Name, Tag = Result.Path };
                         if (Classes.Contains("computer"))
                         {
@@ -80,13 +80,13 @@ namespace SysaTec
                         else if (Classes.Contains("user"))
                         {
                             // As in the group members: the account name, then the full name.
-                            Sub.Name = Result.Properties["sAMAccountName"].Count > 0 ? Result.Properties["sAMAccountName"][0].ToString() : Name;
+                            Sub.Name = First_Value(Result, "sAMAccountName");
                             Sub.Text = Sub.Name + " --> " + Name;
                             Sub.ImageIndex = Disabled ? 8 : 3;
                         }
                         else if (Classes.Contains("group"))
                         {
-                            Sub.Name = Result.Properties["sAMAccountName"].Count > 0 ? Result.Properties["sAMAccountName"][0].ToString() : Name;
+                            Sub.Name = First_Value(Result, "sAMAccountName");
                             Sub.Text = Sub.Name;
                             Sub.ImageIndex = 4;
                         }
@@ -153,9 +153,12 @@ namespace SysaTec
             }
         }
 
+        /// <summary>
+        /// The property's first value, or "" when the object has none.
+        /// </summary>
         private static string First_Value(SearchResult Result, string Property)
         {
-            return Result.Properties[Property].Count > 0 ? Result.Properties[Property][0].ToString() : "";
+            return Result.Properties.Contains(Property) && Result.Properties[Property].Count > 0 ? Result.Properties[Property][0].ToString() : "";
         }
 
         /// <summary>
