@@ -166,7 +166,7 @@ namespace SysaTec
             // System_FileSystemWatcher
             // 
             System_FileSystemWatcher.EnableRaisingEvents = true;
-            System_FileSystemWatcher.Filter = "system.log";
+            System_FileSystemWatcher.Filter = "System.Log";
             System_FileSystemWatcher.NotifyFilter = System.IO.NotifyFilters.LastWrite;
             System_FileSystemWatcher.SynchronizingObject = this;
             // 
@@ -1420,6 +1420,16 @@ namespace SysaTec
                 User_Log_ListView.Visible = true;
                 Status_Label.Text = "User Task Log from client: " + '"' + The_Client + '"';
             }
+            // Both watchers follow the client's status folder; a first read shows what the logs
+            // already hold.
+            string Client_Dir = Module1.Deploy_Status_Dir_Gbl + @"\" + The_Client;
+            if (System.IO.Directory.Exists(Client_Dir))
+            {
+                System_FileSystemWatcher.Path = Client_Dir;
+                User_FileSystemWatcher.Path = Client_Dir;
+            }
+            System_FileSystemWatcher_Changed(System_FileSystemWatcher, new System.IO.FileSystemEventArgs(System.IO.WatcherChangeTypes.Changed, Client_Dir, Module1.System_Log_Name));
+            User_FileSystemWatcher_Changed(User_FileSystemWatcher, new System.IO.FileSystemEventArgs(System.IO.WatcherChangeTypes.Changed, Client_Dir, ""));
         }
 
         /// <summary>
@@ -1491,9 +1501,8 @@ namespace SysaTec
             int i;
             int q;
             System.IO.StreamReader Tmp4;
-            // The path is Deploy_Status_Dir_Gbl\The_Client\System.Log. The watcher filter is
-            // "system.log", and Windows file names compare without case, so both name the same
-            // file.
+            // The path is Deploy_Status_Dir_Gbl\The_Client\System.Log, the file the watcher's
+            // filter names.
             Tmp1 = Module1.Deploy_Status_Dir_Gbl + @"\" + The_Client + @"\" + "System.Log";
             Tmp2 = "";
             // Example: 3 items are already shown and the file now holds 5 non-empty lines. q
