@@ -4,12 +4,11 @@ Public Class RemoteControlTests
         Return CType(Form.Controls.Find(Name, True)(0), T)
     End Function
 
-    Private Shared Function Open_Page() As SysaTec.Global_Preferences
-        Dim Page = SysaTec.My.MyProject.Forms.Global_Preferences
-        Page.Content = SysaTec.Global_Preferences.Content_Types.Remote_Control
-        Page.Show()
+    ' The page's node under Settings > Preferences opens the dialog.
+    Private Shared Function Open_Page(Main As SysaTec.SOLMEREN_Deploy_Form) As SysaTec.Global_Preferences
+        Main.TreeView1.SelectedNode = Main.TreeView1.Nodes("Settings").Nodes("Preferences").Nodes("Remote_Control")
         Application.DoEvents()
-        Return Page
+        Return SysaTec.My.MyProject.Forms.Global_Preferences
     End Function
 
     ''' <summary>
@@ -27,7 +26,7 @@ Public Class RemoteControlTests
         Main.Show()
         Application.DoEvents()
 
-        Dim Page = Open_Page()
+        Dim Page = Open_Page(Main)
         Assert.Equal("Remote Control", Page.Header_Label.Text)
         Assert.False(Field(Of CheckBox)(Page, "Allow_VNC_CheckBox").Checked)
         Assert.False(Field(Of GroupBox)(Page, "GroupBox2").Enabled)
@@ -40,7 +39,7 @@ Public Class RemoteControlTests
         Page.Close()
         Assert.Equal("127.0.0.1", SysaTec.Module1.Get_Ini("VNC_LAN", "Repeater", "", Share & "\Schedule\System_Agent_Properties.Ini"))
 
-        Page = Open_Page()
+        Page = Open_Page(Main)
         Assert.True(Field(Of CheckBox)(Page, "Allow_VNC_CheckBox").Checked)
         Assert.True(Field(Of GroupBox)(Page, "GroupBox2").Enabled)
         Assert.Equal("127.0.0.1", Field(Of TextBox)(Page, "VNC_LAN_Repeater").Text)
@@ -51,7 +50,7 @@ Public Class RemoteControlTests
         Field(Of CheckBox)(Page, "Allow_VNC_CheckBox").Checked = False
         Page.Apply_Button.PerformClick()
         Page.Close()
-        Page = Open_Page()
+        Page = Open_Page(Main)
         Assert.False(Field(Of CheckBox)(Page, "Allow_VNC_CheckBox").Checked)
         Assert.StartsWith("VNC-Repeater.", Field(Of TextBox)(Page, "VNC_LAN_Repeater").Text)
         Page.Close()
