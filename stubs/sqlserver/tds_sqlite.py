@@ -12,7 +12,7 @@ CREATE TABLE with IDENTITY, constraints, defaults and foreign keys.
 
     python3 stubs/sqlserver/tds_sqlite.py --port 14330 --db /tmp/deploy.db
 """
-import argparse, datetime, re, signal, socket, socketserver, sqlite3, struct, sys, threading
+import argparse, datetime, functools, re, signal, socket, socketserver, sqlite3, struct, sys, threading
 
 COLLATION = bytes.fromhex("0904d00034")          # Latin1_General_CI_AS, as SQL Server announces it
 PACKET = 4096
@@ -88,6 +88,18 @@ def sql_type(decl):
 def collate_ci(a, b):
     """SQL Server's default collation: case-insensitive, trailing blanks ignored."""
     a, b = a.rstrip(" ").casefold(), b.rstrip(" ").casefold()
+    return (a > b) - (a < b)
+
+
+@functools.lru_cache(4096)
+def date_key(s):
+    d = parse_date(s)
+    return (0, date_text(d)) if d else (1, s)
+
+
+def collate_dt(a, b):
+    """datetime columns compare as dates, whatever text form a value or a literal has."""
+    a, b = date_key(a), date_key(b)
     return (a > b) - (a < b)
 
 
@@ -239,7 +251,8 @@ def render(toks, rowcount=0):
 
 def rewrite_create_table(toks):
     """CREATE TABLE in T-SQL -> SQLite: IDENTITY -> INTEGER PRIMARY KEY AUTOINCREMENT, text columns
-    case-insensitive, (max) and ON [PRIMARY] dropped. Returns (tokens, table name)."""
+    case-insensitive, datetime columns compared as dates, (max) and ON [PRIMARY] dropped.
+    Returns (tokens, table name)."""
     op = next(n for n, t in enumerate(toks) if t.text == "(")
     head, body, depth, items, cur = toks[:op], [], 0, [], []
     table = [t.name() for t in head if t.kind != "op"][-1]
@@ -294,8 +307,9 @@ def rewrite_create_table(toks):
             if rest[k + 1].up != "MAX":
                 out += rest[k:j + 1]
             k = j + 1
-        if sql_type(typ.text) == "nvarchar":
-            out += [Tok("id", "COLLATE"), Tok("id", "CI")]
+        collation = {"nvarchar": "CI", "datetime": "DT"}.get(sql_type(typ.text))
+        if collation:
+            out += [Tok("id", "COLLATE"), Tok("id", collation)]
         body.append(out + rest[k:])
     toks = head + [Tok("op", "(")]
     for n, it in enumerate([b for b in body if b]):
@@ -361,6 +375,7 @@ class Session:
         self.db = sqlite3.connect(path, timeout=30, isolation_level=None, detect_types=sqlite3.PARSE_DECLTYPES,
                                   check_same_thread=False)
         self.db.create_collation("CI", collate_ci)
+        self.db.create_collation("DT", collate_dt)
         self.db.create_function("ts_int", 1, to_int, deterministic=True)
         self.db.create_function("ts_bit", 1, to_bit, deterministic=True)
         self.db.create_function("ts_date", 1, to_datetime_text, deterministic=True)

@@ -9,6 +9,7 @@ Public Class AgentStatementsTests
     Shared Sub New()
         For Each ddl In {"CREATE TABLE [dbo].[Manufacturers] ([Manufacturers_ID] [int] IDENTITY(1,1) NOT NULL PRIMARY KEY, [Manufacturer_Name] [nvarchar](255) NOT NULL, [Memo] [nvarchar](max) NULL, CONSTRAINT [Unique_Manufacturer] UNIQUE NONCLUSTERED ([Manufacturer_Name] ASC))",
                          "CREATE TABLE Purchases (Purchases_ID int IDENTITY(1,1) NOT NULL PRIMARY KEY, Date datetime NULL, Purchaser nvarchar(255) NULL, Units int NULL, CostTotal float NULL, WarrantyMonths int NULL)",
+                         "CREATE TABLE LogicalDisks (Systems_ID int NOT NULL, DeviceID nvarchar(255) NOT NULL, IsSystemDrive bit NULL, FileSystem nvarchar(50) NULL, Size bigint NULL, FreeSpace bigint NULL, ScanDate datetime NOT NULL)",
                          "CREATE TABLE [dbo].[Systems] ([Systems_ID] [int] IDENTITY(1,1) NOT NULL, [SystemName] [nvarchar](255) NOT NULL, [Purchases_ID] [int] NULL, [First_ScanTime] [datetime] NULL, [Last_ScanTime] [datetime] NULL, [Blacklist] [bit] NOT NULL DEFAULT ((0)), CONSTRAINT [PK_Systems] PRIMARY KEY CLUSTERED ([Systems_ID] ASC), CONSTRAINT [Unique_SystemName] UNIQUE NONCLUSTERED ([SystemName] ASC)) ON [PRIMARY]"}
             Try
                 Using cn As New SqlConnection(Cs)
@@ -70,6 +71,23 @@ Public Class AgentStatementsTests
             Next
             Assert.Equal(DateTime.Parse(now), Read(cmd, "SELECT Last_ScanTime FROM Systems WHERE SystemName = @SystemName"))
             cmd.Transaction.Commit()
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub LogicalDiskUpsertKeepsOneRowPerDay()
+        Dim disk = Guid.NewGuid().ToString("N").Substring(0, 8) & ":"
+        Using cn As New SqlConnection(Cs)
+            cn.Open()
+            Dim cmd = cn.CreateCommand()
+            For Each sys_drive In {True, False}
+                ' Module1.4.vb DB_SQL_LogicalDisks: Boolean text into bit, keyed on a 'yyyy-MM-dd' day
+                Read(cmd, "UPDATE [LogicalDisks] SET IssystemDrive='" & sys_drive.ToString & "', FileSystem='NTFS' ,Size ='500' ,FreeSpace ='" & If(sys_drive, "100", "90") & "'  WHERE  Systems_ID = '1'  AND DeviceID='" & disk & "'  AND ScanDate='" & Today.ToString("yyyy-MM-dd") & "'  IF @@ROWCOUNT=0  INSERT INTO LogicalDisks (Systems_ID, DeviceID, IsSystemDrive, FileSystem, Size, FreeSpace, ScanDate) VALUES ('1','" & disk & "','" & sys_drive.ToString & "', 'NTFS','500','" & If(sys_drive, "100", "90") & "','" & Today.ToString("yyyy-MM-dd") & "')")
+            Next
+            Assert.Equal(1, Read(cmd, "SELECT COUNT(*) FROM LogicalDisks WHERE DeviceID='" & disk & "'"))
+            Assert.Equal(False, Read(cmd, "SELECT IsSystemDrive FROM LogicalDisks WHERE DeviceID='" & disk & "'"))
+            Assert.Equal(90L, Read(cmd, "SELECT FreeSpace FROM LogicalDisks WHERE DeviceID='" & disk & "'"))
+            Assert.Equal(Today, Read(cmd, "SELECT ScanDate FROM LogicalDisks WHERE DeviceID='" & disk & "'"))
         End Using
     End Sub
 
