@@ -42,10 +42,9 @@ namespace SysaTec {
                 // action read The_Targets, so it must be set before the form is shown. The domain,
                 // OU and group titles also need at least one entry.
                 The_Targets = value;
-                StringEnumerator en = The_Targets.GetEnumerator();
-                while (en.MoveNext())
+                for (int i = 0; i < The_Targets.Count; i++)
                 {
-                    string theTarget = en.Current;
+                    string theTarget = The_Targets[i];
                     if (theTarget.IndexOf("-->") != -1)
                     {
                         theTarget = theTarget.Substring(0, theTarget.IndexOf("-->")).Trim(new char[] { ' ' });
@@ -58,6 +57,7 @@ namespace SysaTec {
                     {
                         theTarget = "OU=" + Strings.Split(theTarget, "/OU=", -1, Microsoft.VisualBasic.CompareMethod.Text)[1];
                     }
+                    The_Targets[i] = theTarget;
                 }
             }
         }
@@ -644,7 +644,7 @@ namespace SysaTec {
                             }
                             else
                             {
-                                My.MyProject.Forms.SOLMEREN_Deploy_Form.Assign_System_Panel.Load_Assignments_Task();
+                                My.MyProject.Forms.SOLMEREN_Deploy_Form.Assign_User_Panel.Load_Assignments_Task();
                             }
                         }
                     }
@@ -731,7 +731,7 @@ namespace SysaTec {
             else
             {
                 this.The_Ini = Module1.User_Ini;
-                F = new Task_Form(false, Task_Form.Task_Action_Types.Add, Task_Node.FocusedItem.Text, Module1.System_Ini, Module1.Get_Task_Production_Location(System_RadioButton.Checked, Task_Node.FocusedItem.Text), this);
+                F = new Task_Form(false, Task_Form.Task_Action_Types.Add, Task_Node.FocusedItem.Text, Module1.User_Ini, Module1.Get_Task_Production_Location(System_RadioButton.Checked, Task_Node.FocusedItem.Text), this);
             }
             F.Visible = true;
             F.Select();

@@ -1224,8 +1224,8 @@ namespace SysaTec
 
         /// <summary>
         /// Pastes the include and exclude rules found for the copied source into the assignment
-        /// grid for The_Client, one row per matching task. Each pasted row has its comparison cells
-        /// set to "=", and the task is saved after each row. The return value is always true.
+        /// grid for The_Client, one row per matching task. Each pasted row has the operator "=" and
+        /// The_Client as its value, and the task is saved after each row. The return value is always true.
         /// </summary>
         public static bool Client_Paste(string The_Client, bool System, ref string Status_Txt)
         {
@@ -1268,8 +1268,8 @@ namespace SysaTec
                     // The && binds looser than the | between the system and user tests. So !Found
                     // guards both branches, and each task yields at most one pasted row. System
                     // pastes look only at the COMPUTERNAME include and exclude keys, and user
-                    // pastes look only at the USERNAME ones.
-                    if (!Found && (System & (Key.ToUpper().Contains("_EXCLUDE_PC_COMPUTERNAME") | Key.ToUpper().Contains("_INCLUDE_PC_COMPUTERNAME"))) | (!System & (Key.ToUpper().Contains("_EXCLUDE_PC_USERNAME") | Key.ToUpper().Contains("_INCLUDE_PC_USERNAME"))))
+                    // pastes look only at the USERNAME ones, the object user rules are written under.
+                    if (!Found && (System & (Key.ToUpper().Contains("_EXCLUDE_PC_COMPUTERNAME") | Key.ToUpper().Contains("_INCLUDE_PC_COMPUTERNAME"))) | (!System & (Key.ToUpper().Contains("_EXCLUDE_USERNAME") | Key.ToUpper().Contains("_INCLUDE_USERNAME"))))
                     {
                         string The_Value = Get_Ini(Task, Key, "", The_INI);
                         // The ini value is the Like pattern. A rule is copied only when it matches
@@ -1312,7 +1312,7 @@ namespace SysaTec
 
                             A_Row.Cells[1].Value = Check_Value;
                             A_Row.Cells[2].Value = "=";
-                            A_Row.Cells[3].Value = "=";
+                            A_Row.Cells[3].Value = The_Client;
                             The_DGV.Rows.Add(A_Row);
                             Found = true;
                             Save_Data.Save_All_Task_Assignments(System, Task);

@@ -284,7 +284,7 @@ namespace SysaTec
 
         private void Deploy_Domain_Leave(object sender, EventArgs e)
         {
-            Deploy_Share_TextBox.Text = Deploy_Share_TextBox.Text.Trim();
+            Deploy_Domain_TextBox.Text = Deploy_Domain_TextBox.Text.Trim();
             Preferences_Buttoms_Check();
         }
 

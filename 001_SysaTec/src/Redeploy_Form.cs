@@ -1575,10 +1575,10 @@ namespace SysaTec
             set
             {
                 The_Targets = value;
-                foreach (string x in The_Targets)
+                for (int i = 0; i < The_Targets.Count; i++)
                 {
                     {
-                        var withBlock = x;
+                        var withBlock = The_Targets[i];
                         if (withBlock.IndexOf("-->") != -1)
                         {
                             // Cuts the entry at the first "-->" and trims spaces: "PC01 --> info"
@@ -1598,6 +1598,7 @@ namespace SysaTec
                         {
                             withBlock = "OU=" + Strings.Split(withBlock, "/OU=", -1, Constants.vbTextCompare)[1];
                         }
+                        The_Targets[i] = withBlock;
                     }
                 }
             }

@@ -1418,15 +1418,15 @@ namespace SysaTec
 
         /// <summary>
         /// Opens the redeploy form for the selected task, with target type 2 for computer tasks and
-        /// 3 for user tasks. The branch reads Module1.Flag_System_Task, not this panel's
-        /// System_Task. With no selection the form is created but never shown.
+        /// 3 for user tasks, as this panel's System_Task says. With no selection the form is
+        /// created but never shown.
         /// </summary>
         private void Task_Redeploy()
         {
             const int target_type_computer = 2;
             var Redeploy = new Redeploy_Form();
             const int target_type_user = 3;
-            if (Module1.Flag_System_Task)
+            if (System_Task)
             {
                 {
                     ref var withBlock = ref Redeploy;
@@ -1461,7 +1461,7 @@ namespace SysaTec
             // node.
             My.MyProject.Forms.SOLMEREN_Deploy_Form.Assign_System_Panel.Task_Select.Text = Task_ListView.SelectedItems[0].Text;
             My.MyProject.Forms.SOLMEREN_Deploy_Form.Assign_User_Panel.Task_Select.Text = Task_ListView.SelectedItems[0].Text;
-            if (Module1.Flag_System_Task)
+            if (System_Task)
             {
                 // Nodes[2] is the third root node, and its child is looked up by key.
                 My.MyProject.Forms.SOLMEREN_Deploy_Form.TreeView1.SelectedNode = My.MyProject.Forms.SOLMEREN_Deploy_Form.TreeView1.Nodes[2].Nodes["Assign_Systems"];
