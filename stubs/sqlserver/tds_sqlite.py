@@ -423,13 +423,13 @@ class Session:
             elif item[1]:
                 self.run_statement(item[1])
 
-    def query(self, sql, keep_tags=False):
+    def query(self, sql):
         try:
             cur = self.db.execute(sql, self.vars)
         except sqlite3.Error as e:
             raise map_error(self.db, e)
         rows = cur.fetchall() if cur.description else None
-        return rows if keep_tags or rows is None else [[plain(v) for v in r] for r in rows]
+        return [[plain(v) for v in r] for r in rows]
 
     def run_statement(self, toks):
         kw = toks[0].up
@@ -457,7 +457,7 @@ class Session:
         if toks[-1].text.upper() == "[PRIMARY]" and toks[-2].up == "ON":
             toks = toks[:-2]
         try:
-            self.begin_for(kw not in ("SELECT",))
+            self.begin_for(kw != "SELECT")
             cur = self.db.execute(render(toks, self.rowcount), self.vars)
             rows = cur.fetchall() if cur.description else None
         except sqlite3.IntegrityError as e:   # statement-level error: the batch and the transaction go on
