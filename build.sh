@@ -11,11 +11,19 @@ PROJECTS=(
 TESTS=(
   002_SelraRex/tests/SelraRex.Tests.vbproj
   003_GalnoNia/tests/GalnoNia.Tests.vbproj
+  stubs/sqlserver/tests/SqlServer.Tests.csproj
+  stubs/sqlserver/tests/vb/SqlServer.Vb.Tests.vbproj
 )
 if [ -f stubs/win32/Makefile ]; then make -C stubs/win32 || exit 1; fi
 for p in "${PROJECTS[@]}" "${TESTS[@]}"; do
   dotnet build -c Release -nologo -v q "$p" || { echo "BUILD FAILED: $p"; exit 1; }
 done
+# The SQL Server stand-in for the tests that need it (they read SQLSTUB_PORT); stopped at the end.
+export SQLSTUB_PORT="${SQLSTUB_PORT:-14330}"
+sqldb=$(mktemp -d)
+python3 stubs/sqlserver/tds_sqlite.py --port "$SQLSTUB_PORT" --db "$sqldb/deploy.db" & sqlpid=$!
+for _ in $(seq 100); do (: </dev/tcp/127.0.0.1/"$SQLSTUB_PORT") 2>/dev/null && break; sleep 0.1; done
+trap 'kill $sqlpid 2>/dev/null; wait $sqlpid 2>/dev/null; rm -rf "$sqldb"' EXIT
 RUNNER="${NUGET_PACKAGES:-$HOME/.nuget/packages}/xunit.runner.console/2.9.3/tools/net472/xunit.console.exe"
 passed=0; failed=0; rc=0
 for t in "${TESTS[@]}"; do
