@@ -1,0 +1,131 @@
+using System;
+using System.Collections.Specialized;
+using System.IO;
+using System.Linq;
+using System.Windows.Forms;
+using Xunit;
+
+namespace SysaTec.Tests
+{
+    /// <summary>
+    /// The deploy-share jobs from the main window, each on a share the test makes.
+    /// </summary>
+    public class ShareJobsTests
+    {
+        private string Share;
+
+        /// <summary>
+        /// A share with PC01 (user alice) and PC02, whose System.Ini holds these lines too.
+        /// </summary>
+        private SOLMEREN_Deploy_Form Open_Main(string System_Ini_Lines = "")
+        {
+            Share = Path.Combine(Path.GetTempPath(), "SysaTec-" + Guid.NewGuid().ToString("N"));
+            Directory.CreateDirectory(Path.Combine(Share, "Schedule"));
+            foreach (string PC in new[] { "PC01", "PC02" })
+            {
+                Directory.CreateDirectory(Path.Combine(Share, "Status", PC));
+                File.WriteAllText(Path.Combine(Share, "Status", PC, "System.Ini"), "[Tasks]\r\n");
+            }
+            File.WriteAllText(Path.Combine(Share, "Status", "PC01", "User_alice.Ini"), "[Tasks]\r\n");
+            File.WriteAllText(Path.Combine(Share, "Schedule", "System.Ini"), "[Deploy-Product-Information]\r\nDeploy_Share=" + Share + "\r\n" + System_Ini_Lines);
+            Module1.System_Ini = Share + @"\Schedule\System.Ini";
+            Module1.User_Ini = Share + @"\Schedule\User.Ini";
+            var Main = My.MyProject.Forms.SOLMEREN_Deploy_Form;
+            Main.Show();
+            Application.DoEvents();
+            return Main;
+        }
+
+        private string Ini(string Section, string Key, string File = @"\Schedule\System.Ini")
+        {
+            return Module1.Get_Ini(Section, Key, "", Share + File);
+        }
+
+        /// <summary>
+        /// Answers every message box shown until disposed.
+        /// </summary>
+        private static IDisposable Answering(DialogResult Result)
+        {
+            var Timer = new Timer { Interval = 50 };
+            Timer.Tick += (s, e) =>
+            {
+                foreach (Form Box in Application.OpenForms.Cast<Form>().Where(F => F.GetType().Name == "MessageBoxForm").ToList())
+                {
+                    Box.DialogResult = Result;
+                }
+            };
+            Timer.Start();
+            return Timer;
+        }
+
+        private static T Open_Form<T>() where T : Form
+        {
+            Application.DoEvents();
+            return Application.OpenForms.OfType<T>().Last();
+        }
+
+        [Fact]
+        public void Tasks_Are_Made_With_Items_Ordered_Redeployed_Jumped_To_And_Deleted()
+        {
+            var Main = Open_Main();
+            try
+            {
+                var Panel = Main.Tasks_System_Panel;
+                Main.TreeView1.SelectedNode = Main.TreeView1.Nodes["Tasks"].Nodes["Tasks_System"];
+                Task_Control Editor = null;
+                foreach (string Name in new[] { "Alpha", "Beta" })
+                {
+                    var Window = new Task_Form(true, Task_Form.Task_Action_Types.Add, "", Module1.System_Ini, "", Main);
+                    Window.Show();
+                    Editor = Window.Controls.OfType<Task_Control>().Single();
+                    Editor.Task_Name_TextBox.Text = Name;
+                    Editor.Description_TextBox.Text = Name + " task";
+                    Assert.True(Editor.Save_Task());
+                }
+                Editor.Item_Add_Button.PerformClick();
+                var Details = My.MyProject.Forms.Task_Details_Form;
+                Details.Item_Name_TextBox.Text = "Install";
+                Details.Action_TextBox.Text = "setup.exe";
+                Details.OK_Button.PerformClick();
+                Assert.Equal("Install", Ini("Beta", "_SubTask_Name_1000001"));
+                Assert.Equal("1000001", Ini("Tasks", "Beta"));
+                Assert.Equal(new[] { "Install" }, Editor.Task_Items_ListView.Items.Cast<ListViewItem>().Select(Item => Item.Text));
+                Assert.True(Directory.Exists(Share + "/Tasks/System/Beta/Install"));
+                Editor.Close_Button.PerformClick();
+
+                Assert.Equal(new[] { "Alpha", "Beta" }, Panel.Task_ListView.Items.Cast<ListViewItem>().Select(Item => Item.Text));
+                Panel.Dep_Order_Sort_RadioButton.Checked = true;
+                Panel.Task_ListView.Items[1].Selected = true;
+                Panel.Task_ListView.FocusedItem = Panel.Task_ListView.Items[1];
+                Panel.Task_Toolst_Up.PerformClick();
+                Assert.Equal("0", Ini("Beta", "Index"));
+                Assert.Equal("1", Ini("Alpha", "Index"));
+
+                Panel.Task_Toolst_Redeploy.PerformClick();
+                var Redeploy = Open_Form<Redeploy_Form>();
+                Redeploy.Task_Items_ListView.Items[0].Checked = true;
+                using (Answering(DialogResult.OK))
+                {
+                    Redeploy.Apply_Button.PerformClick();
+                }
+                Assert.Equal("Install", Ini("Beta", "_SubTask_Name_1000002"));
+                Assert.Equal("1000002", Ini("Tasks", "Beta"));
+
+                Panel.Task_Toolst_Assignments.PerformClick();
+                Assert.Equal("Assign_Systems", Main.TreeView1.SelectedNode.Name);
+                Assert.Equal("Beta", Main.Assign_System_Panel.Task_Select.Text);
+
+                using (Answering(DialogResult.Yes))
+                {
+                    Panel.Task_Delete("Alpha");
+                }
+                Assert.Equal("", Ini("Tasks", "Alpha"));
+                Assert.Equal(new[] { "Beta" }, Panel.Task_ListView.Items.Cast<ListViewItem>().Select(Item => Item.Text));
+            }
+            finally
+            {
+                Main.Close();
+            }
+        }
+    }
+}
