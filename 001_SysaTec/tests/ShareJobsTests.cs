@@ -64,6 +64,77 @@ namespace SysaTec.Tests
             return Application.OpenForms.OfType<T>().Last();
         }
 
+        private const string Alpha_Task = "[Tasks]\r\nAlpha=1000000\r\n[Alpha]\r\nDescription=A\r\nStatus=Enabled\r\nIndex=0\r\n";
+
+        /// <summary>
+        /// The task's rules as stored: "index_Include|Exclude_object=value", in key order.
+        /// </summary>
+        private string[] Rules(string Task)
+        {
+            var Keys = new StringCollection();
+            Module1.Get_Ini_Keys(Task, ref Keys, "", Module1.System_Ini);
+            return Keys.Cast<string>().Where(Key => Key.Contains("clude_")).Select(Key => Key + "=" + Ini(Task, Key)).OrderBy(Rule => Rule).ToArray();
+        }
+
+        private static string[] Grid_Rules(Assign_Class Panel)
+        {
+            return Panel.DGV.Rows.Cast<DataGridViewRow>().Select(Row => Row.Cells[4].Value + (Row.Cells[0].Value.ToString() == "ALLOW" ? "_Include_" : "_Exclude_") + Row.Cells[1].Value + "=" + Row.Cells[3].Value).OrderBy(Rule => Rule).ToArray();
+        }
+
+        [Fact]
+        public void Assignments_Are_Added_Reordered_And_Removed_By_Rule_And_Directly()
+        {
+            var Main = Open_Main(Alpha_Task);
+            try
+            {
+                var Direct = new Assign_Direct_Form();
+                Direct.Target = new StringCollection { "PC01" };
+                Direct.Target_Type = 2;
+                Direct.Show();
+                Application.DoEvents();
+                Direct.Not_Assigned_ListView.Items.Cast<ListViewItem>().Single(Row => Row.Text == "Alpha").Selected = true;
+                Direct.Assign_Deny_Add_Button.PerformClick();
+                Assert.Equal(new[] { "100_Exclude_PC_ComputerName=PC01" }, Rules("Alpha"));
+                Direct.Assigned_ListView.Items[0].Selected = true;
+                Direct.Assign_Allow_Add_Button.PerformClick();
+                Assert.Equal(new[] { "100_Include_PC_ComputerName=PC01" }, Rules("Alpha"));
+                Direct.Assigned_ListView.Items[0].Selected = true;
+                Direct.Assign_Remove_Button.PerformClick();
+                Assert.Empty(Rules("Alpha"));
+                Direct.Close();
+
+                Main.TreeView1.SelectedNode = Main.TreeView1.Nodes[2].Nodes["Assign_Systems"];
+                var Panel = Main.Assign_System_Panel;
+                Module1.Load_Schedule_Objects(true);
+                Panel.Load_Assignments_Task();
+                Panel.Task_Select.Text = "Alpha";
+                foreach (string Value in new[] { "PC0*", "PC02" })
+                {
+                    if (Value == "PC02")
+                        Panel.Add_Deny_Click();
+                    else
+                        Panel.Add_Allow_Click();
+                    Panel.Objects_ComboBox.Text = "PC_ComputerName";
+                    Panel.Values_ComboBox.Text = Value;
+                    Panel.ADD_Button.PerformClick();
+                }
+                Assert.Equal(new[] { "100_Exclude_PC_ComputerName=PC02", "50_Include_PC_ComputerName=PC0*" }, Rules("Alpha"));
+                Panel.DGV.CurrentCell = Panel.DGV[0, 1];
+                Panel.DGV.Rows[1].Selected = true;
+                Panel.Assign_Up_Button.PerformClick();
+                Assert.Equal(new[] { "100_Include_PC_ComputerName=PC0*", "50_Exclude_PC_ComputerName=PC02" }, Rules("Alpha"));
+                Assert.Equal(Rules("Alpha"), Grid_Rules(Panel));
+                Panel.DGV.Rows[0].Selected = true;
+                Panel.Assign_Remove_Button.PerformClick();
+                Assert.Equal(new[] { "100_Include_PC_ComputerName=PC0*" }, Rules("Alpha"));
+                Assert.Equal(Rules("Alpha"), Grid_Rules(Panel));
+            }
+            finally
+            {
+                Main.Close();
+            }
+        }
+
         [Fact]
         public void Tasks_Are_Made_With_Items_Ordered_Redeployed_Jumped_To_And_Deleted()
         {
