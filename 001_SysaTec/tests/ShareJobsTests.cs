@@ -136,6 +136,55 @@ namespace SysaTec.Tests
         }
 
         [Fact]
+        public void Assignment_Objects_Are_Defined_Edited_And_Deleted_Once_Unused()
+        {
+            var Main = Open_Main(Alpha_Task);
+            try
+            {
+                Main.TreeView1.SelectedNode = Main.TreeView1.Nodes[2].Nodes["Schedule_Objects_Systems"];
+                var Panel = Main.Schedule_Object_System_Panel;
+                Panel.Sch_Obj_Add.PerformClick();
+                var Details = My.MyProject.Forms.Schedule_Form;
+                Details.Sch_Name_TextBox.Text = "Office";
+                Details.Sch_Type_ComboBox.Text = "Environment Variable";
+                Details.Sch_Definition_Textbox.Text = "LOCATION";
+                Details.Available_Values_TextBox.Lines = new[] { "HQ", "Branch" };
+                Details.OK_Button.PerformClick();
+                Assert.Equal("LOCATION", Ini("Schedule_Translation", "Office"));
+                Assert.Equal("Environment Variable", Ini("Schedule_Translation_Type", "Office"));
+                Assert.Equal("HQ;Branch", Ini("Schedule_Translation_Available_Values", "Office"));
+
+                var Row = Panel.Schedule_Obj_ListView.Items.Cast<ListViewItem>().Single(Item => Item.Text == "Office");
+                Row.Selected = true;
+                Panel.Schedule_Obj_ListView.FocusedItem = Row;
+                Panel.Sch_Obj_Details.PerformClick();
+                Details = My.MyProject.Forms.Schedule_Form;
+                Assert.Equal("LOCATION", Details.Sch_Definition_Textbox.Text);
+                Details.Sch_Description_TextBox.Text = "Where the PC stands";
+                Details.OK_Button.PerformClick();
+                Assert.Equal("Where the PC stands", Ini("Schedule_Translation_Description", "Office"));
+
+                Save_Data.Save_Task_Assignment(true, "Alpha", "Office", "HQ", true, 100);
+                Row = Panel.Schedule_Obj_ListView.Items.Cast<ListViewItem>().Single(Item => Item.Text == "Office");
+                Row.Selected = true;
+                Panel.Schedule_Obj_ListView.FocusedItem = Row;
+                using (Answering(DialogResult.OK))
+                {
+                    Panel.Sch_Obj_Delete.PerformClick();
+                }
+                Assert.Equal("LOCATION", Ini("Schedule_Translation", "Office"));
+                Save_Data.Delete_Task_Assignment(true, "Alpha", "Office", "HQ", true, 100);
+                Panel.Sch_Obj_Delete.PerformClick();
+                Assert.Equal("", Ini("Schedule_Translation", "Office"));
+                Assert.DoesNotContain("Office", Panel.Schedule_Obj_ListView.Items.Cast<ListViewItem>().Select(Item => Item.Text));
+            }
+            finally
+            {
+                Main.Close();
+            }
+        }
+
+        [Fact]
         public void Tasks_Are_Made_With_Items_Ordered_Redeployed_Jumped_To_And_Deleted()
         {
             var Main = Open_Main();
