@@ -40,7 +40,7 @@ Partial Class Inventory_Systems_Updates_Class
         Me.The_DataGridView = New System.Windows.Forms.DataGridView
         Me.Excel_Button = New System.Windows.Forms.Button
         Me.Refresh_Button = New System.Windows.Forms.Button
-        Me.Sys_WUTableAdapter = New SysaTec.Asset_DatasetTableAdapters.Sys_WUTableAdapter
+        Me.Sys_WUTableAdapter = New SysaTec.Asset_DatasetTableAdapters.WU_SysTableAdapter
         Me.SystemsTableAdapter = New SysaTec.Asset_DatasetTableAdapters.SystemsTableAdapter
         Me.SystemName = New System.Windows.Forms.DataGridViewLinkColumn
         Me.IsInstalledDataGridViewCheckBoxColumn = New System.Windows.Forms.DataGridViewCheckBoxColumn
@@ -148,7 +148,7 @@ Partial Class Inventory_Systems_Updates_Class
         '
         'SysWUBindingSource
         '
-        Me.SysWUBindingSource.DataMember = "Sys_WU"
+        Me.SysWUBindingSource.DataMember = "WU_Sys"
         Me.SysWUBindingSource.DataSource = Me.Asset_Dataset
         '
         'The_DataGridView
@@ -374,7 +374,7 @@ Partial Class Inventory_Systems_Updates_Class
     Friend WithEvents Refresh_Button As System.Windows.Forms.Button
     Friend WithEvents SysWUBindingSource As System.Windows.Forms.BindingSource
     Friend WithEvents Asset_Dataset As SysaTec.Asset_Dataset
-    Friend WithEvents Sys_WUTableAdapter As SysaTec.Asset_DatasetTableAdapters.Sys_WUTableAdapter
+    Friend WithEvents Sys_WUTableAdapter As SysaTec.Asset_DatasetTableAdapters.WU_SysTableAdapter
     Friend WithEvents SystemsBindingSource As System.Windows.Forms.BindingSource
     Friend WithEvents SystemsTableAdapter As SysaTec.Asset_DatasetTableAdapters.SystemsTableAdapter
     Friend WithEvents SystemName As System.Windows.Forms.DataGridViewLinkColumn

@@ -3,13 +3,13 @@ Public Class Inventory_Systems_Updates_Class
     Private Sub Inventory_Systems_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Status_Label.Text = ""
         ' The grid shares the main form's client context menu rather than owning one.
-        The_DataGridView.ContextMenuStrip = SOLMEREN_Deploy_Form.Systems_Panel.Clients_ContextMenu
+        The_DataGridView.ContextMenuStrip = My.Forms.SOLMEREN_Deploy_Form.Systems_Panel.Clients_ContextMenu
         If SQL_Data_OK Then
             Me.Cursor = Cursors.WaitCursor
             Me.Enabled = False
             ' Takes over the main form's Systems adapter, so later fills, including Refresh, go
             ' through that shared instance.
-            SystemsTableAdapter = SOLMEREN_Deploy_Form.SystemsTableAdapter
+            SystemsTableAdapter = My.Forms.SOLMEREN_Deploy_Form.SystemsTableAdapter
             SystemsTableAdapter.Fill(Asset_Dataset.Systems)
             Me.Cursor = Cursors.Default
             Me.Enabled = True
@@ -27,11 +27,14 @@ Public Class Inventory_Systems_Updates_Class
         If SQL_Data_OK Then
             Try
                 If SysUpd_Managed_RadioButton.Checked = True Then
-                    Sys_WUTableAdapter.FillBy_SystemName_Managed(Asset_Dataset.Sys_WU, Systems_Updates_ComboBox.Text)
+                    Sys_WUTableAdapter.FillBy_SystemName(Asset_Dataset.WU_Sys, Systems_Updates_ComboBox.Text)
+                    SysWUBindingSource.Filter = "IsManagedServer = True"
                 ElseIf SysUpd_MS_RadioButton.Checked = True Then
-                    Sys_WUTableAdapter.FillBy_SystemName_MsUpdate(Asset_Dataset.Sys_WU, Systems_Updates_ComboBox.Text)
+                    Sys_WUTableAdapter.FillBy_SystemName(Asset_Dataset.WU_Sys, Systems_Updates_ComboBox.Text)
+                    SysWUBindingSource.Filter = "IsWindowsUpdate = True"
                 ElseIf SysUpd_Both_RadioButton.Checked = True Then
-                    Sys_WUTableAdapter.FillBy_SystemName(Asset_Dataset.Sys_WU, Systems_Updates_ComboBox.Text)
+                    Sys_WUTableAdapter.FillBy_SystemName(Asset_Dataset.WU_Sys, Systems_Updates_ComboBox.Text)
+                    SysWUBindingSource.RemoveFilter()
                 End If
                 The_DataGridView.Refresh()
             Catch ex As Exception
@@ -100,7 +103,7 @@ Public Class Inventory_Systems_Updates_Class
             Status_Label.Text = "Read Data"
             ' Fills the whole table. The call after the Try then narrows it to the selected
             ' system, and runs even when this fill fails.
-            Sys_WUTableAdapter.Fill(Asset_Dataset.Sys_WU)
+            Sys_WUTableAdapter.Fill(Asset_Dataset.WU_Sys)
             SystemsTableAdapter.Fill(Asset_Dataset.Systems)
             Status_Label.Text = "Data Read OK"
             Me.Cursor = Cursors.Default
