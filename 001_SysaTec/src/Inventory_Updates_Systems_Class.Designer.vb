@@ -51,7 +51,7 @@ Partial Class Inventory_Updates_Systems_Class
         Me.Excel_Button = New System.Windows.Forms.Button()
         Me.Refresh_Button = New System.Windows.Forms.Button()
         Me.WU_SysTableAdapter = New SysaTec.Asset_DatasetTableAdapters.WU_SysTableAdapter()
-        Me.WUTableAdapter = New SysaTec.Asset_DatasetTableAdapters.WUTableAdapter()
+        Me.WUTableAdapter = New SysaTec.Asset_DatasetTableAdapters.WU_SysTableAdapter()
         CType(Me.The_DataGridView, System.ComponentModel.ISupportInitialize).BeginInit()
         CType(Me.WUSysBindingSource, System.ComponentModel.ISupportInitialize).BeginInit()
         CType(Me.Asset_Dataset, System.ComponentModel.ISupportInitialize).BeginInit()
@@ -276,8 +276,7 @@ Partial Class Inventory_Updates_Systems_Class
         '
         'WUBindingSource
         '
-        Me.WUBindingSource.DataMember = "WU"
-        Me.WUBindingSource.DataSource = Me.Asset_Dataset
+        Me.WUBindingSource.DataSource = New System.Data.DataTable("WU")
         '
         'Excel_Button
         '
@@ -351,7 +350,7 @@ Partial Class Inventory_Updates_Systems_Class
     Friend WithEvents Asset_Dataset As SysaTec.Asset_Dataset
     Friend WithEvents WU_SysTableAdapter As SysaTec.Asset_DatasetTableAdapters.WU_SysTableAdapter
     Friend WithEvents WUBindingSource As System.Windows.Forms.BindingSource
-    Friend WithEvents WUTableAdapter As SysaTec.Asset_DatasetTableAdapters.WUTableAdapter
+    Friend WithEvents WUTableAdapter As SysaTec.Asset_DatasetTableAdapters.WU_SysTableAdapter
     Friend WithEvents SystemName As System.Windows.Forms.DataGridViewLinkColumn
     Friend WithEvents IsInstalled As System.Windows.Forms.DataGridViewCheckBoxColumn
     Friend WithEvents DataGridViewTextBoxColumn100 As System.Windows.Forms.DataGridViewTextBoxColumn

@@ -6,14 +6,14 @@ Public Class Inventory_Updates_Systems_Class
     Private Sub Inventory_Systems_Load(sender As Object, e As EventArgs) Handles MyBase.Load
 
         Status_Label.Text = ""
-        Me.The_DataGridView.ContextMenuStrip = SOLMEREN_Deploy_Form.Systems_Panel.Clients_ContextMenu
+        Me.The_DataGridView.ContextMenuStrip = My.Forms.SOLMEREN_Deploy_Form.Systems_Panel.Clients_ContextMenu
 
         If SQL_Data_OK Then
             Me.Cursor = Cursors.WaitCursor
             Me.Enabled = False
             ' Only the update list is loaded here; the machine grid fills once the combo box is
             ' visible.
-            Me.WUTableAdapter.Fill(Me.Asset_Dataset.WU)
+            Me.WUTableAdapter.Fill_Update_List(Me.WUBindingSource.DataSource, False)
 
             Me.Cursor = Cursors.Default
             Me.Enabled = True
@@ -74,7 +74,7 @@ Public Class Inventory_Updates_Systems_Class
     ''' Reordering a column stores the layout in the user settings and flags them as changed.
     ''' </summary>
     Private Sub WU_Sys_DataGridView_ColumnDisplayIndexChanged(sender As Object, e As DataGridViewColumnEventArgs) Handles The_DataGridView.ColumnDisplayIndexChanged
-        Get_DatagridView_Status(The_DataGridView, User_Settings.Columns_WU_Sys_DataGridView)
+        Get_DatagridView_Status(The_DataGridView, User_Settings.Columns_WU_Title_DataGridView)
         User_Settings.Changes = True
     End Sub
 
@@ -87,7 +87,7 @@ Public Class Inventory_Updates_Systems_Class
             Me.Cursor = Cursors.WaitCursor
             Me.Enabled = False
             Status_Label.Text = "Read Data"
-            Me.WUTableAdapter.Fill(Me.Asset_Dataset.WU)
+            Me.WUTableAdapter.Fill_Update_List(Me.WUBindingSource.DataSource, False)
             Me.WU_SysTableAdapter.Fill(Me.Asset_Dataset.WU_Sys)
             Status_Label.Text = "Data Read OK"
             Me.Cursor = Cursors.Default
@@ -126,7 +126,7 @@ Public Class Inventory_Updates_Systems_Class
                 Select Case e.ColumnIndex
 
                     Case The_DataGridView.Columns("SystemName").Index
-                        Initiate_Action(True, The_DataGridView("SystemName", e.RowIndex).Value, Client_Actions.CMD, Status_Label)
+                        Initiate_Action(True, The_DataGridView("SystemName", e.RowIndex).Value, Client_Actions.Inventory, Status_Label)
 
                     Case The_DataGridView.Columns("MoreInfoUrl").Index
                         Process.Start(The_DataGridView("MoreInfoUrl", e.RowIndex).Value)
