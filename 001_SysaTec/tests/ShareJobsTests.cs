@@ -184,6 +184,66 @@ namespace SysaTec.Tests
             }
         }
 
+        private static TreeNode Client(Clients_Class Panel, string Name)
+        {
+            return Panel.Clients_TreeView.Nodes.Cast<TreeNode>().Single(Node => Node.Text.StartsWith(Name));
+        }
+
+        private static void Only_Checked(Clients_Class Panel, string Name)
+        {
+            foreach (TreeNode Node in Panel.Clients_TreeView.Nodes)
+                Node.Checked = Node.Text.StartsWith(Name);
+        }
+
+        [Fact]
+        public void Client_Actions_Redeploy_Copy_Paste_Blacklist_And_Show_The_Log()
+        {
+            var Main = Open_Main(Alpha_Task + "100_Include_PC_ComputerName=PC01\r\n");
+            File.WriteAllText(Share + "/Status/PC01/System.Ini", "[Tasks]\r\nAlpha=1000000\r\n");
+            File.WriteAllText(Share + "/Status/PC01/System.Log", "Alpha started\r\nAlpha done\r\n");
+            try
+            {
+                Main.TreeView1.SelectedNode = Main.TreeView1.Nodes["Clients"].Nodes["Systems"];
+                Application.DoEvents();
+                var Panel = Main.Systems_Panel;
+                Only_Checked(Panel, "PC01");
+                var Answers = Answering(DialogResult.OK);
+                Panel.Client_ToolStrip_Copy_Button.PerformClick();
+                Only_Checked(Panel, "PC02");
+                Panel.Client_ToolStrip_Paste_Button.PerformClick();
+                Assert.Equal(new[] { "0_Include_PC_ComputerName=PC02", "100_Include_PC_ComputerName=PC01" }, Rules("Alpha"));
+
+                Only_Checked(Panel, "PC01");
+                Panel.Client_ToolStrip_Redeploy_Button.PerformClick();
+                var Redeploy = Open_Form<Redeploy_Form>();
+                Assert.StartsWith("*** ALL Tasks ***", Redeploy.Select_Task.Text);
+                Redeploy.Task_Items_ListView.Items[0].Checked = true;
+                Redeploy.Apply_Button.PerformClick();
+                Assert.Equal("", Ini("Tasks", "Alpha", @"\Status\PC01\System.Ini"));
+
+                Only_Checked(Panel, "PC02");
+                Panel.Client_ToolStrip_Blacklist_Button.PerformClick();
+                Assert.Equal("True", Ini("BlackList", "PC02", @"\Schedule\BlackList.Ini"));
+                Assert.Equal(System.Drawing.Color.Gray, Client(Panel, "PC02").BackColor);
+
+                Only_Checked(Panel, "PC01");
+                Panel.Client_ToolStrip_Log_Button.PerformClick();
+                Class_Client_Log Log = null;
+                for (int i = 0; i < 100 && (Log == null || Log.System_Log_ListView.Items.Count < 2); i++)
+                {
+                    System.Threading.Thread.Sleep(50);
+                    Log = Application.OpenForms.OfType<Class_Client_Log>().FirstOrDefault();
+                }
+                Assert.Equal(new[] { "Alpha started", "Alpha done" }, Log.System_Log_ListView.Items.Cast<ListViewItem>().Select(Line => Line.Text));
+                Log.Invoke((Action)Log.Close);
+                Answers.Dispose();
+            }
+            finally
+            {
+                Main.Close();
+            }
+        }
+
         [Fact]
         public void Tasks_Are_Made_With_Items_Ordered_Redeployed_Jumped_To_And_Deleted()
         {
