@@ -164,7 +164,7 @@ namespace SysaTec
             // 
             // Sunday_WOL_End_Time
             // 
-            Sunday_WOL_End_Time.CustomFormat = "     HH:mm";
+            Sunday_WOL_End_Time.CustomFormat = "HH:mm";
             Sunday_WOL_End_Time.Enabled = false;
             Sunday_WOL_End_Time.Format = DateTimePickerFormat.Custom;
             Sunday_WOL_End_Time.Location = new System.Drawing.Point(167, 215);
@@ -177,7 +177,7 @@ namespace SysaTec
             // 
             // Sunday_WOL_Start_Time
             // 
-            Sunday_WOL_Start_Time.CustomFormat = "     HH:mm";
+            Sunday_WOL_Start_Time.CustomFormat = "HH:mm";
             Sunday_WOL_Start_Time.Enabled = false;
             Sunday_WOL_Start_Time.Format = DateTimePickerFormat.Custom;
             Sunday_WOL_Start_Time.Location = new System.Drawing.Point(83, 215);
@@ -190,7 +190,7 @@ namespace SysaTec
             // 
             // Saturday_WOL_End_Time
             // 
-            Saturday_WOL_End_Time.CustomFormat = "     HH:mm";
+            Saturday_WOL_End_Time.CustomFormat = "HH:mm";
             Saturday_WOL_End_Time.Enabled = false;
             Saturday_WOL_End_Time.Format = DateTimePickerFormat.Custom;
             Saturday_WOL_End_Time.Location = new System.Drawing.Point(167, 189);
@@ -203,7 +203,7 @@ namespace SysaTec
             // 
             // Saturday_WOL_Start_Time
             // 
-            Saturday_WOL_Start_Time.CustomFormat = "     HH:mm";
+            Saturday_WOL_Start_Time.CustomFormat = "HH:mm";
             Saturday_WOL_Start_Time.Enabled = false;
             Saturday_WOL_Start_Time.Format = DateTimePickerFormat.Custom;
             Saturday_WOL_Start_Time.Location = new System.Drawing.Point(83, 189);
@@ -216,7 +216,7 @@ namespace SysaTec
             // 
             // Friday_WOL_End_Time
             // 
-            Friday_WOL_End_Time.CustomFormat = "     HH:mm";
+            Friday_WOL_End_Time.CustomFormat = "HH:mm";
             Friday_WOL_End_Time.Enabled = false;
             Friday_WOL_End_Time.Format = DateTimePickerFormat.Custom;
             Friday_WOL_End_Time.Location = new System.Drawing.Point(167, 165);
@@ -229,7 +229,7 @@ namespace SysaTec
             // 
             // Friday_WOL_Start_Time
             // 
-            Friday_WOL_Start_Time.CustomFormat = "     HH:mm";
+            Friday_WOL_Start_Time.CustomFormat = "HH:mm";
             Friday_WOL_Start_Time.Enabled = false;
             Friday_WOL_Start_Time.Format = DateTimePickerFormat.Custom;
             Friday_WOL_Start_Time.Location = new System.Drawing.Point(83, 165);
@@ -242,7 +242,7 @@ namespace SysaTec
             // 
             // Thursday_WOL_End_Time
             // 
-            Thursday_WOL_End_Time.CustomFormat = "     HH:mm";
+            Thursday_WOL_End_Time.CustomFormat = "HH:mm";
             Thursday_WOL_End_Time.Enabled = false;
             Thursday_WOL_End_Time.Format = DateTimePickerFormat.Custom;
             Thursday_WOL_End_Time.Location = new System.Drawing.Point(167, 139);
@@ -255,7 +255,7 @@ namespace SysaTec
             // 
             // Thursday_WOL_Start_Time
             // 
-            Thursday_WOL_Start_Time.CustomFormat = "     HH:mm";
+            Thursday_WOL_Start_Time.CustomFormat = "HH:mm";
             Thursday_WOL_Start_Time.Enabled = false;
             Thursday_WOL_Start_Time.Format = DateTimePickerFormat.Custom;
             Thursday_WOL_Start_Time.Location = new System.Drawing.Point(83, 139);
@@ -268,7 +268,7 @@ namespace SysaTec
             // 
             // Wednsday_WOL_End_Time
             // 
-            Wednsday_WOL_End_Time.CustomFormat = "     HH:mm";
+            Wednsday_WOL_End_Time.CustomFormat = "HH:mm";
             Wednsday_WOL_End_Time.Enabled = false;
             Wednsday_WOL_End_Time.Format = DateTimePickerFormat.Custom;
             Wednsday_WOL_End_Time.Location = new System.Drawing.Point(167, 113);
@@ -281,7 +281,7 @@ namespace SysaTec
             // 
             // Wednsday_WOL_Start_Time
             // 
-            Wednsday_WOL_Start_Time.CustomFormat = "     HH:mm";
+            Wednsday_WOL_Start_Time.CustomFormat = "HH:mm";
             Wednsday_WOL_Start_Time.Enabled = false;
             Wednsday_WOL_Start_Time.Format = DateTimePickerFormat.Custom;
             Wednsday_WOL_Start_Time.Location = new System.Drawing.Point(83, 113);
@@ -294,7 +294,7 @@ namespace SysaTec
             // 
             // Tuesday_WOL_End_Time
             // 
-            Tuesday_WOL_End_Time.CustomFormat = "     HH:mm";
+            Tuesday_WOL_End_Time.CustomFormat = "HH:mm";
             Tuesday_WOL_End_Time.Enabled = false;
             Tuesday_WOL_End_Time.Format = DateTimePickerFormat.Custom;
             Tuesday_WOL_End_Time.Location = new System.Drawing.Point(167, 87);
@@ -307,7 +307,7 @@ namespace SysaTec
             // 
             // Tuesday_WOL_Start_Time
             // 
-            Tuesday_WOL_Start_Time.CustomFormat = "     HH:mm";
+            Tuesday_WOL_Start_Time.CustomFormat = "HH:mm";
             Tuesday_WOL_Start_Time.Enabled = false;
             Tuesday_WOL_Start_Time.Format = DateTimePickerFormat.Custom;
             Tuesday_WOL_Start_Time.Location = new System.Drawing.Point(83, 87);
@@ -320,7 +320,7 @@ namespace SysaTec
             // 
             // Monday_WOL_End_Time
             // 
-            Monday_WOL_End_Time.CustomFormat = "     HH:mm";
+            Monday_WOL_End_Time.CustomFormat = "HH:mm";
             Monday_WOL_End_Time.Enabled = false;
             Monday_WOL_End_Time.Format = DateTimePickerFormat.Custom;
             Monday_WOL_End_Time.Location = new System.Drawing.Point(167, 61);
@@ -333,7 +333,7 @@ namespace SysaTec
             // 
             // Monday_WOL_Start_Time
             // 
-            Monday_WOL_Start_Time.CustomFormat = "     HH:mm";
+            Monday_WOL_Start_Time.CustomFormat = "HH:mm";
             Monday_WOL_Start_Time.Enabled = false;
             Monday_WOL_Start_Time.Format = DateTimePickerFormat.Custom;
             Monday_WOL_Start_Time.Location = new System.Drawing.Point(83, 61);
@@ -346,7 +346,7 @@ namespace SysaTec
             // 
             // All_WOL_End_Time
             // 
-            All_WOL_End_Time.CustomFormat = "     HH:mm";
+            All_WOL_End_Time.CustomFormat = "HH:mm";
             All_WOL_End_Time.Enabled = false;
             All_WOL_End_Time.Format = DateTimePickerFormat.Custom;
             All_WOL_End_Time.Location = new System.Drawing.Point(167, 35);
@@ -359,7 +359,7 @@ namespace SysaTec
             // 
             // All_WOL_Start_Time
             // 
-            All_WOL_Start_Time.CustomFormat = "     HH:mm";
+            All_WOL_Start_Time.CustomFormat = "HH:mm";
             All_WOL_Start_Time.Enabled = false;
             All_WOL_Start_Time.Format = DateTimePickerFormat.Custom;
             All_WOL_Start_Time.Location = new System.Drawing.Point(83, 35);
@@ -527,7 +527,7 @@ namespace SysaTec
             // 
             // Sunday_DW_End_Time
             // 
-            Sunday_DW_End_Time.CustomFormat = "     HH:mm";
+            Sunday_DW_End_Time.CustomFormat = "HH:mm";
             Sunday_DW_End_Time.Enabled = false;
             Sunday_DW_End_Time.Format = DateTimePickerFormat.Custom;
             Sunday_DW_End_Time.Location = new System.Drawing.Point(167, 215);
@@ -540,7 +540,7 @@ namespace SysaTec
             // 
             // Sunday_DW_Start_Time
             // 
-            Sunday_DW_Start_Time.CustomFormat = "     HH:mm";
+            Sunday_DW_Start_Time.CustomFormat = "HH:mm";
             Sunday_DW_Start_Time.Enabled = false;
             Sunday_DW_Start_Time.Format = DateTimePickerFormat.Custom;
             Sunday_DW_Start_Time.Location = new System.Drawing.Point(83, 215);
@@ -553,7 +553,7 @@ namespace SysaTec
             // 
             // Saturday_DW_End_Time
             // 
-            Saturday_DW_End_Time.CustomFormat = "     HH:mm";
+            Saturday_DW_End_Time.CustomFormat = "HH:mm";
             Saturday_DW_End_Time.Enabled = false;
             Saturday_DW_End_Time.Format = DateTimePickerFormat.Custom;
             Saturday_DW_End_Time.Location = new System.Drawing.Point(167, 189);
@@ -566,7 +566,7 @@ namespace SysaTec
             // 
             // Saturday_DW_Start_Time
             // 
-            Saturday_DW_Start_Time.CustomFormat = "     HH:mm";
+            Saturday_DW_Start_Time.CustomFormat = "HH:mm";
             Saturday_DW_Start_Time.Enabled = false;
             Saturday_DW_Start_Time.Format = DateTimePickerFormat.Custom;
             Saturday_DW_Start_Time.Location = new System.Drawing.Point(83, 189);
@@ -579,7 +579,7 @@ namespace SysaTec
             // 
             // Friday_DW_End_Time
             // 
-            Friday_DW_End_Time.CustomFormat = "     HH:mm";
+            Friday_DW_End_Time.CustomFormat = "HH:mm";
             Friday_DW_End_Time.Enabled = false;
             Friday_DW_End_Time.Format = DateTimePickerFormat.Custom;
             Friday_DW_End_Time.Location = new System.Drawing.Point(167, 165);
@@ -592,7 +592,7 @@ namespace SysaTec
             // 
             // Friday_DW_Start_Time
             // 
-            Friday_DW_Start_Time.CustomFormat = "     HH:mm";
+            Friday_DW_Start_Time.CustomFormat = "HH:mm";
             Friday_DW_Start_Time.Enabled = false;
             Friday_DW_Start_Time.Format = DateTimePickerFormat.Custom;
             Friday_DW_Start_Time.Location = new System.Drawing.Point(83, 165);
@@ -605,7 +605,7 @@ namespace SysaTec
             // 
             // Thursday_DW_End_Time
             // 
-            Thursday_DW_End_Time.CustomFormat = "     HH:mm";
+            Thursday_DW_End_Time.CustomFormat = "HH:mm";
             Thursday_DW_End_Time.Enabled = false;
             Thursday_DW_End_Time.Format = DateTimePickerFormat.Custom;
             Thursday_DW_End_Time.Location = new System.Drawing.Point(167, 139);
@@ -618,7 +618,7 @@ namespace SysaTec
             // 
             // Thursday_DW_Start_Time
             // 
-            Thursday_DW_Start_Time.CustomFormat = "     HH:mm";
+            Thursday_DW_Start_Time.CustomFormat = "HH:mm";
             Thursday_DW_Start_Time.Enabled = false;
             Thursday_DW_Start_Time.Format = DateTimePickerFormat.Custom;
             Thursday_DW_Start_Time.Location = new System.Drawing.Point(83, 139);
@@ -631,7 +631,7 @@ namespace SysaTec
             // 
             // Wednsday_DW_End_Time
             // 
-            Wednsday_DW_End_Time.CustomFormat = "     HH:mm";
+            Wednsday_DW_End_Time.CustomFormat = "HH:mm";
             Wednsday_DW_End_Time.Enabled = false;
             Wednsday_DW_End_Time.Format = DateTimePickerFormat.Custom;
             Wednsday_DW_End_Time.Location = new System.Drawing.Point(167, 113);
@@ -644,7 +644,7 @@ namespace SysaTec
             // 
             // Wednsday_DW_Start_Time
             // 
-            Wednsday_DW_Start_Time.CustomFormat = "     HH:mm";
+            Wednsday_DW_Start_Time.CustomFormat = "HH:mm";
             Wednsday_DW_Start_Time.Enabled = false;
             Wednsday_DW_Start_Time.Format = DateTimePickerFormat.Custom;
             Wednsday_DW_Start_Time.Location = new System.Drawing.Point(83, 113);
@@ -657,7 +657,7 @@ namespace SysaTec
             // 
             // Tuesday_DW_End_Time
             // 
-            Tuesday_DW_End_Time.CustomFormat = "     HH:mm";
+            Tuesday_DW_End_Time.CustomFormat = "HH:mm";
             Tuesday_DW_End_Time.Enabled = false;
             Tuesday_DW_End_Time.Format = DateTimePickerFormat.Custom;
             Tuesday_DW_End_Time.Location = new System.Drawing.Point(167, 87);
@@ -670,7 +670,7 @@ namespace SysaTec
             // 
             // Tuesday_DW_Start_Time
             // 
-            Tuesday_DW_Start_Time.CustomFormat = "     HH:mm";
+            Tuesday_DW_Start_Time.CustomFormat = "HH:mm";
             Tuesday_DW_Start_Time.Enabled = false;
             Tuesday_DW_Start_Time.Format = DateTimePickerFormat.Custom;
             Tuesday_DW_Start_Time.Location = new System.Drawing.Point(83, 87);
@@ -683,7 +683,7 @@ namespace SysaTec
             // 
             // Monday_DW_End_Time
             // 
-            Monday_DW_End_Time.CustomFormat = "     HH:mm";
+            Monday_DW_End_Time.CustomFormat = "HH:mm";
             Monday_DW_End_Time.Enabled = false;
             Monday_DW_End_Time.Format = DateTimePickerFormat.Custom;
             Monday_DW_End_Time.Location = new System.Drawing.Point(167, 61);
@@ -696,7 +696,7 @@ namespace SysaTec
             // 
             // Monday_DW_Start_Time
             // 
-            Monday_DW_Start_Time.CustomFormat = "     HH:mm";
+            Monday_DW_Start_Time.CustomFormat = "HH:mm";
             Monday_DW_Start_Time.Enabled = false;
             Monday_DW_Start_Time.Format = DateTimePickerFormat.Custom;
             Monday_DW_Start_Time.Location = new System.Drawing.Point(83, 61);
@@ -709,7 +709,7 @@ namespace SysaTec
             // 
             // All_DW_End_Time
             // 
-            All_DW_End_Time.CustomFormat = "     HH:mm";
+            All_DW_End_Time.CustomFormat = "HH:mm";
             All_DW_End_Time.Format = DateTimePickerFormat.Custom;
             All_DW_End_Time.Location = new System.Drawing.Point(167, 35);
             All_DW_End_Time.MinDate = new DateTime(1900, 1, 1, 0, 0, 0, 0);
@@ -721,7 +721,7 @@ namespace SysaTec
             // 
             // All_DW_Start_Time
             // 
-            All_DW_Start_Time.CustomFormat = "     HH:mm";
+            All_DW_Start_Time.CustomFormat = "HH:mm";
             All_DW_Start_Time.Format = DateTimePickerFormat.Custom;
             All_DW_Start_Time.Location = new System.Drawing.Point(83, 35);
             All_DW_Start_Time.MinDate = new DateTime(1900, 1, 1, 0, 0, 0, 0);

@@ -244,6 +244,73 @@ namespace SysaTec.Tests
             }
         }
 
+        /// <summary>
+        /// Opens a settings page from its node under Preferences and returns its content control.
+        /// </summary>
+        private static T Page<T>(SOLMEREN_Deploy_Form Main, Global_Preferences.Content_Types Content) where T : Control
+        {
+            Main.TreeView1.SelectedNode = Main.TreeView1.Nodes["Settings"].Nodes["Preferences"].Nodes[Content.ToString()];
+            Application.DoEvents();
+            Func<Control, System.Collections.Generic.IEnumerable<Control>> All = null;
+            All = Parent => Parent.Controls.Cast<Control>().SelectMany(Child => new[] { Child }.Concat(All(Child)));
+            return All(My.MyProject.Forms.Global_Preferences).OfType<T>().First();
+        }
+
+        private static void Apply_And_Close()
+        {
+            My.MyProject.Forms.Global_Preferences.Apply_Button.PerformClick();
+            My.MyProject.Forms.Global_Preferences.Close();
+            Application.DoEvents();
+        }
+
+        [Fact]
+        public void Preferences_And_Each_Settings_Page_Save_And_Read_Back()
+        {
+            var Main = Open_Main();
+            try
+            {
+                Main.TreeView1.SelectedNode = Main.TreeView1.Nodes["Settings"].Nodes["Preferences"];
+                var Preferences = Main.Preferences_Panel;
+                Preferences.Deploy_Domain_TextBox.Text = "lab.example";
+                Preferences.License_Key_TextBox.Text = "NOT-A-KEY";
+                Assert.Equal("Invalid", Preferences.License_Type_TextBox.Text);
+                Preferences.License_Key_TextBox.Text = "DEMO";
+                Preferences.Apply_Button.PerformClick();
+                Assert.Equal("lab.example", Ini("Deploy-Product-Information", "Deploy_Domain"));
+                Assert.Equal("DEMO", Ini("Deploy-Product-Information", "License_Key"));
+                Assert.Equal("lab.example", new Preferences_Class().Deploy_Domain_TextBox.Text);
+
+                Page<Maint_Window_Control>(Main, Global_Preferences.Content_Types.Windows).Grace_Count.Value = 3;
+                Apply_And_Close();
+                Page<SMTP_Control>(Main, Global_Preferences.Content_Types.SMTP).SMTP_Server_TextBox.Text = "127.0.0.1";
+                Apply_And_Close();
+                var Mail = Page<Mail_Control>(Main, Global_Preferences.Content_Types.eMail);
+                Mail.Mail_On_Success_CheckBox.Checked = true;
+                Mail.Success_To_TextBox.Text = "admin@lab.example";
+                Apply_And_Close();
+                Page<User_Exp_Control>(Main, Global_Preferences.Content_Types.User_Experience).Idle_Flashing_RadioButton.Checked = true;
+                Apply_And_Close();
+                Page<LDAP_Control>(Main, Global_Preferences.Content_Types.LDAP).LDAP_Computers_TextBox.Text = "OU=PCs,DC=lab";
+                Apply_And_Close();
+
+                Assert.Equal(3, Page<Maint_Window_Control>(Main, Global_Preferences.Content_Types.Windows).Grace_Count.Value);
+                My.MyProject.Forms.Global_Preferences.Close();
+                Assert.Equal("127.0.0.1", Page<SMTP_Control>(Main, Global_Preferences.Content_Types.SMTP).SMTP_Server_TextBox.Text);
+                My.MyProject.Forms.Global_Preferences.Close();
+                Assert.Equal("admin@lab.example", Page<Mail_Control>(Main, Global_Preferences.Content_Types.eMail).Success_To_TextBox.Text);
+                My.MyProject.Forms.Global_Preferences.Close();
+                Assert.True(Page<User_Exp_Control>(Main, Global_Preferences.Content_Types.User_Experience).Idle_Flashing_RadioButton.Checked);
+                My.MyProject.Forms.Global_Preferences.Close();
+                Assert.Equal("OU=PCs,DC=lab", Page<LDAP_Control>(Main, Global_Preferences.Content_Types.LDAP).LDAP_Computers_TextBox.Text);
+                My.MyProject.Forms.Global_Preferences.Close();
+                Assert.True(Main.Enabled);
+            }
+            finally
+            {
+                Main.Close();
+            }
+        }
+
         [Fact]
         public void Tasks_Are_Made_With_Items_Ordered_Redeployed_Jumped_To_And_Deleted()
         {
