@@ -60,22 +60,30 @@ namespace SysaTec.Tests
         }
 
         /// <summary>
-        /// The agent install stages its files on the client's admin share; with no setup files in
-        /// the share it logs the copy it could not make, to the path built from the client name.
+        /// The agent install stages the setup files and the worker on the client's admin share
+        /// and installs the worker there as a service with the setup command; the service call
+        /// (Windows only) fails here and the log says so.
         /// </summary>
         [Fact]
-        public void Agent_Install_Copies_To_The_Clients_Admin_Share_And_Logs_The_Failure()
+        public void Agent_Install_Stages_On_The_Admin_Share_And_Calls_The_Service_Manager()
         {
             string Share = New_Share();
+            string Setup = Path.Combine(Share, "Tasks", "System", "SOLMEREN-Deploy Agent", "Setup");
+            Directory.CreateDirectory(Setup);
+            File.WriteAllText(Path.Combine(Setup, "SOLMEREN-Agent Install.Bat"), "@echo off\r\n");
+            File.WriteAllText(Path.Combine(Setup, "SOLMEREN-Deploy Agent.Msi"), "");
             Module1.Agent_Install_Bat = Share + @"\Tasks\System\SOLMEREN-Deploy Agent\Setup\SOLMEREN-Agent Install.Bat";
+            Module1.Agent_MSI = Share + @"\Tasks\System\SOLMEREN-Deploy Agent\Setup\SOLMEREN-Deploy Agent.Msi";
             var Status = new Label();
             Assert.True(Clients.Initiate_Action(true, "localhost", Clients.Client_Actions.Agent_Install, ref Status));
             Assert.Equal("Remote action starting", Status.Text);
 
-            string Log = Wait_For(() => File.ReadAllText(Path.Combine(Share, "Status", "localhost", "System.Log")), "File Copy Error");
+            string Log = Wait_For(() => File.ReadAllText(Path.Combine(Share, "Status", "localhost", "System.Log")), "Start Error");
             Assert.Contains("Ping OK", Log);
-            Assert.Contains("To: " + Remote_Temp + @"\SOLMEREN-Agent Install.Bat", Log);
-            Assert.True(Directory.Exists(Remote_Temp));
+            Assert.Contains("Starting ... \"C:\\Program Files\\SOLMEREN-Deploy\\Temp\\SOLMEREN-Agent Install.Bat\" \"" + Share + "\"", Log);
+            Assert.Contains("Start Error advapi32.dll", Log);
+            Assert.True(File.Exists(Remote_Temp + @"\SOLMEREN-Agent Install.Bat"));
+            Assert.True(File.Exists(@"\\localhost\C$\Program Files\SOLMEREN-Deploy\Library\SOLMERENWorker.exe"));
         }
 
         /// <summary>
