@@ -312,6 +312,32 @@ namespace SysaTec.Tests
         }
 
         [Fact]
+        public void User_Paste_Finds_The_UserName_Rules_And_Targets_Lose_Their_Annotation()
+        {
+            var Main = Open_Main();
+            File.WriteAllText(Module1.User_Ini, "[Tasks]\r\nBeta=1000000\r\n[Beta]\r\n100_Include_UserName=alice\r\n");
+            try
+            {
+                Main.Assign_User_Panel.Load_Assignments_Task();
+                string Status = "";
+                Clients.Client_Copy("alice", false, ref Status);
+                Clients.Client_Paste("bob", false, ref Status);
+                Assert.Equal("bob", Ini("Beta", "0_Include_UserName", @"\Schedule\User.Ini"));
+
+                var Direct = new Assign_Direct_Form();
+                Direct.Target = new StringCollection { "PC01 --> alice" };
+                Direct.Target_Type = 2;
+                Direct.Show();
+                Assert.Equal("Assign Tasks to PC: PC01", Direct.Text);
+                Direct.Close();
+            }
+            finally
+            {
+                Main.Close();
+            }
+        }
+
+        [Fact]
         public void Tasks_Are_Made_With_Items_Ordered_Redeployed_Jumped_To_And_Deleted()
         {
             var Main = Open_Main();
@@ -328,6 +354,12 @@ namespace SysaTec.Tests
                     Editor.Task_Name_TextBox.Text = Name;
                     Editor.Description_TextBox.Text = Name + " task";
                     Assert.True(Editor.Save_Task());
+                }
+                var Again = new Task_Control(true, Task_Control.Task_Action_Types.Add, "", Main);
+                Again.Task_Name_TextBox.Text = "Alpha";
+                using (Answering(DialogResult.OK))
+                {
+                    Assert.False(Again.Save_Task());
                 }
                 Editor.Item_Add_Button.PerformClick();
                 var Details = My.MyProject.Forms.Task_Details_Form;
