@@ -490,7 +490,8 @@ namespace SysaTec
         }
 
         /// <summary>
-        /// A right click selects the node under the mouse, so the context menu acts on it.
+        /// A right click selects the node under the mouse, so the context menu acts on it and
+        /// offers what that node allows (a selection made in code skips the check in AfterSelect).
         /// </summary>
         private void Clients_TreeView_MouseDown(object sender, MouseEventArgs e)
         {
@@ -500,6 +501,7 @@ namespace SysaTec
                 if (The_Node != null)
                 {
                     Clients_TreeView.SelectedNode = The_Node;
+                    Clients_Buttons_Check();
                 }
             }
         }
