@@ -39,11 +39,14 @@ namespace SysaTec
             this.Namespace = "http://tempuri.org/Asset_Dataset.xsd";
             this.EnforceConstraints = true;
             this.SchemaSerializationMode = SchemaSerializationMode.IncludeSchema;
-            this.Tables.AddRange(new DataTable[] {
+            foreach (DataTable table in new DataTable[] {
                 new SystemsDataTable(), new Systems_UsersDataTable(), new CostCentersDataTable(), new PurchasesDataTable(),
                 new ManufacturersDataTable(), new VendorsDataTable(), new TasksDataTable(), new Sys_TaskActionsDataTable(),
                 new Distinct_SoftwareDataTable(), new SW_Installations_1DataTable(), new SW_Updates_1DataTable(),
-                new SW_Sys_Installations_1DataTable(), new Systems_SoftwareDataTable(), new WU_SysDataTable() });
+                new SW_Sys_Installations_1DataTable(), new Systems_SoftwareDataTable(), new WU_SysDataTable() })
+            {
+                this.Tables.Add(table);
+            }
             // As the designer makes them: relations for navigation and binding, no constraints.
             this.Relations.Add(new DataRelation("Systems_Users_FK00", this.Systems.Columns["Systems_ID"], this.Systems_Users.Columns["Systems_ID"], false));
             this.Relations.Add(new DataRelation("Systems_Software_FK02", this.Systems.Columns["Systems_ID"], this.Systems_Software.Columns["Systems_ID"], false));

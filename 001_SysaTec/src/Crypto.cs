@@ -13,6 +13,23 @@ namespace SysaTec
         public static Crypto i = new Crypto();
 
         /// <summary>
+        /// The counterpart of DecryptTripleDES, for the settings the console stores (the SQL
+        /// password).
+        /// </summary>
+        public string EncryptTripleDES(string Plain_Text, string Key)
+        {
+            using (var Hash = new MD5CryptoServiceProvider())
+            using (var DES = new TripleDESCryptoServiceProvider())
+            {
+                DES.Key = Hash.ComputeHash(Encoding.UTF8.GetBytes(Key));
+                DES.Mode = CipherMode.ECB;
+                DES.Padding = PaddingMode.PKCS7;
+                byte[] Buffer = Encoding.UTF8.GetBytes(Plain_Text);
+                return Convert.ToBase64String(DES.CreateEncryptor().TransformFinalBlock(Buffer, 0, Buffer.Length));
+            }
+        }
+
+        /// <summary>
         /// A text that does not decrypt under the passphrase gives "0", the count of a key that
         /// is not valid.
         /// </summary>

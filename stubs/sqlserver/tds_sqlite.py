@@ -249,6 +249,22 @@ def render(toks, rowcount=0):
     return " ".join(out)
 
 
+def name_select_items(toks):
+    """SELECT t.col, ... FROM: such an item gets AS col, so that ORDER BY col finds it as in SQL Server
+    (SQLite calls col ambiguous when two of the joined tables have it)."""
+    out, depth = [], 0
+    for n, t in enumerate(toks):
+        depth += (t.text == "(") - (t.text == ")")
+        if depth == 0 and t.up == "FROM":
+            return out + toks[n:]
+        out.append(t)
+        if (depth == 0 and t.kind in ("id", "br") and n >= 3 and toks[n - 1].text == "." and n + 1 < len(toks)
+                and (toks[n - 3].text == "," or toks[n - 3].up in ("SELECT", "DISTINCT"))
+                and (toks[n + 1].text == "," or toks[n + 1].up == "FROM")):
+            out += [Tok("id", "AS"), t]
+    return out
+
+
 def rewrite_create_table(toks):
     """CREATE TABLE in T-SQL -> SQLite: IDENTITY -> INTEGER PRIMARY KEY AUTOINCREMENT, text columns
     case-insensitive, datetime columns compared as dates, (max) and ON [PRIMARY] dropped.
@@ -454,6 +470,8 @@ class Session:
                 for s, e in zip([add] + commas, commas + [len(toks)]):
                     self.run_statement(toks[:add + 1] + toks[s + 1:e])
                 return
+        if kw == "SELECT":
+            toks = name_select_items(toks)
         if toks[-1].text.upper() == "[PRIMARY]" and toks[-2].up == "ON":
             toks = toks[:-2]
         try:

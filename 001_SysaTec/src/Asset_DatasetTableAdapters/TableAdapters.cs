@@ -508,7 +508,8 @@ namespace SysaTec.Asset_DatasetTableAdapters
 
         private static int Update_Rows(KeyValuePair<SqlDataAdapter, DataTable> Pair, DataViewRowState State, List<DataRow> Changed)
         {
-            DataRow[] Rows = Pair.Value.Select(null, null, State);
+            // A row inserted in this call reads as modified afterwards (its key came back): not again.
+            DataRow[] Rows = Pair.Value.Select(null, null, State).Except(Changed).ToArray();
             if (Rows.Length == 0)
             {
                 return 0;

@@ -44,12 +44,27 @@ namespace SysaTec.My
             private Import_Task_Form m_Import_Task_Form;
             private Task_Details_Form m_Task_Details_Form;
 
+            // Forms whose default instance is being made: a use of it from its own constructor
+            // (a panel's handler reaching the main window) fails instead of making another.
+            private static readonly System.Collections.Generic.HashSet<Type> m_FormBeingCreated = new System.Collections.Generic.HashSet<Type>();
+
             // A default instance is made on first use and made anew once it has been closed.
             private static T Create__Instance__<T>(T Instance) where T : Form, new()
             {
                 if (Instance == null || Instance.IsDisposed)
                 {
-                    return new T();
+                    if (!m_FormBeingCreated.Add(typeof(T)))
+                    {
+                        throw new InvalidOperationException("An error occurred creating the form. The form has a reference to itself in its constructor.");
+                    }
+                    try
+                    {
+                        return new T();
+                    }
+                    finally
+                    {
+                        m_FormBeingCreated.Remove(typeof(T));
+                    }
                 }
                 return Instance;
             }
