@@ -34,6 +34,7 @@ namespace SysaTec
             Add_Settings_Page(Global_Preferences.Content_Types.eMail, "eMail");
             Add_Settings_Page(Global_Preferences.Content_Types.User_Experience, "End User Experience");
             Add_Settings_Page(Global_Preferences.Content_Types.Remote_Control, "Remote Control");
+            Add_Settings_Page(Global_Preferences.Content_Types.SQL, "SQL");
             Add_Settings_Page(Global_Preferences.Content_Types.LDAP, "LDAP");
             Add_Settings_Page(Global_Preferences.Content_Types.UserRoles, "User Roles");
             Add_Settings_Page(Global_Preferences.Content_Types.UserAffinity, "User Affinity");
