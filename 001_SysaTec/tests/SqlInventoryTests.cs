@@ -127,9 +127,9 @@ namespace SysaTec.Tests
             New_Share();
             var Main = My.MyProject.Forms.SOLMEREN_Deploy_Form;
             Main.Show();
+            Main.TreeView1.SelectedNode = Main.TreeView1.Nodes["Settings"].Nodes["Preferences"].Nodes["SQL"];
+            Application.DoEvents();
             var Preferences = My.MyProject.Forms.Global_Preferences;
-            Preferences.Content = Global_Preferences.Content_Types.SQL;
-            Preferences.Show();
             var Page = Preferences.Controls.OfType<SQL_Control>().Single();
             Fill_SQL_Page(Page, SQL.Instance);
             Preferences.Apply_Button.PerformClick();
