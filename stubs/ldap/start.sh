@@ -6,7 +6,7 @@ set -e
 here=$(cd "$(dirname "$0")" && pwd)
 dir=${1:-/tmp/sysatec-ldap}
 port=${2:-3890}
-rm -rf "$dir"
+rm -rf "$dir/db"
 mkdir -p "$dir/db"
 sed "s#@DIR@#$dir#g" "$here/slapd.conf" > "$dir/slapd.conf"
 slapadd -q -f "$dir/slapd.conf" -l "$here/sample.ldif"
