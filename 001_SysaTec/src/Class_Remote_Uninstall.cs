@@ -1064,7 +1064,10 @@ namespace SysaTec
                 // satisfy the check in Log_RichTextBox_TextChanged.
                 Log_RichTextBox.Clear();
                 // Path, Filter and NotifyFilter are set before raising is enabled, so the watcher
-                // follows only this run's log file.
+                // follows only this run's log file. The designer leaves raising on; it is turned
+                // off first so that turning it on starts the watch anew (Mono does not move a
+                // running watch to a new path).
+                Log_FileSystemWatcher.EnableRaisingEvents = false;
                 Log_FileSystemWatcher.Path = Get_RemoteLogDir();
                 Log_FileSystemWatcher.Filter = The_Log;
                 Log_FileSystemWatcher.NotifyFilter = NotifyFilters.LastWrite;

@@ -117,5 +117,31 @@ namespace SysaTec.Tests
             Window.Close();
             Assert.False(File.Exists(Remote_Temp + @"\" + Window.The_Log));
         }
+    
+
+        /// <summary>
+        /// The uninstall window builds the Windows Installer command from the product code; its
+        /// log watcher ends the run at the return status and closing removes the run log.
+        /// </summary>
+        [Fact]
+        public void Remote_Uninstall_Builds_The_Msi_Command_And_Ends_At_The_Return_Status()
+        {
+            string Share = New_Share();
+            File.WriteAllText(Path.Combine(Share, "Library", "SOLMEREN-RemoteCommand.Bat"), "@echo off\r\n");
+            var Window = new Class_Remote_Uninstall { The_Target = "localhost", The_Product = "Editor", The_ProductCode = "{11111111-2222-3333-4444-555555555555}" };
+            Window.Show();
+            Assert.Equal("MsiExec.Exe /X {11111111-2222-3333-4444-555555555555} /QN REBOOT=ReallySuppress", Window.SOLMEREN_Command_TextBox.Text);
+            Window.Start_Button.PerformClick();
+            Assert.StartsWith("Remote Status: ", Window.Status_Label.Text);
+
+            string Run_Log = Remote_Temp + @"\" + typeof(Class_Remote_Uninstall).GetField("The_Log", System.Reflection.BindingFlags.NonPublic | System.Reflection.BindingFlags.Instance).GetValue(Window);
+            File.WriteAllText(Run_Log, "");
+            Wait_For(() => "", "(a while)", 2);
+            File.AppendAllText(Run_Log, "Remote Command Return Status 1603\r\n");
+            Func<string> System_Log = () => File.ReadAllText(Path.Combine(Share, "Status", "localhost", "System.Log"));
+            Assert.Contains("Remote Command Return Status 1603", Wait_For(System_Log, "Remote Uninstall Finish"));
+            Window.Close();
+            Assert.False(File.Exists(Run_Log));
+        }
     }
 }
