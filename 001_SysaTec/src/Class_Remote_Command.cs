@@ -93,6 +93,9 @@ namespace SysaTec
                 // The batch and the log are named by their path on the client, where the command runs.
                 string Command = "\"" + Module1.Local_Deploy_Share + "\\Temp\\SOLMEREN-RemoteCommand.Bat\" " + Command_TextBox.Text + " >>\"" + Module1.Local_Deploy_Share + "\\Temp\\" + The_Log + "\" 2>>&1";
                 Log_RichTextBox.Clear();
+                // Off first, so that turning it on watches this run's log (Mono does not move a
+                // running watch).
+                Log_FileSystemWatcher.EnableRaisingEvents = false;
                 Log_FileSystemWatcher.Path = Get_RemoteLogDir();
                 Log_FileSystemWatcher.Filter = The_Log;
                 Log_FileSystemWatcher.EnableRaisingEvents = true;

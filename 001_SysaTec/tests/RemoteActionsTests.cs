@@ -117,7 +117,6 @@ namespace SysaTec.Tests
             Window.Close();
             Assert.False(File.Exists(Remote_Temp + @"\" + Window.The_Log));
         }
-    
 
         /// <summary>
         /// The uninstall window builds the Windows Installer command from the product code; its
