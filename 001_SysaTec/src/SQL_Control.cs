@@ -114,12 +114,13 @@ namespace SysaTec
 
         /// <summary>
         /// Creates each table of Schema.sql that the database lacks, and the Metadata row when
-        /// there is none. Runs on its own connection (Load_ALL starts it on a thread); the result
-        /// is left in DB_Status.
+        /// there is none. Runs on its own connection (Load_ALL starts it on a thread) whenever SQL
+        /// is set, also when a panel found the tables missing at start and turned SQL_Data_OK off;
+        /// afterwards SQL_Data_OK is on again. The result is left in DB_Status.
         /// </summary>
         public void DB_Ensure_Update()
         {
-            if (!Module1.SQL_Data_OK)
+            if (!Data_Exist())
             {
                 return;
             }
@@ -153,6 +154,7 @@ namespace SysaTec
                         Insert.ExecuteNonQuery();
                     }
                 }
+                Module1.SQL_Data_OK = true;
                 DB_Status = Created == 0 ? "SQL database OK" : "SQL database OK, " + Created + " tables created";
             }
             catch (Exception ex)

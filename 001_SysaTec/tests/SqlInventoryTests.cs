@@ -175,9 +175,9 @@ namespace SysaTec.Tests
         }
 
         /// <summary>
-        /// Job 3: the systems grid's data loads, an edited row and a new one are saved with
-        /// UpdateAll and read back; a row changed meanwhile by someone else is not overwritten.
-        /// Find selects the row in the grid.
+        /// Job 3: the Inventory → Systems grid loads, a row edited there is saved (UpdateAll) and
+        /// read back by Refresh, and Find selects it. The rules under the save: a new row gets its
+        /// key from the database; a row changed meanwhile by someone else is not overwritten.
         /// </summary>
         [Fact]
         public void System_Inventory_Loads_Saves_And_Finds()
@@ -186,43 +186,36 @@ namespace SysaTec.Tests
             string PC = "PC-" + Guid.NewGuid().ToString("N").Substring(0, 8);
             int Systems_ID = New_System(PC, "Lab");
             var Main = My.MyProject.Forms.SOLMEREN_Deploy_Form;
-            var Data = new Asset_Dataset();
-            Main.SystemsTableAdapter.Fill(Data.Systems);
-            Main.Systems_UsersTableAdapter.Fill(Data.Systems_Users);
+            Main.Show();
+            Main.TreeView1.SelectedNode = Main.TreeView1.Nodes["Inventory"].Nodes["Client_Type_Inventory_Systems"];
+            Application.DoEvents();
+            var Panel = Main.Inventory_Systems_Panel;
 
-            DataRow Row = Data.Systems.FindBySystems_ID(Systems_ID);
+            DataRow Row = Panel.Asset_Dataset.Systems.FindBySystems_ID(Systems_ID);
             Row["Location"] = "Office 2";
             Row["Memo"] = "new screen";
+            Panel.ToolStripButton27.PerformClick();
+            Assert.Equal("Data Saved", Panel.Status_Label.Text);
+            Panel.ToolStrip_Refresh_Button.PerformClick();
+            Assert.Equal("Office 2", Panel.Asset_Dataset.Systems.FindBySystems_ID(Systems_ID)["Location"]);
+            Assert.Equal("new screen", Scalar("SELECT Memo FROM Systems WHERE Systems_ID = @ID", "@ID", Systems_ID));
+            Panel.Systems_Find_ToolStripTextBox.Text = "office 2";
+            Assert.Equal(Systems_ID, ((DataRowView)Panel.The_DataGridView.CurrentRow.DataBoundItem)["Systems_ID"]);
+
+            var Data = new Asset_Dataset();
+            Main.SystemsTableAdapter.Fill(Data.Systems);
             DataRow Added = Data.Systems.NewRow();
             Added["SystemName"] = PC + "-NEW";
             Added["Blacklist"] = false;
             Data.Systems.Rows.Add(Added);
-            Assert.Equal(2, Main.TableAdapterManager.UpdateAll(Data));
-            Assert.True((int)Added["Systems_ID"] > 0);
-            Assert.False(Data.HasChanges());
+            Assert.Equal(1, Main.TableAdapterManager.UpdateAll(Data));
+            Assert.Equal(PC + "-NEW", Scalar("SELECT SystemName FROM Systems WHERE Systems_ID = @ID", "@ID", (int)Added["Systems_ID"]));
 
-            var Reread = new Asset_Dataset();
-            Main.SystemsTableAdapter.Fill(Reread.Systems);
-            Assert.Equal("Office 2", Reread.Systems.FindBySystems_ID(Systems_ID)["Location"]);
-            Assert.Equal("new screen", Reread.Systems.FindBySystems_ID(Systems_ID)["Memo"]);
-            Assert.Equal(PC + "-NEW", Reread.Systems.FindBySystems_ID((int)Added["Systems_ID"])["SystemName"]);
-
-            // Stale: the row changed in the database after Data read it.
             Scalar("UPDATE Systems SET Location = 'Basement' WHERE Systems_ID = @ID", "@ID", Systems_ID);
-            Row["Location"] = "Office 3";
+            Data.Systems.FindBySystems_ID(Systems_ID)["Location"] = "Office 3";
             Assert.Throws<DBConcurrencyException>(() => Main.TableAdapterManager.UpdateAll(Data));
             Assert.Equal("Basement", Scalar("SELECT Location FROM Systems WHERE Systems_ID = @ID", "@ID", Systems_ID));
             Assert.True(Data.HasChanges());
-
-            var Window = new Form();
-            var Grid = new DataGridView { DataSource = new BindingSource(Reread, "Systems"), Dock = DockStyle.Fill };
-            Window.Controls.Add(Grid);
-            Window.Show();
-            var Find = new ToolStripTextBox { Text = "office 2" };
-            Assert.True(Module1.Gridview_Find(Grid, Find, 0, true));
-            Assert.Equal(Systems_ID, ((DataRowView)Grid.Rows[Grid.CurrentCell.RowIndex].DataBoundItem)["Systems_ID"]);
-            Find.Dispose();
-            Window.Close();
             Main.Dispose();
         }
     }
