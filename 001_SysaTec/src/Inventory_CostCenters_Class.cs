@@ -12,6 +12,9 @@ namespace SysaTec
             Select_Label.Visible = false;
             Select_ComboBox.Visible = false;
             Save_Button.Visible = true;
+            The_DataGridView.AllowUserToAddRows = true;
+            The_DataGridView.AllowUserToDeleteRows = true;
+            The_DataGridView.ReadOnly = false;
             Grid_BindingSource.DataSource = Asset_Dataset;
             Grid_BindingSource.DataMember = "CostCenters";
         }

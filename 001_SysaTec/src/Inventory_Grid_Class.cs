@@ -64,7 +64,10 @@ namespace SysaTec
             Top_Panel.AutoSize = true;
             Top_Panel.Dock = DockStyle.Top;
             Top_Panel.Controls.AddRange(new Control[] { Select_Label, Select_ComboBox, Refresh_Button, Save_Button, Excel_Button });
+            The_DataGridView.AllowUserToAddRows = false;
+            The_DataGridView.AllowUserToDeleteRows = false;
             The_DataGridView.AllowUserToOrderColumns = true;
+            The_DataGridView.ReadOnly = true;
             The_DataGridView.DataSource = Grid_BindingSource;
             The_DataGridView.Dock = DockStyle.Fill;
             The_DataGridView.Name = "The_DataGridView";

@@ -132,6 +132,8 @@ namespace SysaTec
                 Cursor = Cursors.WaitCursor;
                 Enabled = false;
                 Status_Label.Text = "Read Data";
+                TasksTableAdapter.Fill(Asset_Dataset.Tasks);
+                Get_Selected_Tasks_Systems();
                 Status_Label.Text = "Data Read OK";
                 Cursor = Cursors.Default;
                 Enabled = true;

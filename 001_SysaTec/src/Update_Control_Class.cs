@@ -792,6 +792,11 @@ namespace SysaTec
         public bool Save_Data()
         {
             bool DB_Get_Data_Error = true;
+            // The values written are those the check boxes and the track bar show, coded as
+            // DB_Get_Data reads them.
+            Update_type = (Update_Type_SoftWare_CheckBox.Checked ? 1 : 0) + (Update_Type_Drivers_CheckBox.Checked ? 2 : 0);
+            Update_Source = (Update_Source_MS_CheckBox.Checked ? 1 : 0) + (Update_Source_WSUS_CheckBox.Checked ? 2 : 0);
+            Update_Age = Oldest_TrackBar.Value == 100 ? 32000 : Oldest_TrackBar.Value;
             Status_Label.Text = "Writing to SQl";
             // DataSet_Text is rebuilt before the write, so it shows the new filter even when the
             // write fails. Source is appended before type here, while the read appends type before

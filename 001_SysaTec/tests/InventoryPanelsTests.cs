@@ -1,13 +1,121 @@
 using System;
+using System.Data;
+using System.Data.SqlClient;
 using System.IO;
 using System.Linq;
 using System.Windows.Forms;
 using Xunit;
 
+// The tests share the main window and Module1's settings, so they run one after another.
+[assembly: CollectionBehavior(DisableTestParallelization = true)]
+
 namespace SysaTec.Tests
 {
-    public class InventoryPanelsTests
+    public class InventoryPanelsTests : IClassFixture<SqlStandIn>, IDisposable
     {
+        private readonly SqlStandIn SQL;
+
+        public InventoryPanelsTests(SqlStandIn SQL)
+        {
+            this.SQL = SQL;
+        }
+
+        /// <summary>
+        /// No main window outlives a test: one left open is finalized after the X connection
+        /// has gone and stops the run.
+        /// </summary>
+        public void Dispose()
+        {
+            Restart_Main();
+        }
+
+        /// <summary>
+        /// A share whose SQL settings, saved by the SQL page, point at the stand-in.
+        /// </summary>
+        private void Connected_Share()
+        {
+            Share_With_Inventory();
+            var Page = new SQL_Control();
+            Page.SQL_Instance_TextBox.Text = SQL.Instance;
+            Page.SQL_DB_TextBox.Text = "SOLMEREN-Deploy";
+            Page.SQL_Authentication_RadioButton.Checked = true;
+            Page.SQL_UserName_TextBox.Text = "deploy";
+            Page.SQL_Password_TextBox.Text = "s3cret";
+            Assert.True(Page.Save_Data());
+        }
+
+        private static object Run(string Text, params object[] Name_Value)
+        {
+            using (var Connection = new SqlConnection(Module1.cn.ConnectionString))
+            using (var Command = new SqlCommand(Text, Connection))
+            {
+                for (int i = 0; i < Name_Value.Length; i += 2)
+                {
+                    Command.Parameters.AddWithValue((string)Name_Value[i], Name_Value[i + 1]);
+                }
+                Connection.Open();
+                return Command.ExecuteScalar();
+            }
+        }
+
+        private static string New_Name(string Prefix)
+        {
+            return Prefix + Guid.NewGuid().ToString("N").Substring(0, 8);
+        }
+
+        /// <summary>
+        /// A system as the agent's /HW scan leaves it, with its id.
+        /// </summary>
+        private static int New_System(string Name)
+        {
+            return Convert.ToInt32(Run("INSERT INTO Systems (SystemName, Location, OperatingSystem, OSVersion, OSReleaseID, Last_ScanTime) VALUES (@Name, 'Lab', 'Windows 10 Pro', '10.0.19045', @Name, CURRENT_TIMESTAMP); "
+                + "SELECT Systems_ID FROM Systems WHERE SystemName = @Name", "@Name", Name));
+        }
+
+        /// <summary>
+        /// Shows the main window's inventory node and returns its panel, loaded or refreshed.
+        /// </summary>
+        private static T Show_Panel<T>(string Node) where T : Control
+        {
+            var Main = My.MyProject.Forms.SOLMEREN_Deploy_Form;
+            Main.Show();
+            Main.TreeView1.SelectedNode = Main.TreeView1.Nodes["Inventory"].Nodes[Node];
+            Application.DoEvents();
+            return (T)Main.TreeView1.SelectedNode.Tag;
+        }
+
+        /// <summary>
+        /// The console as it starts with SQL set: a new main window, whose panels read the
+        /// database when they are first shown.
+        /// </summary>
+        private static void Restart_Main()
+        {
+            My.MyProject.Forms.SOLMEREN_Deploy_Form.Dispose();
+        }
+
+        /// <summary>
+        /// Answers the message boxes that open from now on with OK.
+        /// </summary>
+        private static Timer Answer_OK()
+        {
+            var Timer = new Timer { Interval = 100 };
+            Timer.Tick += (sender, e) =>
+            {
+                foreach (Form Box in Application.OpenForms.Cast<Form>().Where(Box => Box.GetType().Name == "MessageBoxForm").ToArray())
+                {
+                    Box.DialogResult = DialogResult.OK;
+                }
+            };
+            Timer.Start();
+            return Timer;
+        }
+
+        private static string[] Column(DataGridView Grid, string Name)
+        {
+            var Bound = Grid.Columns.Cast<DataGridViewColumn>().First(Cell => Cell.DataPropertyName == Name || Cell.Name == Name);
+            return Grid.Rows.Cast<DataGridViewRow>().Where(Row => !Row.IsNewRow).Select(Row => Convert.ToString(Row.Cells[Bound.Index].Value)).ToArray();
+        }
+
         /// <summary>
         /// A share whose status folder holds what the agent leaves for PC01 and user alice.
         /// </summary>
@@ -62,6 +170,154 @@ namespace SysaTec.Tests
             var User_View = User_Window.Controls.OfType<User_InventoryControl>().Single();
             Assert.StartsWith("Systems|PC01", Rows(User_View.Info_ListView).Last());
             User_Window.Close();
+        }
+
+        /// <summary>
+        /// Job 4, software and tasks: software per system and systems per product, each with its
+        /// delete; the results of a task per system.
+        /// </summary>
+        [Fact]
+        public void Software_And_Task_Grids_Show_Rows_And_Delete()
+        {
+            Connected_Share();
+            string PC = New_Name("PC-"), Product = New_Name("Editor "), Task = New_Name("Task ");
+            int Systems_ID = New_System(PC);
+            object Software_ID = Run("INSERT INTO Software (DisplayName, DisplayVersion, IsUpdate, IsSystemComponent) VALUES (@P, '2.1', '0', '0'); SELECT Software_ID FROM Software WHERE DisplayName = @P", "@P", Product);
+            Run("INSERT INTO Systems_Software (Systems_ID, Software_ID, Active) VALUES (@S, @W, '1')", "@S", Systems_ID, "@W", Software_ID);
+            object Tasks_ID = Run("INSERT INTO Tasks (Name, Description) VALUES (@T, 'test'); SELECT Tasks_ID FROM Tasks WHERE Name = @T", "@T", Task);
+            Run("INSERT INTO Systems_TaskActions (Systems_ID, Tasks_ID, ItemName, Action, ExitCode, StartTime, EndTime) VALUES (@S, @T, 'Setup', 'Install', '0', '2024-01-01 10:00:00', '2024-01-01 10:05:00')", "@S", Systems_ID, "@T", Tasks_ID);
+            Restart_Main();
+            var Timer = Answer_OK();
+
+            var By_System = Show_Panel<Inventory_Systems_Software_Class>("Client_Type_Inventory_Systems_SW");
+            By_System.Inventory_Select_System_ComboBox.SelectedValue = Systems_ID;
+            Assert.Equal(new[] { Product }, Column(By_System.The_DataGridView, "DisplayName"));
+
+            var By_Product = Show_Panel<Inventory_Software_Systems_Class>("Client_Type_Inventory_SW_Systems");
+            By_Product.Inventory_Select_SW_ComboBox.SelectedValue = Product;
+            Assert.Equal(new[] { PC }, Column(By_Product.The_DataGridView, "SystemName"));
+
+            var By_Task = Show_Panel<Inventory_Tasks_Systems_Class>("Client_Type_Inventory_TasksSys");
+            By_Task.Tasks_Systems_ComboBox.SelectedIndex = By_Task.Tasks_Systems_ComboBox.FindStringExact(Task);
+            Assert.Equal(new[] { "Install" }, Column(By_Task.The_DataGridView, "Action"));
+            Assert.Equal("00:05:00", Column(By_Task.The_DataGridView, "TaskDurationTime").Single());
+
+            Show_Panel<Control>("Client_Type_Inventory_Systems_SW");
+            By_System.Delete_Button.PerformClick();
+            Assert.Equal(0, Convert.ToInt32(Run("SELECT COUNT(*) FROM Systems_Software WHERE Systems_ID = @S", "@S", Systems_ID)));
+            Show_Panel<Control>("Client_Type_Inventory_SW_Systems");
+            By_Product.Delete_Button.PerformClick();
+            Assert.Equal(0, Convert.ToInt32(Run("SELECT COUNT(*) FROM Software WHERE DisplayName = @P", "@P", Product)));
+            Timer.Dispose();
+        }
+
+        /// <summary>
+        /// Job 4, the asset tables: manufacturers, vendors, cost centres and purchases are edited
+        /// in their grids and saved.
+        /// </summary>
+        [Fact]
+        public void Asset_Grids_Save_New_Rows()
+        {
+            Connected_Share();
+            string Name = New_Name("Maker ");
+            Restart_Main();
+            var Makers = Show_Panel<Inventory_Manufacturers_Class>("Manufacturers");
+            Makers.Asset_Dataset.Manufacturers.Rows.Add(Makers.Asset_Dataset.Manufacturers.NewRow().ItemArray.Select((Value, i) => i == 0 ? Name : Value).ToArray());
+            Makers.ToolStripButton39.PerformClick();
+            var Vendors = Show_Panel<Inventory_Vendors_Class>("Vendors");
+            var Vendor = Vendors.Asset_Dataset.Vendors.NewRow();
+            Vendor["VendorName"] = Name;
+            Vendors.Asset_Dataset.Vendors.Rows.Add(Vendor);
+            Vendors.ToolStripButton3.PerformClick();
+            var Centers = Show_Panel<Inventory_CostCenters_Class>("CostCenters");
+            var Center = Centers.Asset_Dataset.CostCenters.NewRow();
+            Center["CenterName"] = Name;
+            Centers.Asset_Dataset.CostCenters.Rows.Add(Center);
+            Centers.Save_Button.PerformClick();
+            var Purchases = Show_Panel<Inventory_HWPurchases_Class>("Purchases");
+            var Purchase = Purchases.Asset_Dataset.Purchases.NewRow();
+            Purchase["Purchaser"] = Name;
+            Purchases.Asset_Dataset.Purchases.Rows.Add(Purchase);
+            Purchases.Save_Button.PerformClick();
+
+            Assert.Equal("Data Saved", Purchases.Status_Label.Text);
+            Assert.Equal(1, Convert.ToInt32(Run("SELECT COUNT(*) FROM Manufacturers WHERE Manufacturer_Name = @N", "@N", Name)));
+            Assert.Equal(1, Convert.ToInt32(Run("SELECT COUNT(*) FROM Vendors WHERE VendorName = @N", "@N", Name)));
+            Assert.Equal(1, Convert.ToInt32(Run("SELECT COUNT(*) FROM CostCenters WHERE CenterName = @N", "@N", Name)));
+            Assert.Equal(1, Convert.ToInt32(Run("SELECT COUNT(*) FROM Purchases WHERE Purchaser = @N", "@N", Name)));
+            Centers.Read_Data();
+            Assert.Contains(Name, Column(Centers.The_DataGridView, "CenterName"));
+        }
+
+        /// <summary>
+        /// Job 5: the update views (by title and source, by KB, missing), the Windows builds and
+        /// the tasks of a system, over rows as the agent's /WSUS and /TASKS scans write them.
+        /// </summary>
+        [Fact]
+        public void Update_Build_And_System_Task_Views_Show_The_Agent_Rows()
+        {
+            Connected_Share();
+            string PC = New_Name("PC-"), Title = New_Name("Security Update "), KB = New_Name("KB"), Task = New_Name("Task ");
+            int Systems_ID = New_System(PC);
+            object WU_ID = Run("INSERT INTO WU (Update_ID, Revision, Title, Category, KBArticles) VALUES (@T, 1, @T, 'Security Updates', @KB); SELECT WU_ID FROM WU WHERE Title = @T", "@T", Title, "@KB", KB);
+            Run("INSERT INTO Systems_WU (Systems_ID, WU_ID, IsInstalled, IsManagedServer, IsWindowsUpdate) VALUES (@S, @W, 'False', '1', '0')", "@S", Systems_ID, "@W", WU_ID);
+            object Tasks_ID = Run("INSERT INTO Tasks (Name, Description) VALUES (@T, 'test'); SELECT Tasks_ID FROM Tasks WHERE Name = @T", "@T", Task);
+            Run("INSERT INTO Systems_TaskActions (Systems_ID, Tasks_ID, ItemName, Action, ExitCode, StartTime, EndTime) VALUES (@S, @T, 'Setup', 'Install', '0', '2024-01-01 10:00:00', '2024-01-01 10:01:00')", "@S", Systems_ID, "@T", Tasks_ID);
+            Restart_Main();
+
+            var By_Title = Show_Panel<Inventory_Updates_Title_Class>("Client_Type_Inventory_UpdSys");
+            By_Title.Select_ComboBox.SelectedItem = Title;
+            Assert.Equal(new[] { PC }, Column(By_Title.The_DataGridView, "SystemName"));
+            By_Title.UpdSys_MS_RadioButton.Checked = true;
+            Assert.Empty(Column(By_Title.The_DataGridView, "SystemName"));
+            By_Title.UpdSys_Managed_RadioButton.Checked = true;
+            Assert.Equal(new[] { PC }, Column(By_Title.The_DataGridView, "SystemName"));
+
+            var By_KB = Show_Panel<Inventory_Updates_KB_Class>("Client_Type_Inventory_UpdKB");
+            By_KB.Select_ComboBox.SelectedItem = KB;
+            Assert.Equal(new[] { Title }, Column(By_KB.The_DataGridView, "Title"));
+            var Missing = Show_Panel<Updates_Missing>("Client_Type_Inventory_UpdMIS");
+            Assert.Contains(PC + " " + Title, Missing.Asset_Dataset.WU_Sys.Select(Row => Row["SystemName"] + " " + Row["Title"]));
+            Assert.Equal("Client_Type_Inventory_UpdMIS", Module1.Flag_Client_Type);
+
+            var Builds = Show_Panel<Inventory_Windows_10_Build_Versions_Class>("Client_Type_Inventory_Windows_Versions");
+            Builds.Select_ComboBox.SelectedItem = "10.0.19045 " + PC + "   (1)";
+            Assert.Equal(new[] { PC }, Column(Builds.The_DataGridView, "SystemName"));
+            var Tasks = Show_Panel<Inventory_Systems_Tasks_Class>("Client_Type_Inventory_SysTasks");
+            Tasks.Select_ComboBox.SelectedItem = PC;
+            Assert.Equal(new[] { Task }, Column(Tasks.The_DataGridView, "TaskName"));
+        }
+
+        /// <summary>
+        /// Job 6, with SQL: User_Affinity_Form gives a user affinity for a system and takes it
+        /// away again; the update-report filter saves what its boxes show.
+        /// </summary>
+        [Fact]
+        public void Affinity_And_Update_Filter_Are_Saved()
+        {
+            Connected_Share();
+            string PC = New_Name("PC-"), User = New_Name("u");
+            New_System(PC);
+            string Links = "SELECT COUNT(*) FROM Systems_Users JOIN Users ON Users.Users_ID = Systems_Users.Users_ID WHERE Users.UserName = @U AND Affinity_Code = '1'";
+            var Form = new User_Affinity_Form { Target = PC, Target_Is_System = true };
+            Form.Show();
+            Application.DoEvents();
+            Form.No_Affinity_ListView.Items.Add(User).Selected = true;
+            Form.Assign_Allow_Add_Button.PerformClick();
+            Assert.Equal(1, Convert.ToInt32(Run(Links, "@U", User)));
+            Form.Affinity_ListView.Items.Add(User).Selected = true;
+            Form.Assign_Remove_Button.PerformClick();
+            Assert.Equal(0, Convert.ToInt32(Run(Links, "@U", User)));
+            Form.Close();
+
+            var Filter = new Update_Control_Class();
+            Filter.Update_Type_Drivers_CheckBox.Checked = true;
+            Filter.Update_Source_WSUS_CheckBox.Checked = false;
+            Filter.Oldest_TrackBar.Value = 100;
+            Filter.Apply_Button.PerformClick();
+            Assert.Equal("Data save OK", Filter.Status_Label.Text);
+            var Again = new Update_Control_Class();
+            Assert.Equal("DataFilter used:    Update Type: Software, Drivers   Update Source: MS Update   Data max age: Forever", Again.DataSet_Text);
         }
     }
 }
