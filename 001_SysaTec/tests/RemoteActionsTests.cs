@@ -14,9 +14,17 @@ namespace SysaTec.Tests
     /// client, with "localhost" as the client. Its admin share \\localhost\C$ is, under Mono's
     /// path mapping, the folder /localhost/C$ of this machine.
     /// </summary>
-    public class RemoteActionsTests
+    public class RemoteActionsTests : IDisposable
     {
         private const string Remote_Temp = @"\\localhost\C$\Program Files\SOLMEREN-Deploy\Temp";
+
+        public void Dispose()
+        {
+            if (Directory.Exists(@"\\localhost\C$\Program Files\SOLMEREN-Deploy"))
+            {
+                Directory.Delete(@"\\localhost\C$\Program Files\SOLMEREN-Deploy", true);
+            }
+        }
 
         private static string New_Share()
         {
