@@ -3,12 +3,16 @@
 # Ends with a line "N passed, N failed"; exits non-zero when a build or a test fails.
 set -uo pipefail
 cd "$(dirname "$0")"
-export MONO_IOMAP=all
+export MONO_IOMAP=all MONO_MANAGED_WATCHER=1
 PROJECTS=(
+  001_SysaTec/src/SysaTec.csproj
+  001_SysaTec/src/App.vbproj
   002_SelraRex/src/SelraRex.vbproj
   003_GalnoNia/src/GalnoNia.vbproj
 )
 TESTS=(
+  001_SysaTec/tests/SysaTec.Tests.csproj
+  001_SysaTec/tests/vb/App.Tests.vbproj
   002_SelraRex/tests/SelraRex.Tests.vbproj
   003_GalnoNia/tests/GalnoNia.Tests.vbproj
   stubs/sqlserver/tests/SqlServer.Tests.csproj
@@ -29,7 +33,7 @@ passed=0; failed=0; rc=0
 for t in "${TESTS[@]}"; do
   dll="$(dirname "$t")/bin/Release/net48/$(basename "${t%.*proj}").dll"
   log=$(mktemp)
-  xvfb-run -a mono "$RUNNER" "$dll" -noshadow 2>&1 | tee "$log"
+  xvfb-run -a mono "$RUNNER" "$dll" -noshadow -parallel none 2>&1 | tee "$log"
   [ "${PIPESTATUS[0]}" -eq 0 ] || rc=1
   sum=$(grep -E 'Total: [0-9]+, Errors: [0-9]+, Failed: [0-9]+' "$log" | tail -n 1)
   total=$(sed -E 's/.*Total: ([0-9]+).*/\1/' <<<"$sum"); fail=$(sed -E 's/.*Failed: ([0-9]+).*/\1/' <<<"$sum")
