@@ -84,7 +84,7 @@ namespace SysaTec
             Task_Name_TextBox.Anchor = AnchorStyles.Top | AnchorStyles.Left | AnchorStyles.Right;
             Task_Name_TextBox.Location = new Point(110, 8);
             Task_Name_TextBox.Name = "Task_Name_TextBox";
-            Task_Name_TextBox.Size = new Size(310, 20);
+            Task_Name_TextBox.Size = new Size(262, 20);
             Task_Name_TextBox.TabIndex = 0;
             Task_Name_TextBox.TextChanged += Task_Value_Changed;
             // 
@@ -96,7 +96,7 @@ namespace SysaTec
             Description_TextBox.Anchor = AnchorStyles.Top | AnchorStyles.Left | AnchorStyles.Right;
             Description_TextBox.Location = new Point(110, 34);
             Description_TextBox.Name = "Description_TextBox";
-            Description_TextBox.Size = new Size(310, 20);
+            Description_TextBox.Size = new Size(262, 20);
             Description_TextBox.TabIndex = 1;
             Description_TextBox.TextChanged += Task_Value_Changed;
             // 
@@ -115,13 +115,13 @@ namespace SysaTec
             // 
             // Max_Concurrent_Label, Max_Concurrent_NumericUpDown
             // 
-            Max_Concurrent_Label.Location = new Point(225, 63);
-            Max_Concurrent_Label.Size = new Size(125, 17);
-            Max_Concurrent_Label.Text = "Max concurrent (0 = all)";
-            Max_Concurrent_NumericUpDown.Location = new Point(355, 60);
+            Max_Concurrent_Label.Location = new Point(220, 63);
+            Max_Concurrent_Label.Size = new Size(95, 17);
+            Max_Concurrent_Label.Text = "Max concurrent";
+            Max_Concurrent_NumericUpDown.Location = new Point(318, 60);
             Max_Concurrent_NumericUpDown.Maximum = new decimal(100000);
             Max_Concurrent_NumericUpDown.Name = "Max_Concurrent_NumericUpDown";
-            Max_Concurrent_NumericUpDown.Size = new Size(65, 20);
+            Max_Concurrent_NumericUpDown.Size = new Size(55, 20);
             Max_Concurrent_NumericUpDown.TabIndex = 3;
             Max_Concurrent_NumericUpDown.ValueChanged += Task_Value_Changed;
             // 
@@ -129,13 +129,13 @@ namespace SysaTec
             // 
             Local_Copy_CheckBox.Location = new Point(110, 86);
             Local_Copy_CheckBox.Name = "Local_Copy_CheckBox";
-            Local_Copy_CheckBox.Size = new Size(310, 20);
+            Local_Copy_CheckBox.Size = new Size(262, 20);
             Local_Copy_CheckBox.TabIndex = 4;
             Local_Copy_CheckBox.Text = "Copy the task to the client before it runs";
             Local_Copy_CheckBox.CheckedChanged += Task_Value_Changed;
             Keep_Local_Copy_CheckBox.Location = new Point(110, 108);
             Keep_Local_Copy_CheckBox.Name = "Keep_Local_Copy_CheckBox";
-            Keep_Local_Copy_CheckBox.Size = new Size(310, 20);
+            Keep_Local_Copy_CheckBox.Size = new Size(262, 20);
             Keep_Local_Copy_CheckBox.TabIndex = 5;
             Keep_Local_Copy_CheckBox.Text = "Keep the local copy afterwards";
             Keep_Local_Copy_CheckBox.CheckedChanged += Task_Value_Changed;
@@ -146,31 +146,31 @@ namespace SysaTec
             Item_Add_Button.ImageAlign = ContentAlignment.MiddleLeft;
             Item_Add_Button.Location = new Point(8, 136);
             Item_Add_Button.Name = "Item_Add_Button";
-            Item_Add_Button.Size = new Size(95, 24);
+            Item_Add_Button.Size = new Size(85, 24);
             Item_Add_Button.TabIndex = 6;
             Item_Add_Button.Text = "Add Item";
             Item_Add_Button.Click += Item_Add_Button_Click;
             Item_Edit_Button.Image = My.Resources.Resources.Tools;
             Item_Edit_Button.ImageAlign = ContentAlignment.MiddleLeft;
-            Item_Edit_Button.Location = new Point(108, 136);
+            Item_Edit_Button.Location = new Point(97, 136);
             Item_Edit_Button.Name = "Item_Edit_Button";
-            Item_Edit_Button.Size = new Size(95, 24);
+            Item_Edit_Button.Size = new Size(85, 24);
             Item_Edit_Button.TabIndex = 7;
             Item_Edit_Button.Text = "Edit Item";
             Item_Edit_Button.Click += Item_Edit_Button_Click;
             Item_Delete_Button.Image = My.Resources.Resources.Delete_Transparant;
             Item_Delete_Button.ImageAlign = ContentAlignment.MiddleLeft;
-            Item_Delete_Button.Location = new Point(208, 136);
+            Item_Delete_Button.Location = new Point(186, 136);
             Item_Delete_Button.Name = "Item_Delete_Button";
-            Item_Delete_Button.Size = new Size(95, 24);
+            Item_Delete_Button.Size = new Size(85, 24);
             Item_Delete_Button.TabIndex = 8;
             Item_Delete_Button.Text = "Delete Item";
             Item_Delete_Button.Click += Item_Delete_Button_Click;
             Item_Explore_Button.Image = My.Resources.Resources.folder;
             Item_Explore_Button.ImageAlign = ContentAlignment.MiddleLeft;
-            Item_Explore_Button.Location = new Point(308, 136);
+            Item_Explore_Button.Location = new Point(275, 136);
             Item_Explore_Button.Name = "Item_Explore_Button";
-            Item_Explore_Button.Size = new Size(112, 24);
+            Item_Explore_Button.Size = new Size(98, 24);
             Item_Explore_Button.TabIndex = 9;
             Item_Explore_Button.Text = "Open Folder";
             Item_Explore_Button.Click += Item_Explore_Button_Click;
@@ -186,7 +186,7 @@ namespace SysaTec
             Task_Items_ListView.Location = new Point(8, 166);
             Task_Items_ListView.MultiSelect = false;
             Task_Items_ListView.Name = "Task_Items_ListView";
-            Task_Items_ListView.Size = new Size(412, 225);
+            Task_Items_ListView.Size = new Size(364, 225);
             Task_Items_ListView.TabIndex = 10;
             Task_Items_ListView.View = View.Details;
             Task_Items_ListView.SelectedIndexChanged += Task_Items_ListView_SelectedIndexChanged;
@@ -197,14 +197,14 @@ namespace SysaTec
             Task_eMail_Button.Anchor = AnchorStyles.Bottom | AnchorStyles.Left;
             Task_eMail_Button.Location = new Point(8, 397);
             Task_eMail_Button.Name = "Task_eMail_Button";
-            Task_eMail_Button.Size = new Size(95, 24);
+            Task_eMail_Button.Size = new Size(80, 24);
             Task_eMail_Button.TabIndex = 11;
             Task_eMail_Button.Text = "eMail...";
             Task_eMail_Button.Click += Task_eMail_Button_Click;
             Task_User_Exp_Button.Anchor = AnchorStyles.Bottom | AnchorStyles.Left;
-            Task_User_Exp_Button.Location = new Point(108, 397);
+            Task_User_Exp_Button.Location = new Point(92, 397);
             Task_User_Exp_Button.Name = "Task_User_Exp_Button";
-            Task_User_Exp_Button.Size = new Size(120, 24);
+            Task_User_Exp_Button.Size = new Size(115, 24);
             Task_User_Exp_Button.TabIndex = 12;
             Task_User_Exp_Button.Text = "User Experience...";
             Task_User_Exp_Button.Click += Task_User_Exp_Button_Click;
@@ -212,14 +212,14 @@ namespace SysaTec
             // Save_Button, Close_Button
             // 
             Save_Button.Anchor = AnchorStyles.Bottom | AnchorStyles.Right;
-            Save_Button.Location = new Point(264, 397);
+            Save_Button.Location = new Point(216, 397);
             Save_Button.Name = "Save_Button";
             Save_Button.Size = new Size(75, 24);
             Save_Button.TabIndex = 13;
             Save_Button.Text = "Save";
             Save_Button.Click += Save_Button_Click;
             Close_Button.Anchor = AnchorStyles.Bottom | AnchorStyles.Right;
-            Close_Button.Location = new Point(345, 397);
+            Close_Button.Location = new Point(297, 397);
             Close_Button.Name = "Close_Button";
             Close_Button.Size = new Size(75, 24);
             Close_Button.TabIndex = 14;
@@ -231,7 +231,7 @@ namespace SysaTec
             Info_Label.Anchor = AnchorStyles.Bottom | AnchorStyles.Left | AnchorStyles.Right;
             Info_Label.Location = new Point(8, 427);
             Info_Label.Name = "Info_Label";
-            Info_Label.Size = new Size(412, 17);
+            Info_Label.Size = new Size(364, 17);
             // 
             // Task_Control
             // 
@@ -239,7 +239,7 @@ namespace SysaTec
             AutoScaleMode = AutoScaleMode.Font;
             Controls.AddRange(new Control[] { Task_Name_Label, Task_Name_TextBox, Description_Label, Description_TextBox, Status_Label, Status_ComboBox, Max_Concurrent_Label, Max_Concurrent_NumericUpDown, Local_Copy_CheckBox, Keep_Local_Copy_CheckBox, Item_Add_Button, Item_Edit_Button, Item_Delete_Button, Item_Explore_Button, Task_Items_ListView, Task_eMail_Button, Task_User_Exp_Button, Save_Button, Close_Button, Info_Label });
             Name = "Task_Control";
-            Size = new Size(428, 450);
+            Size = new Size(380, 450);
             ((System.ComponentModel.ISupportInitialize)Max_Concurrent_NumericUpDown).EndInit();
             ResumeLayout(false);
             PerformLayout();

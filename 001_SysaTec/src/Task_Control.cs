@@ -198,6 +198,21 @@ namespace SysaTec
             Details.BringToFront();
         }
 
+        /// <summary>
+        /// The number the chosen item has now in the file: a redeploy renumbers the items while
+        /// this list stands.
+        /// </summary>
+        private string Selected_Item_Number()
+        {
+            string Name = Task_Items_ListView.SelectedItems[0].Text;
+            foreach (string Key in Module1.Get_All_Task_Items(The_Ini, The_Task))
+            {
+                if (Operators.CompareString(Module1.Get_Ini(The_Task, Key, "", The_Ini), Name, true) == 0)
+                    return Key.Substring(Key.LastIndexOf("_") + 1);
+            }
+            return Conversions.ToString(Task_Items_ListView.SelectedItems[0].Tag);
+        }
+
         private void Item_Add_Button_Click(object sender, EventArgs e)
         {
             Edit_Item("");
@@ -206,7 +221,7 @@ namespace SysaTec
         private void Item_Edit_Button_Click(object sender, EventArgs e)
         {
             if (Task_Items_ListView.SelectedItems.Count > 0)
-                Edit_Item(Conversions.ToString(Task_Items_ListView.SelectedItems[0].Tag));
+                Edit_Item(Selected_Item_Number());
         }
 
         private void Item_Delete_Button_Click(object sender, EventArgs e)
@@ -216,7 +231,7 @@ namespace SysaTec
             ListViewItem Item = Task_Items_ListView.SelectedItems[0];
             if (Interaction.MsgBox("Delete task item \"" + Item.Text + "\" ?", MsgBoxStyle.YesNo | MsgBoxStyle.Question, "SOLMEREN-Deploy") != MsgBoxResult.Yes)
                 return;
-            Save_Data.Save_Delete_Task_Item(Flag_System_Task, The_Task, Conversions.ToString(Item.Tag));
+            Save_Data.Save_Delete_Task_Item(Flag_System_Task, The_Task, Selected_Item_Number());
             Load_Items();
         }
 
