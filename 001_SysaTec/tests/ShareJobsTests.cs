@@ -312,6 +312,43 @@ namespace SysaTec.Tests
         }
 
         [Fact]
+        public void A_Task_Is_Imported_From_A_Library_Laid_Out_As_The_Export_Leaves_It()
+        {
+            var Main = Open_Main();
+            string Library = Path.Combine(Share, "Task-Library");
+            Directory.CreateDirectory(Path.Combine(Library, "FREE", "System", "Zipper"));
+            File.WriteAllText(Path.Combine(Library, "License.Ini"), "[License]\r\nFREE=\r\n");
+            File.WriteAllText(Path.Combine(Library, "FREE", "available_tasks.Ini"), "[Tasks]\r\nZipper=\r\n[Zipper]\r\nSystem_Task=True\r\n");
+            using (var Zip = new Ionic.Zip.ZipFile())
+            {
+                Zip.AddEntry("System.Ini", System.Text.Encoding.ASCII.GetBytes("[Tasks]\r\nZipper=1000001\r\n[Zipper]\r\nDescription=Packer\r\n_SubTask_Name_1000001=Install\r\n_SubTask_Action_1000001=%SOLMEREN-Deploy_Share%\\Tasks\\System\\Zipper\\Install\\setup.cmd\r\n"));
+                Zip.AddEntry("Install/setup.cmd", "echo installed\r\n");
+                Zip.Save(Path.Combine(Library, "FREE", "System", "Zipper", "Task.Zip"));
+            }
+            Environment.SetEnvironmentVariable("Temp", Share);
+            try
+            {
+                Main.TreeView1.SelectedNode = Main.TreeView1.Nodes["Tasks"].Nodes["Tasks_System"];
+                Main.Tasks_System_Panel.Task_Toolst_Import.PerformClick();
+                var Import = My.MyProject.Forms.Import_Task_Form;
+                Import.Library_TextBox.Text = Library;
+                Import.Connect_Button.PerformClick();
+                Import.Tasks_ListBox.SelectedItem = "Zipper";
+                Import.Import_Button.PerformClick();
+                Assert.Equal("1000001", Ini("Tasks", "Zipper"));
+                Assert.Equal(Share + @"\Tasks\System\Zipper\Install\setup.cmd", Ini("Zipper", "_SubTask_Action_1000001"));
+                Assert.True(File.Exists(Share + "/Tasks/System/Zipper/Install/setup.cmd"));
+                Assert.False(File.Exists(Share + "/Tasks/System/Zipper/System.Ini"));
+                Assert.Equal(new[] { "Zipper" }, Main.Tasks_System_Panel.Task_ListView.Items.Cast<ListViewItem>().Select(Item => Item.Text));
+                Import.Close();
+            }
+            finally
+            {
+                Main.Close();
+            }
+        }
+
+        [Fact]
         public void User_Paste_Finds_The_UserName_Rules_And_Targets_Lose_Their_Annotation()
         {
             var Main = Open_Main();
