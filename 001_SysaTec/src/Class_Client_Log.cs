@@ -1425,8 +1425,9 @@ namespace SysaTec
             string Client_Dir = Module1.Deploy_Status_Dir_Gbl + @"\" + The_Client;
             if (System.IO.Directory.Exists(Client_Dir))
             {
-                System_FileSystemWatcher.Path = Client_Dir;
-                User_FileSystemWatcher.Path = Client_Dir;
+                // A watcher needs the folder in the system's own spelling.
+                System_FileSystemWatcher.Path = Client_Dir.Replace('\\', System.IO.Path.DirectorySeparatorChar);
+                User_FileSystemWatcher.Path = System_FileSystemWatcher.Path;
             }
             System_FileSystemWatcher_Changed(System_FileSystemWatcher, new System.IO.FileSystemEventArgs(System.IO.WatcherChangeTypes.Changed, Client_Dir, Module1.System_Log_Name));
             User_FileSystemWatcher_Changed(User_FileSystemWatcher, new System.IO.FileSystemEventArgs(System.IO.WatcherChangeTypes.Changed, Client_Dir, ""));

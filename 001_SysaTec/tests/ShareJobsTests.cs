@@ -235,6 +235,10 @@ namespace SysaTec.Tests
                     Log = Application.OpenForms.OfType<Class_Client_Log>().FirstOrDefault();
                 }
                 Assert.Equal(new[] { "Alpha started", "Alpha done" }, Log.System_Log_ListView.Items.Cast<ListViewItem>().Select(Line => Line.Text));
+                File.AppendAllText(Share + "/Status/PC01/System.Log", "Beta started\r\n");
+                for (int i = 0; i < 100 && Log.System_Log_ListView.Items.Count < 3; i++)
+                    System.Threading.Thread.Sleep(50);
+                Assert.Equal("Beta started", Log.System_Log_ListView.Items[2].Text);
                 Log.Invoke((Action)Log.Close);
                 Answers.Dispose();
             }
