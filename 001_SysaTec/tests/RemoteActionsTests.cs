@@ -16,13 +16,38 @@ namespace SysaTec.Tests
     /// </summary>
     public class RemoteActionsTests : IDisposable
     {
-        private const string Remote_Temp = @"\\localhost\C$\Program Files\SOLMEREN-Deploy\Temp";
+        private const string Remote_Share = @"\\localhost\C$\Program Files\SOLMEREN-Deploy";
+        private const string Remote_Temp = Remote_Share + @"\Temp";
+
+        // The admin share (like the Wake-on-LAN port) is one for every test run on this machine: a
+        // run holds this lock from before its test writes there until its cleanup is done, so that
+        // no other run's cleanup removes the folder under it.
+        private readonly FileStream Share_Lock = new FileStream(Path.Combine(Path.GetTempPath(), "SysaTec-localhost.lock"), FileMode.OpenOrCreate, FileAccess.ReadWrite, FileShare.ReadWrite);
+        private readonly string Created;
+
+        public RemoteActionsTests()
+        {
+            for (var Clock = Stopwatch.StartNew(); ; System.Threading.Thread.Sleep(100))
+            {
+                try { Share_Lock.Lock(0, 1); break; }
+                catch (IOException) when (Clock.Elapsed.TotalMinutes < 2) { }
+            }
+            // The topmost folder on the way to the share that the test will make.
+            Created = new[] { @"\\localhost\", @"\\localhost\C$", @"\\localhost\C$\Program Files" }.FirstOrDefault(Folder => !Directory.Exists(Folder)) ?? Remote_Share;
+        }
 
         public void Dispose()
         {
-            if (Directory.Exists(@"\\localhost\C$\Program Files\SOLMEREN-Deploy"))
+            try
             {
-                Directory.Delete(@"\\localhost\C$\Program Files\SOLMEREN-Deploy", true);
+                if (Directory.Exists(Created))
+                {
+                    Directory.Delete(Created, true);
+                }
+            }
+            finally
+            {
+                Share_Lock.Dispose();
             }
         }
 
