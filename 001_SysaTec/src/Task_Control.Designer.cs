@@ -45,6 +45,7 @@ namespace SysaTec
         internal ListView Task_Items_ListView;
         internal Button Task_eMail_Button;
         internal Button Task_User_Exp_Button;
+        internal Button Task_Windows_Button;
         internal Button Save_Button;
         internal Button Close_Button;
         internal Label Info_Label;
@@ -70,6 +71,7 @@ namespace SysaTec
             Task_Items_ListView = new ListView();
             Task_eMail_Button = new Button();
             Task_User_Exp_Button = new Button();
+            Task_Windows_Button = new Button();
             Save_Button = new Button();
             Close_Button = new Button();
             Info_Label = new Label();
@@ -197,17 +199,24 @@ namespace SysaTec
             Task_eMail_Button.Anchor = AnchorStyles.Bottom | AnchorStyles.Left;
             Task_eMail_Button.Location = new Point(8, 397);
             Task_eMail_Button.Name = "Task_eMail_Button";
-            Task_eMail_Button.Size = new Size(80, 24);
+            Task_eMail_Button.Size = new Size(60, 24);
             Task_eMail_Button.TabIndex = 11;
             Task_eMail_Button.Text = "eMail...";
             Task_eMail_Button.Click += Task_eMail_Button_Click;
             Task_User_Exp_Button.Anchor = AnchorStyles.Bottom | AnchorStyles.Left;
-            Task_User_Exp_Button.Location = new Point(92, 397);
+            Task_User_Exp_Button.Location = new Point(71, 397);
             Task_User_Exp_Button.Name = "Task_User_Exp_Button";
-            Task_User_Exp_Button.Size = new Size(115, 24);
+            Task_User_Exp_Button.Size = new Size(70, 24);
             Task_User_Exp_Button.TabIndex = 12;
-            Task_User_Exp_Button.Text = "User Experience...";
+            Task_User_Exp_Button.Text = "End User...";
             Task_User_Exp_Button.Click += Task_User_Exp_Button_Click;
+            Task_Windows_Button.Anchor = AnchorStyles.Bottom | AnchorStyles.Left;
+            Task_Windows_Button.Location = new Point(144, 397);
+            Task_Windows_Button.Name = "Task_Windows_Button";
+            Task_Windows_Button.Size = new Size(68, 24);
+            Task_Windows_Button.TabIndex = 12;
+            Task_Windows_Button.Text = "Windows...";
+            Task_Windows_Button.Click += Task_Windows_Button_Click;
             // 
             // Save_Button, Close_Button
             // 
@@ -237,7 +246,7 @@ namespace SysaTec
             // 
             AutoScaleDimensions = new SizeF(6f, 13f);
             AutoScaleMode = AutoScaleMode.Font;
-            Controls.AddRange(new Control[] { Task_Name_Label, Task_Name_TextBox, Description_Label, Description_TextBox, Status_Label, Status_ComboBox, Max_Concurrent_Label, Max_Concurrent_NumericUpDown, Local_Copy_CheckBox, Keep_Local_Copy_CheckBox, Item_Add_Button, Item_Edit_Button, Item_Delete_Button, Item_Explore_Button, Task_Items_ListView, Task_eMail_Button, Task_User_Exp_Button, Save_Button, Close_Button, Info_Label });
+            Controls.AddRange(new Control[] { Task_Name_Label, Task_Name_TextBox, Description_Label, Description_TextBox, Status_Label, Status_ComboBox, Max_Concurrent_Label, Max_Concurrent_NumericUpDown, Local_Copy_CheckBox, Keep_Local_Copy_CheckBox, Item_Add_Button, Item_Edit_Button, Item_Delete_Button, Item_Explore_Button, Task_Items_ListView, Task_eMail_Button, Task_User_Exp_Button, Task_Windows_Button, Save_Button, Close_Button, Info_Label });
             Name = "Task_Control";
             Size = new Size(380, 450);
             ((System.ComponentModel.ISupportInitialize)Max_Concurrent_NumericUpDown).EndInit();

@@ -103,6 +103,7 @@ namespace SysaTec
             Item_Explore_Button.Enabled = Saved;
             Task_eMail_Button.Enabled = Saved;
             Task_User_Exp_Button.Enabled = Saved;
+            Task_Windows_Button.Enabled = Saved;
         }
 
         private void Task_Value_Changed(object sender, EventArgs e)
@@ -261,6 +262,11 @@ namespace SysaTec
         private void Task_User_Exp_Button_Click(object sender, EventArgs e)
         {
             Open_Task_Preferences(Task_Preferences.Content_Types.User_Experience);
+        }
+
+        private void Task_Windows_Button_Click(object sender, EventArgs e)
+        {
+            Open_Task_Preferences(Task_Preferences.Content_Types.Windows);
         }
 
         private void Save_Button_Click(object sender, EventArgs e)

@@ -46,6 +46,7 @@ namespace SysaTec
         internal CheckBox NewProfile_CheckBox;
         internal Button Item_eMail_Button;
         internal Button Item_User_Exp_Button;
+        internal Button Item_Windows_Button;
         internal Button OK_Button;
         internal Button Cancel_Button;
 
@@ -71,6 +72,7 @@ namespace SysaTec
             NewProfile_CheckBox = new CheckBox();
             Item_eMail_Button = new Button();
             Item_User_Exp_Button = new Button();
+            Item_Windows_Button = new Button();
             OK_Button = new Button();
             Cancel_Button = new Button();
             SuspendLayout();
@@ -150,16 +152,22 @@ namespace SysaTec
             // 
             Item_eMail_Button.Location = new Point(12, 266);
             Item_eMail_Button.Name = "Item_eMail_Button";
-            Item_eMail_Button.Size = new Size(95, 24);
+            Item_eMail_Button.Size = new Size(70, 24);
             Item_eMail_Button.TabIndex = 8;
             Item_eMail_Button.Text = "eMail...";
             Item_eMail_Button.Click += Item_eMail_Button_Click;
-            Item_User_Exp_Button.Location = new Point(112, 266);
+            Item_User_Exp_Button.Location = new Point(86, 266);
             Item_User_Exp_Button.Name = "Item_User_Exp_Button";
-            Item_User_Exp_Button.Size = new Size(120, 24);
+            Item_User_Exp_Button.Size = new Size(110, 24);
             Item_User_Exp_Button.TabIndex = 9;
             Item_User_Exp_Button.Text = "User Experience...";
             Item_User_Exp_Button.Click += Item_User_Exp_Button_Click;
+            Item_Windows_Button.Location = new Point(200, 266);
+            Item_Windows_Button.Name = "Item_Windows_Button";
+            Item_Windows_Button.Size = new Size(80, 24);
+            Item_Windows_Button.TabIndex = 9;
+            Item_Windows_Button.Text = "Windows...";
+            Item_Windows_Button.Click += Item_Windows_Button_Click;
             OK_Button.Location = new Point(296, 266);
             OK_Button.Name = "OK_Button";
             OK_Button.Size = new Size(75, 24);
@@ -181,7 +189,7 @@ namespace SysaTec
             AutoScaleMode = AutoScaleMode.Font;
             CancelButton = Cancel_Button;
             ClientSize = new Size(464, 302);
-            Controls.AddRange(new Control[] { Header_Label, Item_Name_Label, Item_Name_TextBox, Type_Label, Type_ComboBox, Action_Label, Action_TextBox, Options_Label, Options_TextBox, Description_Label, Description_TextBox, Msi_Label, Msi_ComboBox, Error_Label, Error_ComboBox, NewProfile_CheckBox, Item_eMail_Button, Item_User_Exp_Button, OK_Button, Cancel_Button });
+            Controls.AddRange(new Control[] { Header_Label, Item_Name_Label, Item_Name_TextBox, Type_Label, Type_ComboBox, Action_Label, Action_TextBox, Options_Label, Options_TextBox, Description_Label, Description_TextBox, Msi_Label, Msi_ComboBox, Error_Label, Error_ComboBox, NewProfile_CheckBox, Item_eMail_Button, Item_User_Exp_Button, Item_Windows_Button, OK_Button, Cancel_Button });
             FormBorderStyle = FormBorderStyle.FixedDialog;
             MaximizeBox = false;
             MinimizeBox = false;

@@ -45,6 +45,7 @@ namespace SysaTec
             Item_Name_TextBox.ReadOnly = Item_Number != "";
             Item_eMail_Button.Enabled = Item_Number != "";
             Item_User_Exp_Button.Enabled = Item_Number != "";
+            Item_Windows_Button.Enabled = Item_Number != "";
         }
 
         private string Get_Item_Value(string Prefix, string Default)
@@ -122,6 +123,11 @@ namespace SysaTec
         private void Item_User_Exp_Button_Click(object sender, EventArgs e)
         {
             Open_Item_Preferences(Task_Item_Preferences.Content_Types.User_Experience);
+        }
+
+        private void Item_Windows_Button_Click(object sender, EventArgs e)
+        {
+            Open_Item_Preferences(Task_Item_Preferences.Content_Types.Windows);
         }
     }
 }

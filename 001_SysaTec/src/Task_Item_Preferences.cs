@@ -45,7 +45,8 @@ namespace SysaTec
         {
             SMTP = 0,
             eMail = 1,
-            User_Experience = 2
+            User_Experience = 2,
+            Windows = 3
         }
 
 
@@ -77,6 +78,16 @@ namespace SysaTec
                         SubHeader_Label.Text = "What the end user will see when SOLMEREN-Deploy is idle, or during deployments" + Constants.vbCr + "Control behaveure of the taskbar icon";
                         System_Info_Content = new User_Exp_Control();
                         User_Info_Content = new User_Exp_Control();
+                        break;
+                    }
+
+                case Content_Types.Windows:
+                    {
+                        Text = "SOLMEREN-Deploy    Maintanance Windows";
+                        Header_Label.Text = "Maintanance Windows";
+                        SubHeader_Label.Text = "ReScans are repeated in the maintanance windows defined here";
+                        System_Info_Content = new Maint_Window_Control();
+                        User_Info_Content = new Maint_Window_Control();
                         break;
                     }
             }

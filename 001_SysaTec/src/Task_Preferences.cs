@@ -278,7 +278,8 @@ namespace SysaTec
         {
             SMTP = 0,
             eMail = 1,
-            User_Experience = 2
+            User_Experience = 2,
+            Windows = 3
         }
 
         private void Exit_Button_Click(object sender, EventArgs e)
@@ -361,8 +362,7 @@ namespace SysaTec
                         Header_Label.Text = "eMail settings";
                         SubHeader_Label.Text = "Define when clients must send notification eMails" + "\r " + "";
                         // Each tab gets its own instance, because a control has only one Parent.
-                        // Only eMail and User_Experience have a case here; any other value leaves
-                        // both content fields null.
+                        // SMTP has no case here; it leaves both content fields null.
                         System_Info_Content = new Mail_Control();
                         User_Info_Content = new Mail_Control();
                         break;
@@ -375,6 +375,16 @@ namespace SysaTec
                         SubHeader_Label.Text = "What the end user will see when SOLMEREN-Deploy is idle, or during deployments" + "\r" + "Control behaveure of the taskbar icon";
                         System_Info_Content = new User_Exp_Control();
                         User_Info_Content = new User_Exp_Control();
+                        break;
+                    }
+
+                case Content_Types.Windows:
+                    {
+                        Text = "SOLMEREN-Deploy    Maintanance Windows";
+                        Header_Label.Text = "Maintanance Windows";
+                        SubHeader_Label.Text = "ReScans are repeated in the maintanance windows defined here";
+                        System_Info_Content = new Maint_Window_Control();
+                        User_Info_Content = new Maint_Window_Control();
                         break;
                     }
             }
