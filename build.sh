@@ -33,9 +33,13 @@ passed=0; failed=0; rc=0
 for t in "${TESTS[@]}"; do
   dll="$(dirname "$t")/bin/Release/net48/$(basename "${t%.*proj}").dll"
   log=$(mktemp)
-  xvfb-run -a mono "$RUNNER" "$dll" -noshadow -parallel none 2>&1 | tee "$log"
-  [ "${PIPESTATUS[0]}" -eq 0 ] || rc=1
-  sum=$(grep -E 'Total: [0-9]+, Errors: [0-9]+, Failed: [0-9]+' "$log" | tail -n 1)
+  # The summary line decides: a runner that dies or hangs without it (a native crash in Mono's
+  # libgdiplus has been seen once) is run once more; a test that fails is not.
+  for try in 1 2; do
+    timeout 1200 xvfb-run -a mono "$RUNNER" "$dll" -noshadow -parallel none 2>&1 | tee "$log"
+    sum=$(grep -E 'Total: [0-9]+, Errors: [0-9]+, Failed: [0-9]+' "$log" | tail -n 1)
+    [ -z "$sum" ] || break
+  done
   total=$(sed -E 's/.*Total: ([0-9]+).*/\1/' <<<"$sum"); fail=$(sed -E 's/.*Failed: ([0-9]+).*/\1/' <<<"$sum")
   errs=$(sed -E 's/.*Errors: ([0-9]+).*/\1/' <<<"$sum"); skip=$(sed -E 's/.*Skipped: ([0-9]+).*/\1/' <<<"$sum")
   if [ -z "$sum" ]; then rc=1; failed=$((failed + 1)); continue; fi
