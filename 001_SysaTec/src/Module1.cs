@@ -2075,6 +2075,12 @@ namespace SysaTec
 
                 int Active_System_Count = 0;
                 MyProject.Forms.SOLMEREN_Deploy_Form.Cursor = Cursors.WaitCursor;
+                // Is_BlackListed reads the blacklist files as they stand, so blacklisted clients
+                // show grey from the start, not only after a toggle.
+                if (File.Exists(BlackList_System_Ini))
+                    BlackList_System_Ini_Cache = File.ReadAllLines(BlackList_System_Ini);
+                if (File.Exists(BlackList_User_Ini))
+                    BlackList_User_Ini_Cache = File.ReadAllLines(BlackList_User_Ini);
                 int Clients_Seen_Count;
                 Clients_Seen_Count = Conversions.ToInteger(Module1.Get_Ini(Module1.Product_Information, Module1.Product_Information_Clients_Seen_Count_Key, "0", Module1.System_Ini));
 

@@ -225,6 +225,9 @@ namespace SysaTec.Tests
                 Panel.Client_ToolStrip_Blacklist_Button.PerformClick();
                 Assert.Equal("True", Ini("BlackList", "PC02", @"\Schedule\BlackList.Ini"));
                 Assert.Equal(System.Drawing.Color.Gray, Client(Panel, "PC02").BackColor);
+                Module1.BlackList_System_Ini_Cache = null;
+                Main.Refresh_User();
+                Assert.Equal(System.Drawing.Color.Gray, Client(Panel, "PC02").BackColor);
 
                 Only_Checked(Panel, "PC01");
                 Panel.Client_ToolStrip_Log_Button.PerformClick();
