@@ -35,7 +35,9 @@ Public Class DbModeTests
                     Catch ex As SqlException When ex.Number = 2714 ' already there: a stand-in shared with other tests
                     End Try
                 Next
-                If CInt(New SqlCommand("SELECT COUNT(*) FROM Metadata", Db).ExecuteScalar()) = 0 Then Call New SqlCommand("INSERT INTO Metadata (DBVersion) VALUES ('8.2.5')", Db).ExecuteNonQuery()
+                Dim Version As New SqlCommand("INSERT INTO Metadata (DBVersion) VALUES (@DBVersion)", Db)
+                Version.Parameters.AddWithValue("@DBVersion", "8.2.5")
+                If CInt(New SqlCommand("SELECT COUNT(*) FROM Metadata", Db).ExecuteScalar()) = 0 Then Version.ExecuteNonQuery()
                 Dim Delete As New SqlCommand("DELETE FROM Systems WHERE SystemName = @SystemName", Db)
                 Delete.Parameters.AddWithValue("@SystemName", "PC01")
                 Delete.ExecuteNonQuery()
