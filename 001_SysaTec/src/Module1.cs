@@ -2075,8 +2075,8 @@ namespace SysaTec
 
                 int Active_System_Count = 0;
                 MyProject.Forms.SOLMEREN_Deploy_Form.Cursor = Cursors.WaitCursor;
-                // Is_BlackListed reads the blacklist files as they stand, so blacklisted clients
-                // show grey from the start, not only after a toggle.
+                // The caches that Is_BlackListed reads are filled from the blacklist files here, so
+                // blacklisted clients show grey from the start, not only after a toggle.
                 if (File.Exists(BlackList_System_Ini))
                     BlackList_System_Ini_Cache = File.ReadAllLines(BlackList_System_Ini);
                 if (File.Exists(BlackList_User_Ini))
