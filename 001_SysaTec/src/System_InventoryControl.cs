@@ -72,8 +72,6 @@ namespace SysaTec
         private string The_Client = "";
         private Button_Types The_View;
 
-        public Button_Types Current_View => The_View;
-
         public System_InventoryControl()
         {
             InitializeComponent();

@@ -154,7 +154,6 @@ namespace SysaTec.Tests
             var Window = new Class_Inventory("PC01", Class_Inventory.Button_Types.Processor);
             Window.Show();
             var View = Window.Panel1.Controls.OfType<System_InventoryControl>().Single();
-            Assert.Equal(System_InventoryControl.Button_Types.Processor, View.Current_View);
             Assert.Equal(new[] { "Processor", "Name|Test CPU & Co", "" }, Rows(View.Info_ListView));
 
             ((Button)View.Button_Panel.Controls["Software_Button"]).PerformClick();
