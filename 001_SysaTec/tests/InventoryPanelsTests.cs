@@ -1,10 +1,10 @@
 using System;
 using System.Data;
-using System.Data.SqlClient;
 using System.IO;
 using System.Linq;
 using System.Windows.Forms;
 using Xunit;
+using static SysaTec.Tests.SqlInventoryTests;
 
 // The tests share the main window and Module1's settings, so they run one after another.
 [assembly: CollectionBehavior(DisableTestParallelization = true)]
@@ -36,26 +36,8 @@ namespace SysaTec.Tests
         {
             Share_With_Inventory();
             var Page = new SQL_Control();
-            Page.SQL_Instance_TextBox.Text = SQL.Instance;
-            Page.SQL_DB_TextBox.Text = "SOLMEREN-Deploy";
-            Page.SQL_Authentication_RadioButton.Checked = true;
-            Page.SQL_UserName_TextBox.Text = "deploy";
-            Page.SQL_Password_TextBox.Text = "s3cret";
+            Fill_SQL_Page(Page, SQL.Instance);
             Assert.True(Page.Save_Data());
-        }
-
-        private static object Run(string Text, params object[] Name_Value)
-        {
-            using (var Connection = new SqlConnection(Module1.cn.ConnectionString))
-            using (var Command = new SqlCommand(Text, Connection))
-            {
-                for (int i = 0; i < Name_Value.Length; i += 2)
-                {
-                    Command.Parameters.AddWithValue((string)Name_Value[i], Name_Value[i + 1]);
-                }
-                Connection.Open();
-                return Command.ExecuteScalar();
-            }
         }
 
         private static string New_Name(string Prefix)
@@ -68,7 +50,7 @@ namespace SysaTec.Tests
         /// </summary>
         private static int New_System(string Name)
         {
-            return Convert.ToInt32(Run("INSERT INTO Systems (SystemName, Location, OperatingSystem, OSVersion, OSReleaseID, Last_ScanTime) VALUES (@Name, 'Lab', 'Windows 10 Pro', '10.0.19045', @Name, CURRENT_TIMESTAMP); "
+            return Convert.ToInt32(Scalar("INSERT INTO Systems (SystemName, Location, OperatingSystem, OSVersion, OSReleaseID, Last_ScanTime) VALUES (@Name, 'Lab', 'Windows 10 Pro', '10.0.19045', @Name, CURRENT_TIMESTAMP); "
                 + "SELECT Systems_ID FROM Systems WHERE SystemName = @Name", "@Name", Name));
         }
 
@@ -181,10 +163,10 @@ namespace SysaTec.Tests
             Connected_Share();
             string PC = New_Name("PC-"), Product = New_Name("Editor "), Task = New_Name("Task ");
             int Systems_ID = New_System(PC);
-            object Software_ID = Run("INSERT INTO Software (DisplayName, DisplayVersion, IsUpdate, IsSystemComponent) VALUES (@P, '2.1', '0', '0'); SELECT Software_ID FROM Software WHERE DisplayName = @P", "@P", Product);
-            Run("INSERT INTO Systems_Software (Systems_ID, Software_ID, Active) VALUES (@S, @W, '1')", "@S", Systems_ID, "@W", Software_ID);
-            object Tasks_ID = Run("INSERT INTO Tasks (Name, Description) VALUES (@T, 'test'); SELECT Tasks_ID FROM Tasks WHERE Name = @T", "@T", Task);
-            Run("INSERT INTO Systems_TaskActions (Systems_ID, Tasks_ID, ItemName, Action, ExitCode, StartTime, EndTime) VALUES (@S, @T, 'Setup', 'Install', '0', '2024-01-01 10:00:00', '2024-01-01 10:05:00')", "@S", Systems_ID, "@T", Tasks_ID);
+            object Software_ID = Scalar("INSERT INTO Software (DisplayName, DisplayVersion, IsUpdate, IsSystemComponent) VALUES (@P, '2.1', '0', '0'); SELECT Software_ID FROM Software WHERE DisplayName = @P", "@P", Product);
+            Scalar("INSERT INTO Systems_Software (Systems_ID, Software_ID, Active) VALUES (@S, @W, '1')", "@S", Systems_ID, "@W", Software_ID);
+            object Tasks_ID = Scalar("INSERT INTO Tasks (Name, Description) VALUES (@T, 'test'); SELECT Tasks_ID FROM Tasks WHERE Name = @T", "@T", Task);
+            Scalar("INSERT INTO Systems_TaskActions (Systems_ID, Tasks_ID, ItemName, Action, ExitCode, StartTime, EndTime) VALUES (@S, @T, 'Setup', 'Install', '0', '2024-01-01 10:00:00', '2024-01-01 10:05:00')", "@S", Systems_ID, "@T", Tasks_ID);
             Restart_Main();
             var Timer = Answer_OK();
 
@@ -203,10 +185,10 @@ namespace SysaTec.Tests
 
             Show_Panel<Control>("Client_Type_Inventory_Systems_SW");
             By_System.Delete_Button.PerformClick();
-            Assert.Equal(0, Convert.ToInt32(Run("SELECT COUNT(*) FROM Systems_Software WHERE Systems_ID = @S", "@S", Systems_ID)));
+            Assert.Equal(0, Convert.ToInt32(Scalar("SELECT COUNT(*) FROM Systems_Software WHERE Systems_ID = @S", "@S", Systems_ID)));
             Show_Panel<Control>("Client_Type_Inventory_SW_Systems");
             By_Product.Delete_Button.PerformClick();
-            Assert.Equal(0, Convert.ToInt32(Run("SELECT COUNT(*) FROM Software WHERE DisplayName = @P", "@P", Product)));
+            Assert.Equal(0, Convert.ToInt32(Scalar("SELECT COUNT(*) FROM Software WHERE DisplayName = @P", "@P", Product)));
             Timer.Dispose();
         }
 
@@ -240,10 +222,10 @@ namespace SysaTec.Tests
             Purchases.Save_Button.PerformClick();
 
             Assert.Equal("Data Saved", Purchases.Status_Label.Text);
-            Assert.Equal(1, Convert.ToInt32(Run("SELECT COUNT(*) FROM Manufacturers WHERE Manufacturer_Name = @N", "@N", Name)));
-            Assert.Equal(1, Convert.ToInt32(Run("SELECT COUNT(*) FROM Vendors WHERE VendorName = @N", "@N", Name)));
-            Assert.Equal(1, Convert.ToInt32(Run("SELECT COUNT(*) FROM CostCenters WHERE CenterName = @N", "@N", Name)));
-            Assert.Equal(1, Convert.ToInt32(Run("SELECT COUNT(*) FROM Purchases WHERE Purchaser = @N", "@N", Name)));
+            Assert.Equal(1, Convert.ToInt32(Scalar("SELECT COUNT(*) FROM Manufacturers WHERE Manufacturer_Name = @N", "@N", Name)));
+            Assert.Equal(1, Convert.ToInt32(Scalar("SELECT COUNT(*) FROM Vendors WHERE VendorName = @N", "@N", Name)));
+            Assert.Equal(1, Convert.ToInt32(Scalar("SELECT COUNT(*) FROM CostCenters WHERE CenterName = @N", "@N", Name)));
+            Assert.Equal(1, Convert.ToInt32(Scalar("SELECT COUNT(*) FROM Purchases WHERE Purchaser = @N", "@N", Name)));
             Centers.Read_Data();
             Assert.Contains(Name, Column(Centers.The_DataGridView, "CenterName"));
         }
@@ -258,10 +240,10 @@ namespace SysaTec.Tests
             Connected_Share();
             string PC = New_Name("PC-"), Title = New_Name("Security Update "), KB = New_Name("KB"), Task = New_Name("Task ");
             int Systems_ID = New_System(PC);
-            object WU_ID = Run("INSERT INTO WU (Update_ID, Revision, Title, Category, KBArticles) VALUES (@T, 1, @T, 'Security Updates', @KB); SELECT WU_ID FROM WU WHERE Title = @T", "@T", Title, "@KB", KB);
-            Run("INSERT INTO Systems_WU (Systems_ID, WU_ID, IsInstalled, IsManagedServer, IsWindowsUpdate) VALUES (@S, @W, 'False', '1', '0')", "@S", Systems_ID, "@W", WU_ID);
-            object Tasks_ID = Run("INSERT INTO Tasks (Name, Description) VALUES (@T, 'test'); SELECT Tasks_ID FROM Tasks WHERE Name = @T", "@T", Task);
-            Run("INSERT INTO Systems_TaskActions (Systems_ID, Tasks_ID, ItemName, Action, ExitCode, StartTime, EndTime) VALUES (@S, @T, 'Setup', 'Install', '0', '2024-01-01 10:00:00', '2024-01-01 10:01:00')", "@S", Systems_ID, "@T", Tasks_ID);
+            object WU_ID = Scalar("INSERT INTO WU (Update_ID, Revision, Title, Category, KBArticles) VALUES (@T, 1, @T, 'Security Updates', @KB); SELECT WU_ID FROM WU WHERE Title = @T", "@T", Title, "@KB", KB);
+            Scalar("INSERT INTO Systems_WU (Systems_ID, WU_ID, IsInstalled, IsManagedServer, IsWindowsUpdate) VALUES (@S, @W, 'False', '1', '0')", "@S", Systems_ID, "@W", WU_ID);
+            object Tasks_ID = Scalar("INSERT INTO Tasks (Name, Description) VALUES (@T, 'test'); SELECT Tasks_ID FROM Tasks WHERE Name = @T", "@T", Task);
+            Scalar("INSERT INTO Systems_TaskActions (Systems_ID, Tasks_ID, ItemName, Action, ExitCode, StartTime, EndTime) VALUES (@S, @T, 'Setup', 'Install', '0', '2024-01-01 10:00:00', '2024-01-01 10:01:00')", "@S", Systems_ID, "@T", Tasks_ID);
             Restart_Main();
 
             var By_Title = Show_Panel<Inventory_Updates_Title_Class>("Client_Type_Inventory_UpdSys");
@@ -303,10 +285,10 @@ namespace SysaTec.Tests
             Application.DoEvents();
             Form.No_Affinity_ListView.Items.Add(User).Selected = true;
             Form.Assign_Allow_Add_Button.PerformClick();
-            Assert.Equal(1, Convert.ToInt32(Run(Links, "@U", User)));
+            Assert.Equal(1, Convert.ToInt32(Scalar(Links, "@U", User)));
             Form.Affinity_ListView.Items.Add(User).Selected = true;
             Form.Assign_Remove_Button.PerformClick();
-            Assert.Equal(0, Convert.ToInt32(Run(Links, "@U", User)));
+            Assert.Equal(0, Convert.ToInt32(Scalar(Links, "@U", User)));
             Form.Close();
 
             var Filter = new Update_Control_Class();

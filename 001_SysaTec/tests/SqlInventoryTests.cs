@@ -75,7 +75,7 @@ namespace SysaTec.Tests
             return Share;
         }
 
-        private static void Fill_SQL_Page(SQL_Control Page, string Instance)
+        internal static void Fill_SQL_Page(SQL_Control Page, string Instance)
         {
             Page.SQL_Instance_TextBox.Text = Instance;
             Page.SQL_DB_TextBox.Text = "SOLMEREN-Deploy";
@@ -97,7 +97,7 @@ namespace SysaTec.Tests
             return Share;
         }
 
-        private static object Scalar(string Text, params object[] Name_Value)
+        internal static object Scalar(string Text, params object[] Name_Value)
         {
             using (var Connection = new SqlConnection(Module1.cn.ConnectionString))
             using (var Command = new SqlCommand(Text, Connection))
