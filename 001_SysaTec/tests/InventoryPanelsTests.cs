@@ -75,23 +75,6 @@ namespace SysaTec.Tests
             My.MyProject.Forms.SOLMEREN_Deploy_Form.Dispose();
         }
 
-        /// <summary>
-        /// Answers the message boxes that open from now on with OK.
-        /// </summary>
-        private static Timer Answer_OK()
-        {
-            var Timer = new Timer { Interval = 100 };
-            Timer.Tick += (sender, e) =>
-            {
-                foreach (Form Box in Application.OpenForms.Cast<Form>().Where(Box => Box.GetType().Name == "MessageBoxForm").ToArray())
-                {
-                    Box.DialogResult = DialogResult.OK;
-                }
-            };
-            Timer.Start();
-            return Timer;
-        }
-
         private static string[] Column(DataGridView Grid, string Name)
         {
             var Bound = Grid.Columns.Cast<DataGridViewColumn>().First(Cell => Cell.DataPropertyName == Name || Cell.Name == Name);
@@ -168,7 +151,7 @@ namespace SysaTec.Tests
             object Tasks_ID = Scalar("INSERT INTO Tasks (Name, Description) VALUES (@T, 'test'); SELECT Tasks_ID FROM Tasks WHERE Name = @T", "@T", Task);
             Scalar("INSERT INTO Systems_TaskActions (Systems_ID, Tasks_ID, ItemName, Action, ExitCode, StartTime, EndTime) VALUES (@S, @T, 'Setup', 'Install', '0', '2024-01-01 10:00:00', '2024-01-01 10:05:00')", "@S", Systems_ID, "@T", Tasks_ID);
             Restart_Main();
-            var Timer = Answer_OK();
+            var Timer = ShareJobsTests.Answering(DialogResult.OK);
 
             var By_System = Show_Panel<Inventory_Systems_Software_Class>("Client_Type_Inventory_Systems_SW");
             By_System.Inventory_Select_System_ComboBox.SelectedValue = Systems_ID;

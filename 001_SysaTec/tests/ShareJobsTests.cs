@@ -44,7 +44,7 @@ namespace SysaTec.Tests
         /// <summary>
         /// Answers every message box shown until disposed.
         /// </summary>
-        private static IDisposable Answering(DialogResult Result)
+        internal static IDisposable Answering(DialogResult Result)
         {
             var Timer = new Timer { Interval = 50 };
             Timer.Tick += (s, e) =>
