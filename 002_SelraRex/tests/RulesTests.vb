@@ -12,6 +12,36 @@ Public Class RulesTests
     Private ReadOnly Root As String = Agent.In_Process()
 
     <Fact>
+    Public Sub Pages_start_anew_append_and_are_created_when_missing()
+        Dim Page As String = Root & "/Page.Html"
+        DisplayOutput(Page, "old", True)
+        DisplayOutputHeader(Page, "Time Zone")
+        DisplayOutput(Page, GetTableHeader() & GetRow("<hr/>", Nothing) & GetTableFooter(), True)
+        Dim Text As String = File.ReadAllText(Page)
+        Assert.DoesNotContain("old", Text)
+        Assert.Contains("<title>Time Zone</title>", Text)
+        Assert.Contains("<H2><center>Time Zone</H2>", Text)
+        Assert.Contains("<td width=""35%""><hr/></td><td></td></tr>", Text)
+        Assert.True(Text.IndexOf("<table") < Text.IndexOf("</table>"))
+        DisplayOutput(Page, "; Software", False)
+        Assert.Equal("; Software", File.ReadAllText(Page))
+    End Sub
+
+    <Fact>
+    Public Sub WMI_dates_become_readable_and_short_text_empty()
+        Assert.Equal("2024-01-15 12:30:45", WMIDateStringToDate("20240115123045.000000+060"))
+        Assert.Equal("", WMIDateStringToDate(""))
+    End Sub
+
+    <Fact>
+    Public Sub Structures_serialize_to_xml()
+        Dim Users() As User_Rec_Type = {New User_Rec_Type With {.UserName = "ann", .DomainName = "CORP", .Affinity_Code = "2"}}
+        Dim Text As String = XML.structToXML(Users)
+        Assert.Contains("<ArrayOfUser_Rec_Type", Text)
+        Assert.Contains("<UserName>ann</UserName>", Text)
+    End Sub
+
+    <Fact>
     Public Sub HW_statements_insert_the_manufacturer_then_one_value_per_column()
         System_Rec.Systems_ID = 7
         Dim Builders As New Dictionary(Of String, StringCollection) From {
