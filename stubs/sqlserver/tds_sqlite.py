@@ -12,7 +12,7 @@ CREATE TABLE with IDENTITY, constraints, defaults and foreign keys.
 
     python3 stubs/sqlserver/tds_sqlite.py --port 14330 --db /tmp/deploy.db
 """
-import argparse, datetime, functools, re, signal, socket, socketserver, sqlite3, struct, sys, threading
+import argparse, datetime, functools, re, signal, socketserver, sqlite3, struct, threading
 
 COLLATION = bytes.fromhex("0904d00034")          # Latin1_General_CI_AS, as SQL Server announces it
 PACKET = 4096
