@@ -22,15 +22,17 @@ if [ -f stubs/win32/Makefile ]; then make -C stubs/win32 || exit 1; fi
 for p in "${PROJECTS[@]}" "${TESTS[@]}"; do
   dotnet build -c Release -nologo -v q "$p" || { echo "BUILD FAILED: $p"; exit 1; }
 done
-# The SQL Server stand-in for the tests that need it (they read SQLSTUB_PORT); stopped at the end.
-export SQLSTUB_PORT="${SQLSTUB_PORT:-14330}"
-sqldb=$(mktemp -d)
-python3 stubs/sqlserver/tds_sqlite.py --port "$SQLSTUB_PORT" --db "$sqldb/deploy.db" & sqlpid=$!
-for _ in $(seq 100); do (: </dev/tcp/127.0.0.1/"$SQLSTUB_PORT") 2>/dev/null && break; sleep 0.1; done
+# Each test project gets its own SQL Server stand-in on a fresh database (the tests read SQLSTUB_PORT).
+port0="${SQLSTUB_PORT:-14330}"
+sqldb=$(mktemp -d); sqlpid=""
 trap 'kill $sqlpid 2>/dev/null; wait $sqlpid 2>/dev/null; rm -rf "$sqldb"' EXIT
 RUNNER="${NUGET_PACKAGES:-$HOME/.nuget/packages}/xunit.runner.console/2.9.3/tools/net472/xunit.console.exe"
 passed=0; failed=0; rc=0
+n=0
 for t in "${TESTS[@]}"; do
+  n=$((n + 1)); export SQLSTUB_PORT=$((port0 + n))
+  python3 stubs/sqlserver/tds_sqlite.py --port "$SQLSTUB_PORT" --db "$sqldb/$n.db" & sqlpid=$!
+  for _ in $(seq 100); do (: </dev/tcp/127.0.0.1/"$SQLSTUB_PORT") 2>/dev/null && break; sleep 0.1; done
   dll="$(dirname "$t")/bin/Release/net48/$(basename "${t%.*proj}").dll"
   log=$(mktemp)
   # The summary line decides: a runner that dies or hangs without it (a native crash in Mono's
@@ -42,6 +44,7 @@ for t in "${TESTS[@]}"; do
   done
   total=$(sed -E 's/.*Total: ([0-9]+).*/\1/' <<<"$sum"); fail=$(sed -E 's/.*Failed: ([0-9]+).*/\1/' <<<"$sum")
   errs=$(sed -E 's/.*Errors: ([0-9]+).*/\1/' <<<"$sum"); skip=$(sed -E 's/.*Skipped: ([0-9]+).*/\1/' <<<"$sum")
+  kill $sqlpid 2>/dev/null; wait $sqlpid 2>/dev/null
   if [ -z "$sum" ]; then rc=1; failed=$((failed + 1)); continue; fi
   passed=$((passed + total - fail - skip)); failed=$((failed + fail + errs))
   rm -f "$log"
