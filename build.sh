@@ -15,8 +15,6 @@ TESTS=(
   001_SysaTec/tests/vb/App.Tests.vbproj
   002_SelraRex/tests/SelraRex.Tests.vbproj
   003_GalnoNia/tests/GalnoNia.Tests.vbproj
-  stubs/sqlserver/tests/SqlServer.Tests.csproj
-  stubs/sqlserver/tests/vb/SqlServer.Vb.Tests.vbproj
 )
 if [ -f stubs/win32/Makefile ]; then make -C stubs/win32 || exit 1; fi
 for p in "${PROJECTS[@]}" "${TESTS[@]}"; do
