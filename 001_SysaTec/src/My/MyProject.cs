@@ -124,6 +124,9 @@ namespace SysaTec.My
         [STAThread]
         internal static void Main(string[] Args)
         {
+            // The unhandled-exception dialog that .NET Framework shows for an exception out of an
+            // event handler (Ignore goes on, Abort ends the program); Mono has no such default.
+            Application.ThreadException += (Sender, e) => { if (new ThreadExceptionDialog(e.Exception).ShowDialog() == DialogResult.Abort) Application.Exit(); };
             MyProject.Application.Run(Args);
         }
 
