@@ -177,14 +177,15 @@ namespace SysaTec.Tests
         /// <summary>
         /// Job 3: the Inventory → Systems grid loads, a row edited there is saved (UpdateAll) and
         /// read back by Refresh, and Find selects it. The rules under the save: a new row gets its
-        /// key from the database; a row changed meanwhile by someone else is not overwritten.
+        /// key from the database; a row changed meanwhile by someone else is not overwritten. The
+        /// row holds an empty text, as the agent writes them.
         /// </summary>
         [Fact]
         public void System_Inventory_Loads_Saves_And_Finds()
         {
             Connected_Share();
             string PC = "PC-" + Guid.NewGuid().ToString("N").Substring(0, 8);
-            int Systems_ID = New_System(PC, "Lab");
+            int Systems_ID = New_System(PC, "");
             var Main = My.MyProject.Forms.SOLMEREN_Deploy_Form;
             Main.Show();
             Main.TreeView1.SelectedNode = Main.TreeView1.Nodes["Inventory"].Nodes["Client_Type_Inventory_Systems"];

@@ -104,9 +104,10 @@ def collate_dt(a, b):
 
 
 TYPE_NAMES = ("int", "integer", "smallint", "tinyint", "bigint", "bit", "float", "real", "decimal", "numeric",
-              "money", "datetime", "smalldatetime", "date", "datetime2", "nvarchar", "varchar", "nchar",
-              "char", "ntext", "text", "uniqueidentifier")
-for _t in TYPE_NAMES:   # values read from declared columns come back tagged with their declared type
+              "money", "datetime", "smalldatetime", "date", "datetime2")
+# Values read from declared columns come back tagged with their declared type. Text columns stay plain
+# str: sqlite3 calls no converter for a zero-length value, so a tagged '' would read as NULL.
+for _t in TYPE_NAMES:
     sqlite3.register_converter(_t, lambda b, t=_t: ("#tag", sql_type(t), b))
 
 
