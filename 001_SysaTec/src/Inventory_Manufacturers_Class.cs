@@ -129,7 +129,11 @@ namespace SysaTec
                 {
                     // Validate and EndEdit push the pending text box edit and the current row into
                     // the DataSet first. Without them UpdateAll would miss the row being edited.
+                    // Mono's Validate does nothing, so the focused box and the grid's cell being
+                    // edited write their values themselves.
                     Validate();
+                    foreach (Binding Typed in (ActiveControl ?? this).DataBindings) Typed.WriteValue();
+                    The_DataGridView.EndEdit();
                     ManufacturersBindingSource.EndEdit();
                     MyProject.Forms.SOLMEREN_Deploy_Form.TableAdapterManager.UpdateAll(Asset_Dataset);
                     Status_Label.Text = "Data Saved";

@@ -217,8 +217,10 @@ namespace SysaTec {
                 {
                     // Validate pushes a pending edit from the focused text box, and EndEdit
                     // commits the current row to the DataTable. Without both, the last edit would
-                    // be missing from UpdateAll.
+                    // be missing from UpdateAll. Mono's Validate does nothing, so the focused box
+                    // writes its value itself.
                     Validate();
+                    foreach (Binding Typed in (ActiveControl ?? this).DataBindings) Typed.WriteValue();
                     SystemsBindingSource.EndEdit();
                     TableAdapterManager.UpdateAll(Asset_Dataset);
                     Status_Label.Text = "Data Saved";

@@ -2236,7 +2236,11 @@ namespace SysaTec
                     // Validate pushes the focused text box's value into its binding. EndEdit then
                     // commits the current row's pending edit into the DataTable. Without both
                     // steps, the field being typed in would not count as a change for UpdateAll.
+                    // Mono's Validate does nothing, so the focused box and the grid's cell being
+                    // edited write their values themselves.
                     Validate();
+                    foreach (System.Windows.Forms.Binding Typed in (ActiveControl ?? this).DataBindings) Typed.WriteValue();
+                    The_DataGridView.EndEdit();
                     VendorsBindingSource.EndEdit();
                     // The deploy form's TableAdapterManager writes every changed table in this
                     // control's Asset_Dataset. The generated manager runs the updates in one

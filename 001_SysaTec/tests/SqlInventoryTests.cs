@@ -178,7 +178,8 @@ namespace SysaTec.Tests
         /// Job 3: the Inventory → Systems grid loads, a row edited there is saved (UpdateAll) and
         /// read back by Refresh, and Find selects it. The rules under the save: a new row gets its
         /// key from the database; a row changed meanwhile by someone else is not overwritten. The
-        /// row holds an empty text, as the agent writes them.
+        /// row holds an empty text, as the agent writes them, and Save takes the value typed into
+        /// the box that still has the caret.
         /// </summary>
         [Fact]
         public void System_Inventory_Loads_Saves_And_Finds()
@@ -193,9 +194,14 @@ namespace SysaTec.Tests
             var Panel = Main.Inventory_Systems_Panel;
 
             DataRow Row = Panel.Asset_Dataset.Systems.FindBySystems_ID(Systems_ID);
-            Row["Location"] = "Office 2";
             Row["Memo"] = "new screen";
-            Panel.ToolStripButton27.PerformClick();
+            Panel.SystemsBindingSource.Position = Panel.SystemsBindingSource.Find("Systems_ID", Systems_ID);
+            Panel.LocationTextBox.Select();
+            Panel.LocationTextBox.Text = "Office 2";
+            using (ShareJobsTests.Answering(DialogResult.OK))
+            {
+                Panel.ToolStripButton27.PerformClick();
+            }
             Assert.Equal("Data Saved", Panel.Status_Label.Text);
             Panel.ToolStrip_Refresh_Button.PerformClick();
             Assert.Equal("Office 2", Panel.Asset_Dataset.Systems.FindBySystems_ID(Systems_ID)["Location"]);
