@@ -668,6 +668,9 @@ namespace SysaTec
             // 
             Find_Manufacturers_ToolStripTextBox.Name = "Find_Manufacturers_ToolStripTextBox";
             Find_Manufacturers_ToolStripTextBox.Size = new Size(100, 25);
+            // Mono lays a tool strip item out at its preferred size, for a text box the width of its
+            // text (none when empty), not at the width set here: the box is held at that width.
+            Find_Manufacturers_ToolStripTextBox.TextBox.MinimumSize = Find_Manufacturers_ToolStripTextBox.TextBox.MaximumSize = new Size(100, 0);
             Find_Manufacturers_ToolStripTextBox.ToolTipText = "Search whole window";
             // 
             // Find_Prev_Manufacturers_ToolStripButton

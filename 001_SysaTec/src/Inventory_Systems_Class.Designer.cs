@@ -413,6 +413,9 @@ namespace SysaTec {
             Systems_Find_ToolStripTextBox.Font = new System.Drawing.Font("Segoe UI", 9F);
             Systems_Find_ToolStripTextBox.Name = "Systems_Find_ToolStripTextBox";
             Systems_Find_ToolStripTextBox.Size = new System.Drawing.Size(100, 31);
+            // Mono lays a tool strip item out at its preferred size, for a text box the width of its
+            // text (none when empty), not at the width set here: the box is held at that width.
+            Systems_Find_ToolStripTextBox.TextBox.MinimumSize = Systems_Find_ToolStripTextBox.TextBox.MaximumSize = new System.Drawing.Size(100, 0);
             Systems_Find_ToolStripTextBox.ToolTipText = "Search whole window";
             // 
             // Find_Prev_System_ToolStripButton

@@ -1735,6 +1735,9 @@ namespace SysaTec
             // 
             Find_Vendors_ToolStripTextBox.Name = "Find_Vendors_ToolStripTextBox";
             Find_Vendors_ToolStripTextBox.Size = new System.Drawing.Size(100, 25);
+            // Mono lays a tool strip item out at its preferred size, for a text box the width of its
+            // text (none when empty), not at the width set here: the box is held at that width.
+            Find_Vendors_ToolStripTextBox.TextBox.MinimumSize = Find_Vendors_ToolStripTextBox.TextBox.MaximumSize = new System.Drawing.Size(100, 0);
             Find_Vendors_ToolStripTextBox.ToolTipText = "Search whole window";
             // 
             // Find_Prev_Vendors_ToolStripButton
