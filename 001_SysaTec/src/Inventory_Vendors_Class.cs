@@ -1624,7 +1624,12 @@ namespace SysaTec
             // 
             // BindingNavigator1
             // 
+            // Mono's DataGridView ends the program (NullReferenceException in CancelEdit) when Add new
+            // adds the first row while the grid's empty new-row line is current, so the line is taken
+            // away for the add: one handler runs before the navigator's own, one after it.
+            BindingNavigatorAddNewItem.Click += (sender, e) => The_DataGridView.AllowUserToAddRows = false;
             BindingNavigator1.AddNewItem = BindingNavigatorAddNewItem;
+            BindingNavigatorAddNewItem.Click += (sender, e) => The_DataGridView.AllowUserToAddRows = true;
             BindingNavigator1.BindingSource = VendorsBindingSource;
             BindingNavigator1.CountItem = BindingNavigatorCountItem;
             BindingNavigator1.DeleteItem = BindingNavigatorDeleteItem;
