@@ -26,8 +26,16 @@ namespace SysaTec
             Set_Selection(Articles.Rows.Cast<DataRow>().Select(Row => Row[0].ToString()));
         }
 
+        /// <summary>
+        /// With no article chosen the grid stays empty ("" would match every update without one).
+        /// </summary>
         protected override void Show_Selection()
         {
+            if (Select_ComboBox.SelectedIndex < 0)
+            {
+                Asset_Dataset.WU_Sys.Clear();
+                return;
+            }
             WU_SysTableAdapter.FillBy_KBArticles(Asset_Dataset.WU_Sys, Select_ComboBox.Text);
         }
 

@@ -215,7 +215,8 @@ namespace SysaTec.Tests
 
         /// <summary>
         /// Job 5: the update views (by title and source, by KB, missing), the Windows builds and
-        /// the tasks of a system, over rows as the agent's /WSUS and /TASKS scans write them.
+        /// the tasks of a system, over rows as the agent's /WSUS and /TASKS scans write them; with
+        /// no KB article chosen, the updates without one are not listed.
         /// </summary>
         [Fact]
         public void Update_Build_And_System_Task_Views_Show_The_Agent_Rows()
@@ -225,6 +226,8 @@ namespace SysaTec.Tests
             int Systems_ID = New_System(PC);
             object WU_ID = Scalar("INSERT INTO WU (Update_ID, Revision, Title, Category, KBArticles) VALUES (@T, 1, @T, 'Security Updates', @KB); SELECT WU_ID FROM WU WHERE Title = @T", "@T", Title, "@KB", KB);
             Scalar("INSERT INTO Systems_WU (Systems_ID, WU_ID, IsInstalled, IsManagedServer, IsWindowsUpdate) VALUES (@S, @W, 'False', '1', '0')", "@S", Systems_ID, "@W", WU_ID);
+            Scalar("INSERT INTO WU (Update_ID, Revision, Title, KBArticles) VALUES (@T, 1, @T, ''); INSERT INTO Systems_WU (Systems_ID, WU_ID, IsInstalled) SELECT @S, WU_ID, 'False' FROM WU WHERE Title = @T",
+                "@T", New_Name("Definition Update "), "@S", Systems_ID);
             object Tasks_ID = Scalar("INSERT INTO Tasks (Name, Description) VALUES (@T, 'test'); SELECT Tasks_ID FROM Tasks WHERE Name = @T", "@T", Task);
             Scalar("INSERT INTO Systems_TaskActions (Systems_ID, Tasks_ID, ItemName, Action, ExitCode, StartTime, EndTime) VALUES (@S, @T, 'Setup', 'Install', '0', '2024-01-01 10:00:00', '2024-01-01 10:01:00')", "@S", Systems_ID, "@T", Tasks_ID);
             Restart_Main();
@@ -240,6 +243,8 @@ namespace SysaTec.Tests
             var By_KB = Show_Panel<Inventory_Updates_KB_Class>("Client_Type_Inventory_UpdKB");
             By_KB.Select_ComboBox.SelectedItem = KB;
             Assert.Equal(new[] { Title }, Column(By_KB.The_DataGridView, "Title"));
+            By_KB.Select_ComboBox.SelectedIndex = -1;
+            Assert.Empty(Column(By_KB.The_DataGridView, "Title"));
             var Missing = Show_Panel<Updates_Missing>("Client_Type_Inventory_UpdMIS");
             Assert.Contains(PC + " " + Title, Missing.Asset_Dataset.WU_Sys.Select(Row => Row["SystemName"] + " " + Row["Title"]));
             Assert.Equal("Client_Type_Inventory_UpdMIS", Module1.Flag_Client_Type);
