@@ -1624,7 +1624,12 @@ namespace SysaTec
             // 
             // BindingNavigator1
             // 
+            // Mono's DataGridView ends the program (NullReferenceException in CancelEdit) when Add new
+            // adds the first row while the grid's empty new-row line is current, so the line is taken
+            // away for the add: one handler runs before the navigator's own, one after it.
+            BindingNavigatorAddNewItem.Click += (sender, e) => The_DataGridView.AllowUserToAddRows = false;
             BindingNavigator1.AddNewItem = BindingNavigatorAddNewItem;
+            BindingNavigatorAddNewItem.Click += (sender, e) => The_DataGridView.AllowUserToAddRows = true;
             BindingNavigator1.BindingSource = VendorsBindingSource;
             BindingNavigator1.CountItem = BindingNavigatorCountItem;
             BindingNavigator1.DeleteItem = BindingNavigatorDeleteItem;
@@ -1735,6 +1740,9 @@ namespace SysaTec
             // 
             Find_Vendors_ToolStripTextBox.Name = "Find_Vendors_ToolStripTextBox";
             Find_Vendors_ToolStripTextBox.Size = new System.Drawing.Size(100, 25);
+            // Mono lays a tool strip item out at its preferred size, for a text box the width of its
+            // text (none when empty), not at the width set here: the box is held at that width.
+            Find_Vendors_ToolStripTextBox.TextBox.MinimumSize = Find_Vendors_ToolStripTextBox.TextBox.MaximumSize = new System.Drawing.Size(100, 0);
             Find_Vendors_ToolStripTextBox.ToolTipText = "Search whole window";
             // 
             // Find_Prev_Vendors_ToolStripButton
@@ -2236,7 +2244,11 @@ namespace SysaTec
                     // Validate pushes the focused text box's value into its binding. EndEdit then
                     // commits the current row's pending edit into the DataTable. Without both
                     // steps, the field being typed in would not count as a change for UpdateAll.
+                    // Mono's Validate does nothing, so the focused box and the grid's cell being
+                    // edited write their values themselves.
                     Validate();
+                    foreach (System.Windows.Forms.Binding Typed in (ActiveControl ?? this).DataBindings) Typed.WriteValue();
+                    The_DataGridView.EndEdit();
                     VendorsBindingSource.EndEdit();
                     // The deploy form's TableAdapterManager writes every changed table in this
                     // control's Asset_Dataset. The generated manager runs the updates in one
