@@ -348,6 +348,31 @@ def refresh_triggers(db, table):
                        % (table, kind, kind, table, table, ",".join(sets)))
 
 
+def rewrite_create_trigger(db, toks):
+    """CREATE TRIGGER name ON table AFTER|FOR event AS statements (T-SQL: once a statement, the rows
+    written in the table inserted / deleted) -> a SQLite trigger FOR EACH ROW, in which inserted and
+    deleted are the one row NEW / OLD. Returns the SQLite text."""
+    on = next(n for n, t in enumerate(toks) if t.up == "ON")
+    at = next(n for n, t in enumerate(toks) if t.up == "AS")
+    table, event = toks[on + 1].name(), toks[at - 1].up
+    cols = [c for (c,) in db.execute("SELECT name FROM pragma_table_info(?)", (table,))]
+    if not cols:
+        raise SqlError(208, "Invalid object name '%s'." % table)
+    body = []
+    for n, t in enumerate(toks[at + 1:], at + 1):
+        row = {"INSERTED": "NEW", "DELETED": "OLD"}.get(t.up)
+        if row and toks[n - 1].up in ("FROM", "JOIN"):
+            t = Tok("op", "(SELECT %s) AS %s" % (", ".join('%s."%s" AS "%s"' % (row, c, c) for c in cols), t.text))
+        body.append(t)
+    items = parse_block(body)[0]
+    while len(items) == 1 and items[0][0] == "block":    # AS BEGIN ... END
+        items = items[0][1]
+    if any(it[0] != "sql" for it in items):
+        raise SqlError(50000, "stand-in: only plain statements in a trigger")
+    return 'CREATE TRIGGER "%s" AFTER %s ON "%s" FOR EACH ROW BEGIN %s; END' % (
+        toks[on - 1].name(), event, table, "; ".join(render(it[1]) for it in items))
+
+
 # ---------------------------------------------------------------- errors as SQL Server words them
 class SqlError(Exception):
     def __init__(self, number, msg, cls=16):
@@ -376,7 +401,7 @@ def map_error(db, e):
     for pat, num, text in ((r"FOREIGN KEY constraint failed", 547, "The statement conflicted with a FOREIGN KEY constraint."),
                            (r"no such table: (?:\w+\.)?(\w+)", 208, "Invalid object name '%s'."),
                            (r"no such column: (?:\w+\.)?(\w+)", 207, "Invalid column name '%s'."),
-                           (r'table [\["]?(\w+)[\]"]? already exists', 2714, "There is already an object named '%s' in the database."),
+                           (r'(?:table|trigger) [\["]?(\w+)[\]"]? already exists', 2714, "There is already an object named '%s' in the database."),
                            (r"duplicate column name: (\w+)", 2705, "Column names in each table must be unique. Column name '%s' is specified more than once."),
                            (r"near \"([^\"]*)\": syntax error", 102, "Incorrect syntax near '%s'.")):
         r = re.search(pat, m)
@@ -421,8 +446,11 @@ class Session:
         """Runs a T-SQL batch; writes result, ERROR and DONE tokens to out."""
         self.vars, self.rowcount, self.out, self.in_proc = dict(params), 0, out, in_proc
         try:
-            items, _ = parse_block(tokenize(text))
-            self.run_items(items)
+            toks = tokenize(text)
+            if [t.up for t in toks[:2]] == ["CREATE", "TRIGGER"]:     # a trigger is its batch, to the end
+                self.run_items([("sql", toks)])
+            else:
+                self.run_items(parse_block(toks)[0])
         except Exception as e:
             e = e if isinstance(e, SqlError) else SqlError(50000, "stand-in: %r" % e)
             out += error_token(e.number, e.cls, e.msg) + done(0x02 | 0x01, 0, 0, in_proc)
@@ -461,6 +489,8 @@ class Session:
         table = None
         if kw == "CREATE" and len(toks) > 1 and toks[1].up == "TABLE":
             toks, table = rewrite_create_table(toks)
+        elif kw == "CREATE" and len(toks) > 1 and toks[1].up == "TRIGGER":
+            toks = [Tok("op", rewrite_create_trigger(self.db, toks))]
         elif kw == "ALTER" and len(toks) > 2:
             table = toks[2].name() if toks[2].name().lower() != "dbo" else toks[4].name()
             add = next((n for n, t in enumerate(toks) if t.up == "ADD"), None)
