@@ -9,7 +9,7 @@ namespace SysaTec
     /// <summary>
     /// The SQL page of Global_Preferences: where the inventory database is and how to log in,
     /// kept in System.Ini (Deploy-Product-Information), the password encrypted. DB_Ensure_Update
-    /// creates the tables of Schema.sql that the database lacks.
+    /// creates the tables and triggers of Schema.sql that the database lacks.
     /// </summary>
     public partial class SQL_Control
     {
@@ -113,7 +113,7 @@ namespace SysaTec
         }
 
         /// <summary>
-        /// Creates each table of Schema.sql that the database lacks, and the Metadata row when
+        /// Creates each table and trigger of Schema.sql that the database lacks, and the Metadata row when
         /// there is none. Runs on its own connection (Load_ALL starts it on a thread) whenever SQL
         /// is set, also when a panel found the tables missing at start and turned SQL_Data_OK off;
         /// afterwards SQL_Data_OK is on again. The result is left in DB_Status.
@@ -142,6 +142,16 @@ namespace SysaTec
                         {
                             new SqlCommand(Batch, Connection).ExecuteNonQuery();
                             Created++;
+                        }
+                        else if (Regex.IsMatch(Batch, @"CREATE\s+TRIGGER", RegexOptions.IgnoreCase))
+                        {
+                            try
+                            {
+                                new SqlCommand(Batch, Connection).ExecuteNonQuery();
+                            }
+                            catch (SqlException ex) when (ex.Number == 2714)   // There is already an object named ...
+                            {
+                            }
                         }
                     }
                     if (Convert.ToInt32(new SqlCommand("SELECT COUNT(*) FROM Metadata", Connection).ExecuteScalar()) == 0)

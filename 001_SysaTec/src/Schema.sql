@@ -1,5 +1,5 @@
 -- The console's and the agent's database, in T-SQL. SQL_Control.DB_Ensure_Update runs each batch
--- (batches end at GO) whose table is missing, then gives Metadata its row. Children of a system,
+-- (batches end at GO) whose table or trigger is missing, then gives Metadata its row. Children of a system,
 -- user, task, software or update go with it (ON DELETE CASCADE).
 CREATE TABLE [Metadata] (
     [DBVersion] nvarchar(50),
@@ -135,7 +135,8 @@ CREATE TABLE [Users] (
     CONSTRAINT [Unique_User] UNIQUE ([UserName], [DomainName])
 )
 GO
--- UserName and SystemName repeat the names of the user and the system for the affinity queries.
+-- UserName and SystemName repeat the names of the user and the system for the affinity queries;
+-- the trigger Systems_Users_Names below fills them.
 CREATE TABLE [Systems_Users] (
     [Systems_Users_ID] int IDENTITY(1,1) PRIMARY KEY,
     [Systems_ID] int NOT NULL,
@@ -150,6 +151,12 @@ CREATE TABLE [Systems_Users] (
     CONSTRAINT [Systems_Users_FK00] FOREIGN KEY ([Systems_ID]) REFERENCES [Systems] ([Systems_ID]) ON DELETE CASCADE,
     CONSTRAINT [Systems_Users_FK01] FOREIGN KEY ([Users_ID]) REFERENCES [Users] ([Users_ID]) ON DELETE CASCADE
 )
+GO
+CREATE TRIGGER [Systems_Users_Names] ON [Systems_Users] AFTER INSERT AS
+UPDATE [Systems_Users] SET
+    [SystemName] = (SELECT [SystemName] FROM [Systems] WHERE [Systems].[Systems_ID] = [Systems_Users].[Systems_ID]),
+    [UserName] = (SELECT [UserName] FROM [Users] WHERE [Users].[Users_ID] = [Systems_Users].[Users_ID])
+WHERE [Systems_Users_ID] IN (SELECT [Systems_Users_ID] FROM inserted)
 GO
 CREATE TABLE [Tasks] (
     [Tasks_ID] int IDENTITY(1,1) PRIMARY KEY,
