@@ -253,8 +253,9 @@ namespace SysaTec.Tests
         }
 
         /// <summary>
-        /// Job 6, with SQL: User_Affinity_Form gives a user affinity for a system and takes it
-        /// away again; the update-report filter saves what its boxes show.
+        /// Job 6, with SQL: User_Affinity_Form gives a user affinity for a system, lists it when
+        /// reopened from either side and takes it away again; the update-report filter saves what
+        /// its boxes show.
         /// </summary>
         [Fact]
         public void Affinity_And_Update_Filter_Are_Saved()
@@ -263,15 +264,27 @@ namespace SysaTec.Tests
             string PC = New_Name("PC-"), User = New_Name("u");
             New_System(PC);
             string Links = "SELECT COUNT(*) FROM Systems_Users JOIN Users ON Users.Users_ID = Systems_Users.Users_ID WHERE Users.UserName = @U AND Affinity_Code = '1'";
-            var Form = new User_Affinity_Form { Target = PC, Target_Is_System = true };
-            Form.Show();
-            Application.DoEvents();
+            Func<string, bool, User_Affinity_Form> Open = (Target, Is_System) =>
+            {
+                var Opened = new User_Affinity_Form { Target = Target, Target_Is_System = Is_System };
+                Opened.Show();
+                Application.DoEvents();
+                return Opened;
+            };
+            var Form = Open(PC, true);
             Form.No_Affinity_ListView.Items.Add(User).Selected = true;
             Form.Assign_Allow_Add_Button.PerformClick();
             Assert.Equal(1, Convert.ToInt32(Scalar(Links, "@U", User)));
-            Form.Affinity_ListView.Items.Add(User).Selected = true;
+            Form.Close();
+            var From_User = Open(User, false);
+            Assert.Equal(new[] { PC }, From_User.Affinity_ListView.Items.Cast<ListViewItem>().Select(Item => Item.Text));
+            From_User.Close();
+            Form = Open(PC, true);
+            Assert.Equal(new[] { User }, Form.Affinity_ListView.Items.Cast<ListViewItem>().Select(Item => Item.Text));
+            Form.Affinity_ListView.Items[0].Selected = true;
             Form.Assign_Remove_Button.PerformClick();
             Assert.Equal(0, Convert.ToInt32(Scalar(Links, "@U", User)));
+            Assert.Empty(Form.Affinity_ListView.Items);
             Form.Close();
 
             var Filter = new Update_Control_Class();
