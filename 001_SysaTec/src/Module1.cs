@@ -2231,12 +2231,14 @@ namespace SysaTec
                                         TreeNode User_Client = new TreeNode();
                                         User_Client.Name = _User;
                                         User_Client.Text = _User;
-                                        User_Client.ImageIndex = 10;
-                                        User_Client.SelectedImageIndex = 10;
+                                        User_Client.ImageIndex = 3;
+                                        User_Client.SelectedImageIndex = 3;
 
                                         // A user is added to the Users tree once, on first sight,
-                                        // with image 10. The affinity image chosen below only
-                                        // reaches the copy placed under the system.
+                                        // with the user image 3 (as from the Status folders), for
+                                        // which Clients_Buttons_Check enables the user actions. The
+                                        // affinity image chosen below only reaches the copy placed
+                                        // under the system.
                                         if (!MyProject.Forms.SOLMEREN_Deploy_Form.Users_Panel.Clients_TreeView.Nodes.ContainsKey(_User))
                                         {
                                             MyProject.Forms.SOLMEREN_Deploy_Form.Users_Panel.Clients_TreeView.Nodes.Add((TreeNode)User_Client.Clone());

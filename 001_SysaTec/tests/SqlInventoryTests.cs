@@ -153,7 +153,7 @@ namespace SysaTec.Tests
 
         /// <summary>
         /// Job 2: with SQL set, the Systems and Users trees come from the database, each system
-        /// with its users and each user with its systems.
+        /// with its users and each user with its systems; a ticked user offers Set User Affinity.
         /// </summary>
         [Fact]
         public void Systems_And_Users_Trees_Load_From_SQL()
@@ -171,6 +171,9 @@ namespace SysaTec.Tests
             Assert.Equal(User, System_Node.Nodes.Cast<TreeNode>().Single().Name);
             Assert.Equal(10, System_Node.Nodes[0].ImageIndex);
             Assert.Equal(PC, Main.Users_Panel.Clients_TreeView.Nodes[User].Nodes.Cast<TreeNode>().Single().Name);
+            Main.Users_Panel.Clients_TreeView.Nodes[User].Checked = true;
+            Main.Users_Panel.Clients_Buttons_Check();
+            Assert.True(Main.Users_Panel.Client_ToolStrip_User_Affinity_Button.Enabled);   // Users › user › Set User Affinity
             Main.Dispose();
         }
 
