@@ -8,7 +8,7 @@ transaction-manager requests (begin/commit/rollback), typed result sets, row cou
 connection reset from the pool and attention. The T-SQL forms the project uses are rewritten for
 SQLite: IF <cond> [BEGIN ... END], glued statements, @@IDENTITY, DECLARE/SELECT @v = ...,
 CURRENT_TIMESTAMP, dbo. prefixes, case-insensitive text, 'True'/'False' into bit, and the DDL of
-CREATE TABLE with IDENTITY, constraints, defaults and foreign keys.
+CREATE TABLE with IDENTITY, constraints, defaults and foreign keys, and of CREATE TRIGGER.
 
     python3 stubs/sqlserver/tds_sqlite.py --port 14330 --db /tmp/deploy.db
 """
