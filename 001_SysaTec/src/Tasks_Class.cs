@@ -1764,6 +1764,9 @@ namespace SysaTec
             // column 0 matches the designer default, where Name_Sort_RadioButton is checked.
             Buttoms_Check();
             Task_Listview_Sort(0);
+            // Mono stacks the docked toolbar's window over the sort buttons; a change of the
+            // order once the windows exist puts them back on top.
+            Name_Sort_RadioButton.BringToFront();
         }
 
         #endregion
