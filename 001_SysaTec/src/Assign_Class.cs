@@ -608,12 +608,16 @@ public partial class Assign_Class : UserControl
             if (values_ComboBox != null)
             {
                 ((Control)values_ComboBox).TextChanged -= value2;
+                values_ComboBox.SelectedIndexChanged -= value2;
             }
             _Values_ComboBox = value;
             values_ComboBox = _Values_ComboBox;
             if (values_ComboBox != null)
             {
                 ((Control)values_ComboBox).TextChanged += value2;
+                // Mono raises no TextChanged when a click brings back the text of the entry that
+                // was selected before the text was cleared.
+                values_ComboBox.SelectedIndexChanged += value2;
             }
         }
     }
@@ -980,6 +984,10 @@ public partial class Assign_Class : UserControl
 
     private void Values_ComboBox_TextChanged(object sender, EventArgs e)
     {
+        // Mono keeps the selected entry when the text is cleared, so a click on it would change
+        // nothing.
+        if (Values_ComboBox.Text == "")
+            Values_ComboBox.SelectedIndex = -1;
         Buttons_Check();
     }
 

@@ -128,6 +128,13 @@ namespace SysaTec.Tests
                 Panel.Assign_Remove_Button.PerformClick();
                 Assert.Equal(new[] { "100_Include_PC_ComputerName=PC0*" }, Rules("Alpha"));
                 Assert.Equal(Rules("Alpha"), Grid_Rules(Panel));
+
+                // The first value of a bound list is picked as a click picks it.
+                Panel.Add_Allow_Click();
+                Panel.Objects_ComboBox.Text = "Installed Task";
+                Panel.Values_ComboBox.SelectedIndex = 0;
+                Assert.Equal("Alpha", Panel.Values_ComboBox.Text);
+                Assert.True(Panel.ADD_Button.Enabled);
             }
             finally
             {
