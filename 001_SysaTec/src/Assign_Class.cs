@@ -1032,6 +1032,9 @@ public partial class Assign_Class : UserControl
         }
 
         Objects.Sort();
+        // The combo box holds a copy of the list it was bound to; unbound, the next Add binds it
+        // anew.
+        Objects_ComboBox.DataSource = null;
         Load_Task_Scheduling_Data();
         Buttons_Check();
     }

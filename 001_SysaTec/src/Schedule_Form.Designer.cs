@@ -710,6 +710,11 @@ namespace SysaTec
                 }
 
                 Save_Data.Save_Sch_Obj(Module1.Flag_System_Schedule_Object, Name, Description, Type, Def, Available_Values_TextBox.Lines);
+                // As after a delete, the assignment panel of this kind reloads and offers the object.
+                if (Module1.Flag_System_Schedule_Object)
+                    My.MyProject.Forms.SOLMEREN_Deploy_Form.Assign_System_Panel.Load_Assignments_Task();
+                else
+                    My.MyProject.Forms.SOLMEREN_Deploy_Form.Assign_User_Panel.Load_Assignments_Task();
                 Close();
             }
         }

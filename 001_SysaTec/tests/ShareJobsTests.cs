@@ -150,6 +150,7 @@ namespace SysaTec.Tests
             {
                 Main.TreeView1.SelectedNode = Main.TreeView1.Nodes[2].Nodes["Schedule_Objects_Systems"];
                 var Panel = Main.Schedule_Object_System_Panel;
+                Main.Assign_System_Panel.Add_Allow_Click();
                 Panel.Sch_Obj_Add.PerformClick();
                 var Details = My.MyProject.Forms.Schedule_Form;
                 Details.Sch_Name_TextBox.Text = "Office";
@@ -160,6 +161,8 @@ namespace SysaTec.Tests
                 Assert.Equal("LOCATION", Ini("Schedule_Translation", "Office"));
                 Assert.Equal("Environment Variable", Ini("Schedule_Translation_Type", "Office"));
                 Assert.Equal("HQ;Branch", Ini("Schedule_Translation_Available_Values", "Office"));
+                Main.Assign_System_Panel.Add_Allow_Click();
+                Assert.Contains("Office", Main.Assign_System_Panel.Objects_ComboBox.Items.Cast<string>());
 
                 var Row = Panel.Schedule_Obj_ListView.Items.Cast<ListViewItem>().Single(Item => Item.Text == "Office");
                 Row.Selected = true;
