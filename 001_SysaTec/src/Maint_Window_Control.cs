@@ -44,8 +44,9 @@ namespace SysaTec
 
         /// <summary>
         /// Chooses the file for the most specific level that is set, updates the caption, then
-        /// fills the controls from The_Ini only. Exit_Code is never changed, so this returns true,
-        /// and problems surface as exceptions.
+        /// fills the controls from the file the caption names; The_Ini, which Save_Data writes,
+        /// is this level's file again afterwards. Exit_Code is never changed, so this returns
+        /// true, and problems surface as exceptions.
         /// </summary>
         public bool Load_Data()
         {
@@ -76,6 +77,7 @@ namespace SysaTec
                 The_Ini = Module1.Get_System_Agent_Properties_Ini(The_System);
             }
 
+            string Own_Ini = The_Ini;
             // The caption shows which level the values belong to. At global level with no marker,
             // the caption is left unchanged: the designer text on the first load, otherwise
             // whatever an earlier load set.
@@ -89,20 +91,20 @@ namespace SysaTec
                 // the caption names the task or the global setting.
                 if (Operators.CompareString("JUNK", Module1.Get_Ini("Maintanance Windows", "Maintanance Windows Set", "JUNK", Module1.Get_Task_Agent_Properties_Ini(Flag_System_Task, The_Task)), true) != 0)
                 {
-                    _ = Module1.Get_Task_Agent_Properties_Ini(Flag_System_Task, The_Task);
+                    The_Ini = Module1.Get_Task_Agent_Properties_Ini(Flag_System_Task, The_Task);
 
                     GroupBox3.Text = "Maintanance Windows - Inherited from Task";
                 }
                 else
                 {
-                    _ = Module1.Get_Global_Agent_Properties_Ini(Flag_System_Task);
+                    The_Ini = Module1.Get_Global_Agent_Properties_Ini(Flag_System_Task);
 
                     GroupBox3.Text = "Maintanance Windows - Inherited from Global setting";
                 }
             }
             else if (Operators.CompareString(The_Task, null, true) != 0 | Operators.CompareString(The_User, null, true) != 0 | Operators.CompareString(The_System, null, true) != 0)
             {
-                _ = Module1.Get_Global_Agent_Properties_Ini(Flag_System_Task);
+                The_Ini = Module1.Get_Global_Agent_Properties_Ini(Flag_System_Task);
 
                 GroupBox3.Text = "Maintanance Windows - Inherited from Global setting";
             }
@@ -241,6 +243,7 @@ namespace SysaTec
             // Only a stored "True", in any case, turns the box on. A missing key or any other text
             // reads as off.
             WOL_Power_Off_CheckBox.Checked = Operators.CompareString("True", Module1.Get_Ini("Maintanance Windows", "WOL_Shutdown", "False", The_Ini), true) == 0;
+            The_Ini = Own_Ini;
 
             return Exit_Code;
         }

@@ -424,6 +424,16 @@ namespace SysaTec.Tests
                 Assert.Equal("1000001", Ini("Tasks", "Beta"));
                 Assert.Equal(new[] { "Install" }, Editor.Task_Items_ListView.Items.Cast<ListViewItem>().Select(Item => Item.Text));
                 Assert.True(Directory.Exists(Share + "/Tasks/System/Beta/Install"));
+                Save_Data.Put_Ini("Maintanance Windows", "Maintanance Windows Set", "True", Module1.Get_Task_Agent_Properties_Ini(true, "Beta"));
+                Save_Data.Put_Ini("Maintanance Windows", "Grace_Count", "4", Module1.Get_Task_Agent_Properties_Ini(true, "Beta"));
+                var Windows = new Task_Item_Preferences(Task_Item_Preferences.Content_Types.Windows, "Beta", "Install", Main);
+                Windows.Show();
+                var Item_Windows = Windows.TabPage1.Controls.OfType<Maint_Window_Control>().Single();
+                Assert.Equal("Maintanance Windows - Inherited from Task", Item_Windows.GroupBox3.Text);
+                Assert.Equal(4, Item_Windows.Grace_Count.Value);
+                Windows.Apply_Button.PerformClick();
+                Assert.Equal("4", Module1.Get_Ini("Maintanance Windows", "Grace_Count", "", Module1.Get_Task_Item_Agent_Properties_Ini(true, "Beta", "Install")));
+                Windows.Close();
                 Editor.Close_Button.PerformClick();
 
                 Assert.Equal(new[] { "Alpha", "Beta" }, Panel.Task_ListView.Items.Cast<ListViewItem>().Select(Item => Item.Text));
