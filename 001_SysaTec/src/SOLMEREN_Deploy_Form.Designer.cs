@@ -57,6 +57,8 @@ namespace SysaTec
         internal Inventory_CostCenters_Class Inventory_CostCenters_Panel;
         internal Inventory_HWPurchases_Class inventory_HWPurchases_Panel;
         internal Update_Control_Class Update_Filter_Panel;
+        internal DP_Control DP_Panel;
+        internal ScanProfile_Control ScanProfile_Panel;
         // The inventory's DataSet and the adapters the inventory panels and forms share.
         internal Asset_Dataset Asset_Dataset;
         internal Asset_DatasetTableAdapters.SystemsTableAdapter SystemsTableAdapter;
@@ -91,7 +93,8 @@ namespace SysaTec
             var TreeNode11 = new System.Windows.Forms.TreeNode("User Assignment Objects") { Name = "Schedule_Objects_Users" };
             var TreeNode12 = new System.Windows.Forms.TreeNode("Assignments", new[] { TreeNode8, TreeNode9, TreeNode10, TreeNode11 }) { Name = "Assignments" };
             var TreeNode13 = new System.Windows.Forms.TreeNode("Preferences") { Name = "Preferences" };
-            var TreeNode14 = new System.Windows.Forms.TreeNode("Settings", new[] { TreeNode13, new System.Windows.Forms.TreeNode("Update Report Filter") { Name = "Update_Filter" } }) { Name = "Settings" };
+            var TreeNode14 = new System.Windows.Forms.TreeNode("Settings", new[] { TreeNode13, new System.Windows.Forms.TreeNode("Update Report Filter") { Name = "Update_Filter" },
+                new System.Windows.Forms.TreeNode("DP URL") { Name = "DP" }, new System.Windows.Forms.TreeNode("Scan Intervals") { Name = "ScanProfile" } }) { Name = "Settings" };
             // The inventory nodes are named by the client type (Module1.Client_Type_Inventory_*)
             // that the Systems context menu acts under while their panel shows.
             var TreeNode15 = new System.Windows.Forms.TreeNode("Inventory", new[] {
@@ -139,6 +142,8 @@ namespace SysaTec
             Inventory_CostCenters_Panel = new Inventory_CostCenters_Class();
             inventory_HWPurchases_Panel = new Inventory_HWPurchases_Class();
             Update_Filter_Panel = new Update_Control_Class();
+            DP_Panel = new DP_Control();
+            ScanProfile_Panel = new ScanProfile_Control();
             Asset_Dataset = new Asset_Dataset();
             SystemsTableAdapter = new Asset_DatasetTableAdapters.SystemsTableAdapter();
             Systems_UsersTableAdapter = new Asset_DatasetTableAdapters.Systems_UsersTableAdapter();
@@ -184,7 +189,7 @@ namespace SysaTec
             SplitContainer1.Panel2.Controls.AddRange(new System.Windows.Forms.Control[] { Inventory_Systems_Panel, inventory_Systems_Software_Panel,
                 Inventory_Software_Systems_Panel, Inventory_Updates_Missing_Panel, Inventory_Updates_Title_Panel, Inventory_Updates_KB_Panel,
                 Inventory_Windows_10_Build_Versions_Panel, Inventory_Systems_Tasks_Panel, Inventory_Tasks_Systems_Panel, Inventory_Manufacturers_Panel,
-                Inventory_Vendors_Panel, Inventory_CostCenters_Panel, inventory_HWPurchases_Panel, Update_Filter_Panel });
+                Inventory_Vendors_Panel, Inventory_CostCenters_Panel, inventory_HWPurchases_Panel, Update_Filter_Panel, DP_Panel, ScanProfile_Panel });
             SplitContainer1.Size = new System.Drawing.Size(984, 639);
             SplitContainer1.SplitterDistance = 220;
             SplitContainer1.TabIndex = 0;

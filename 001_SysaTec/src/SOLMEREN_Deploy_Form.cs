@@ -29,6 +29,8 @@ namespace SysaTec
             TreeView1.Nodes[2].Nodes["Schedule_Objects_Users"].Tag = Schedule_Object_User_Panel;
             TreeView1.Nodes["Settings"].Nodes["Preferences"].Tag = Preferences_Panel;
             TreeView1.Nodes["Settings"].Nodes["Update_Filter"].Tag = Update_Filter_Panel;
+            TreeView1.Nodes["Settings"].Nodes["DP"].Tag = DP_Panel;
+            TreeView1.Nodes["Settings"].Nodes["ScanProfile"].Tag = ScanProfile_Panel;
             // Each settings page of Global_Preferences has a node under Preferences.
             Add_Settings_Page(Global_Preferences.Content_Types.Windows, "Maintenance Windows");
             Add_Settings_Page(Global_Preferences.Content_Types.SMTP, "SMTP");

@@ -309,6 +309,14 @@ namespace SysaTec.Tests
                 Apply_And_Close();
                 Page<LDAP_Control>(Main, Global_Preferences.Content_Types.LDAP).LDAP_Computers_TextBox.Text = "OU=PCs,DC=lab";
                 Apply_And_Close();
+                Main.TreeView1.SelectedNode = Main.TreeView1.Nodes["Settings"].Nodes["DP"];
+                Main.DP_Panel.DP_TextBox.Text = "https://dp.lab.example";
+                Main.DP_Panel.Apply_Button.PerformClick();
+                Assert.Equal("https://dp.lab.example", Ini("Deploy-Product-Information", "SOLMEREN-DP", @"\Schedule\User.Ini"));
+                Main.TreeView1.SelectedNode = Main.TreeView1.Nodes["Settings"].Nodes["ScanProfile"];
+                Main.ScanProfile_Panel.SW_Days.Value = 1;
+                Main.ScanProfile_Panel.Apply_Button.PerformClick();
+                Assert.Equal("1440", Ini("Inventory", "SW_Interval", @"\Schedule\System_Agent_Properties.Ini"));
 
                 Assert.Equal(3, Page<Maint_Window_Control>(Main, Global_Preferences.Content_Types.Windows).Grace_Count.Value);
                 My.MyProject.Forms.Global_Preferences.Close();
