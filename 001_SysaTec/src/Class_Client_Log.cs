@@ -1569,7 +1569,7 @@ namespace SysaTec
                 // GetFiles returns full paths that begin with Tmp1 exactly as passed, which the
                 // name cut below depends on. A missing client folder throws here and lands in the
                 // outer catch, leaving the list empty.
-                Dir = System.IO.Directory.GetFiles(Tmp1, "User_" + "*.log");
+                Dir = Array.FindAll(System.IO.Directory.GetFiles(Tmp1, "User_" + "*"), F => F.EndsWith(".log", StringComparison.OrdinalIgnoreCase));
                 // i starts at 0 and is raised before each use, because Groups[0] is the "User Log
                 // Information" group created in InitializeComponent.
                 i = 0;

@@ -211,6 +211,7 @@ namespace SysaTec.Tests
             var Main = Open_Main(Alpha_Task + "100_Include_PC_ComputerName=PC01\r\n");
             File.WriteAllText(Share + "/Status/PC01/System.Ini", "[Tasks]\r\nAlpha=1000000\r\n");
             File.WriteAllText(Share + "/Status/PC01/System.Log", "Alpha started\r\nAlpha done\r\n");
+            File.WriteAllText(Share + "/Status/PC01/User_alice.Log", "alice logged on\r\n");
             try
             {
                 Main.TreeView1.SelectedNode = Main.TreeView1.Nodes["Clients"].Nodes["Systems"];
@@ -252,6 +253,7 @@ namespace SysaTec.Tests
                 for (int i = 0; i < 100 && Log.System_Log_ListView.Items.Count < 3; i++)
                     System.Threading.Thread.Sleep(50);
                 Assert.Equal("Beta started", Log.System_Log_ListView.Items[2].Text);
+                Assert.Equal(new[] { "alice logged on" }, Log.User_Log_ListView.Items.Cast<ListViewItem>().Select(Line => Line.Text));
                 Log.Invoke((Action)Log.Close);
                 Answers.Dispose();
             }
