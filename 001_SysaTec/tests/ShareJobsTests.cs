@@ -128,6 +128,13 @@ namespace SysaTec.Tests
                 Panel.Assign_Remove_Button.PerformClick();
                 Assert.Equal(new[] { "100_Include_PC_ComputerName=PC0*" }, Rules("Alpha"));
                 Assert.Equal(Rules("Alpha"), Grid_Rules(Panel));
+
+                // The first value of a bound list is picked as a click picks it.
+                Panel.Add_Allow_Click();
+                Panel.Objects_ComboBox.Text = "Installed Task";
+                Panel.Values_ComboBox.SelectedIndex = 0;
+                Assert.Equal("Alpha", Panel.Values_ComboBox.Text);
+                Assert.True(Panel.ADD_Button.Enabled);
             }
             finally
             {
@@ -143,6 +150,7 @@ namespace SysaTec.Tests
             {
                 Main.TreeView1.SelectedNode = Main.TreeView1.Nodes[2].Nodes["Schedule_Objects_Systems"];
                 var Panel = Main.Schedule_Object_System_Panel;
+                Main.Assign_System_Panel.Add_Allow_Click();
                 Panel.Sch_Obj_Add.PerformClick();
                 var Details = My.MyProject.Forms.Schedule_Form;
                 Details.Sch_Name_TextBox.Text = "Office";
@@ -153,6 +161,8 @@ namespace SysaTec.Tests
                 Assert.Equal("LOCATION", Ini("Schedule_Translation", "Office"));
                 Assert.Equal("Environment Variable", Ini("Schedule_Translation_Type", "Office"));
                 Assert.Equal("HQ;Branch", Ini("Schedule_Translation_Available_Values", "Office"));
+                Main.Assign_System_Panel.Add_Allow_Click();
+                Assert.Contains("Office", Main.Assign_System_Panel.Objects_ComboBox.Items.Cast<string>());
 
                 var Row = Panel.Schedule_Obj_ListView.Items.Cast<ListViewItem>().Single(Item => Item.Text == "Office");
                 Row.Selected = true;
@@ -201,6 +211,7 @@ namespace SysaTec.Tests
             var Main = Open_Main(Alpha_Task + "100_Include_PC_ComputerName=PC01\r\n");
             File.WriteAllText(Share + "/Status/PC01/System.Ini", "[Tasks]\r\nAlpha=1000000\r\n");
             File.WriteAllText(Share + "/Status/PC01/System.Log", "Alpha started\r\nAlpha done\r\n");
+            File.WriteAllText(Share + "/Status/PC01/User_alice.Log", "alice logged on\r\n");
             try
             {
                 Main.TreeView1.SelectedNode = Main.TreeView1.Nodes["Clients"].Nodes["Systems"];
@@ -242,6 +253,7 @@ namespace SysaTec.Tests
                 for (int i = 0; i < 100 && Log.System_Log_ListView.Items.Count < 3; i++)
                     System.Threading.Thread.Sleep(50);
                 Assert.Equal("Beta started", Log.System_Log_ListView.Items[2].Text);
+                Assert.Equal(new[] { "alice logged on" }, Log.User_Log_ListView.Items.Cast<ListViewItem>().Select(Line => Line.Text));
                 Log.Invoke((Action)Log.Close);
                 Answers.Dispose();
             }
@@ -299,6 +311,14 @@ namespace SysaTec.Tests
                 Apply_And_Close();
                 Page<LDAP_Control>(Main, Global_Preferences.Content_Types.LDAP).LDAP_Computers_TextBox.Text = "OU=PCs,DC=lab";
                 Apply_And_Close();
+                Main.TreeView1.SelectedNode = Main.TreeView1.Nodes["Settings"].Nodes["DP"];
+                Main.DP_Panel.DP_TextBox.Text = "https://dp.lab.example";
+                Main.DP_Panel.Apply_Button.PerformClick();
+                Assert.Equal("https://dp.lab.example", Ini("Deploy-Product-Information", "SOLMEREN-DP", @"\Schedule\User.Ini"));
+                Main.TreeView1.SelectedNode = Main.TreeView1.Nodes["Settings"].Nodes["ScanProfile"];
+                Main.ScanProfile_Panel.SW_Days.Value = 1;
+                Main.ScanProfile_Panel.Apply_Button.PerformClick();
+                Assert.Equal("1440", Ini("Inventory", "SW_Interval", @"\Schedule\System_Agent_Properties.Ini"));
 
                 Assert.Equal(3, Page<Maint_Window_Control>(Main, Global_Preferences.Content_Types.Windows).Grace_Count.Value);
                 My.MyProject.Forms.Global_Preferences.Close();
@@ -414,6 +434,16 @@ namespace SysaTec.Tests
                 Assert.Equal("1000001", Ini("Tasks", "Beta"));
                 Assert.Equal(new[] { "Install" }, Editor.Task_Items_ListView.Items.Cast<ListViewItem>().Select(Item => Item.Text));
                 Assert.True(Directory.Exists(Share + "/Tasks/System/Beta/Install"));
+                Save_Data.Put_Ini("Maintanance Windows", "Maintanance Windows Set", "True", Module1.Get_Task_Agent_Properties_Ini(true, "Beta"));
+                Save_Data.Put_Ini("Maintanance Windows", "Grace_Count", "4", Module1.Get_Task_Agent_Properties_Ini(true, "Beta"));
+                var Windows = new Task_Item_Preferences(Task_Item_Preferences.Content_Types.Windows, "Beta", "Install", Main);
+                Windows.Show();
+                var Item_Windows = Windows.TabPage1.Controls.OfType<Maint_Window_Control>().Single();
+                Assert.Equal("Maintanance Windows - Inherited from Task", Item_Windows.GroupBox3.Text);
+                Assert.Equal(4, Item_Windows.Grace_Count.Value);
+                Windows.Apply_Button.PerformClick();
+                Assert.Equal("4", Module1.Get_Ini("Maintanance Windows", "Grace_Count", "", Module1.Get_Task_Item_Agent_Properties_Ini(true, "Beta", "Install")));
+                Windows.Close();
                 Editor.Close_Button.PerformClick();
 
                 Assert.Equal(new[] { "Alpha", "Beta" }, Panel.Task_ListView.Items.Cast<ListViewItem>().Select(Item => Item.Text));
