@@ -130,9 +130,9 @@ Partial Public Module Module1
                 Select Case arg
                 Case "/SW"
                     ' Each switch starts from an empty System_Rec, so values from an earlier
-                    ' switch on the same command line don't carry into this one. This also clears
-                    ' the SystemDrive and IEVersion set at startup.
-                    System_Rec = Nothing
+                    ' switch on the same command line don't carry into this one, but with the browser
+                    ' version that the browser entry reads. This clears the SystemDrive set at startup.
+                    System_Rec = New System_Rec_Type With {.IEVersion = Temp_WebBrowser.Version.ToString}
                     Sql_Str.Clear()
 
                     ' The array starts with a single element before Get_Software fills it.
@@ -184,7 +184,7 @@ Partial Public Module Module1
                 Case "/HW"
                     Sql_Str.Clear()
 
-                    System_Rec = Nothing
+                    System_Rec = New System_Rec_Type With {.IEVersion = Temp_WebBrowser.Version.ToString}
                     ' The AD description is set right after the reset so it is present for both
                     ' the database and the deploy-share path.
                     System_Rec.AD_Description = Get_System_AD_Description()
