@@ -55,7 +55,8 @@ Public Class DbModeTests
                 File.WriteAllLines(Root & "/pf/solmeren-deploy/Temp/System.Txt", {"[Scope-Task]=Office", "[Scope-Task_Item]=Setup", "[Status_Task_Item-Sevirity]=0", "[Status_Finish]"})
                 File.WriteAllLines(Root & "/updates.txt", {"a1b2-0001" & vbTab & "1" & vbTab & "Security Update KB1" & vbTab & "1", "a1b2-0002" & vbTab & "1" & vbTab & "Update KB2" & vbTab & "0"})
                 Environment.SetEnvironmentVariable("WUAPI_UPDATES", Root & "/updates.txt")
-                Dim Log As String = Agent.Run(Root, "/HW", "/SW", "/TASKS", "/WSUS", "/HW")
+                Agent.Seed_Software(Microsoft.Win32.Registry.LocalMachine, "Uninstall\Gamma", "DisplayName", "Gamma Suite", "DisplayVersion", "3.2", "Publisher", "Gamma Inc")
+                Dim Log As String = Agent.Run(Root, "/HW", "/SW", "/TASKS", "/WSUS", "/HW", "/SW")
                 Environment.SetEnvironmentVariable("WUAPI_UPDATES", Nothing)
 
                 Assert.Contains("DB Version: 8.2.5", Log)
@@ -69,7 +70,10 @@ Public Class DbModeTests
                 Assert.Equal(1, Count("SELECT COUNT(*) FROM HW_MemDevices JOIN Systems ON Systems.Systems_ID = HW_MemDevices.Systems_ID"))
                 Assert.Equal(1, Count("SELECT COUNT(*) FROM Systems_TaskActions JOIN Tasks ON Tasks.Tasks_ID = Systems_TaskActions.Tasks_ID AND Tasks.Name = 'Office' AND ItemName = 'Setup' JOIN Systems ON Systems.Systems_ID = Systems_TaskActions.Systems_ID"))
                 Assert.Equal(1, Count("SELECT COUNT(*) FROM Systems_WU JOIN WU ON WU.WU_ID = Systems_WU.WU_ID AND WU.Title = 'Security Update KB1' JOIN Systems ON Systems.Systems_ID = Systems_WU.Systems_ID"))
-                Assert.NotEqual(0, Count("SELECT COUNT(*) FROM Systems_Software JOIN Software ON Software.Software_ID = Systems_Software.Software_ID JOIN Systems ON Systems.Systems_ID = Systems_Software.Systems_ID"))
+                ' The browser's version, in the Systems row (/HW) and in its Software entry (/SW).
+                Assert.Equal(1, Count("SELECT COUNT(*) FROM Systems JOIN Software ON Software.DisplayName LIKE 'Internet Explorer V%' AND Software.DisplayVersion = Systems.IEVersion AND Systems.IEVersion LIKE '_%'"))
+                ' Seen twice (two /SW), stored once, with its version and publisher.
+                Assert.Equal(1, Count("SELECT COUNT(*) FROM Systems_Software JOIN Software ON Software.Software_ID = Systems_Software.Software_ID AND Software.DisplayName = 'Gamma Suite' AND Software.DisplayVersion = '3.2' JOIN Manufacturers ON Manufacturers.Manufacturers_ID = Software.Manufacturers_ID AND Manufacturers.Manufacturer_Name = 'Gamma Inc' JOIN Systems ON Systems.Systems_ID = Systems_Software.Systems_ID"))
             End Using
         Finally
             If Server IsNot Nothing Then Server.Kill() : Server.WaitForExit()

@@ -1,8 +1,9 @@
+Imports Microsoft.Win32
 Imports SelraRex
 
 ''' <summary>
-''' One run of the agent per switch, from Main, against a sample share (no WMI, registry, AD or
-''' database here: the code's own handling goes on).
+''' One run of the agent per switch, from Main, against a sample share (no WMI, AD or database
+''' here: the code's own handling goes on; the registry is Mono's store, seeded by the tests).
 ''' </summary>
 Public Class SwitchTests
 
@@ -27,10 +28,17 @@ Public Class SwitchTests
 
     <Fact>
     Public Sub SW_writes_the_software_list_and_features_page()
+        ' Uninstall entries in Mono's registry store, which the agent reads through stubs/win32.
+        Agent.Seed_Software(Registry.LocalMachine, "Uninstall\{11111111-2222-3333-4444-555555555555}", "DisplayName", "Zeta Tool", "DisplayVersion", "2.1.0", "Publisher", "Zeta Soft")
+        Agent.Seed_Software(Registry.LocalMachine, "Uninstall\KB1", "DisplayName", "Update KB1", "ParentDisplayName", "Zeta Tool")
+        Agent.Seed_Software(Registry.Users, "S-1-5-21-1\Uninstall\UserApp", "DisplayName", "User App", "DisplayVersion", "1.0", "Publisher", "Alpha & Co")
         Dim Log As String = Agent.Run(Root, "/sw")
         Dim Ini As String = File.ReadAllText(Status & "/Inventory/SoftWare/SW_Inventory.Ini")
         Assert.StartsWith("; Software", Ini)
-        Assert.Contains("[Internet Explorer V", Ini)
+        Assert.Matches("\[Internet Explorer V(\d+)\]\r\nDisplayName=Internet Explorer V\1\r\nPublisher=Microsoft Corporation\r\nDisplayVersion=\1\.", Ini)
+        Assert.Contains("[User App]" & vbCrLf & "DisplayName=User App" & vbCrLf & "Publisher=Alpha & Co" & vbCrLf & "DisplayVersion=1.0" & vbCrLf, Ini)
+        Assert.Contains("[Zeta Tool]" & vbCrLf & "DisplayName=Zeta Tool" & vbCrLf & "Publisher=Zeta Soft" & vbCrLf & "DisplayVersion=2.1.0" & vbCrLf & "ProductCode={11111111-2222-3333-4444-555555555555}", Ini)
+        Assert.Contains("[U_1]" & vbCrLf & "ParentName=Zeta Tool" & vbCrLf & "DisplayName=Update KB1", Ini)
         Assert.Contains("<title>Features</title>", File.ReadAllText(Status & "/Inventory/SoftWare/Features.Html"))
         Assert.Contains("End Enumerate installed Software", Log)
     End Sub
