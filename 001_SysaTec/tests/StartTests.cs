@@ -65,6 +65,11 @@ namespace SysaTec.Tests
         public void Start_Shows_The_Unhandled_Exception_Dialog_And_Goes_On_After_Ignore()
         {
             string Share = New_Share();
+            // Windows that other tests left open could lie over the link.
+            foreach (Form Left_Open in Application.OpenForms.Cast<Form>().ToList())
+            {
+                Left_Open.Close();
+            }
 
             string Shown = null;
             bool Clicked = false, Main_Alive = false;
@@ -74,12 +79,17 @@ namespace SysaTec.Tests
             {
                 var Main = Application.OpenForms.OfType<SOLMEREN_Deploy_Form>().FirstOrDefault(Form => Form.Visible);
                 var Dialog = Application.OpenForms.OfType<ThreadExceptionDialog>().FirstOrDefault();
-                if (Dialog != null)
+                if (Clock.Elapsed.TotalMinutes > 1)
+                {
+                    Timer.Stop();
+                    Application.ExitThread();
+                }
+                else if (Dialog != null)
                 {
                     Shown = string.Join("\n", Dialog.Controls.Cast<Control>().Select(Control => Control.Text));
                     Dialog.Controls.OfType<Button>().Single(Button => Button.DialogResult == DialogResult.Ignore).PerformClick();
                 }
-                else if (Main == null || Application.OpenForms.Count > 1)
+                else if (Main == null || Application.OpenForms.OfType<SplashScreen1>().Any(Splash => Splash.Visible))
                 {
                     // The splash screen still shows.
                 }
@@ -96,9 +106,9 @@ namespace SysaTec.Tests
                     var At = Link.PointToScreen(new System.Drawing.Point(10, Link.Height / 2));
                     System.Diagnostics.Process.Start("xdotool", "mousemove " + At.X + " " + At.Y + " click 1");
                 }
-                else if (Shown != null || Clock.Elapsed.TotalMinutes > 1)
+                else if (Shown != null)
                 {
-                    Main_Alive = Shown != null;
+                    Main_Alive = true;
                     Timer.Stop();
                     Main.Close();
                 }
