@@ -46,6 +46,10 @@ Public Class Form1
     Private System_Scope_Time As String
     Private User_Scope As Scope_Type
     Private User_Scope_Time As String
+    ' A task's severity and errors come before its Status_Finish, often in an earlier write.
+    Private KeyWord_Status As Status_Type
+    Private Task_Status As Status_Type
+    Private Task_Item_Status As Status_Type
     Public Const KeyWord_Scope_Time As String = "Scope-Time"
     Public Const KeyWord_Scope_Agent_Start As String = "Scope-Start"
     Public Const KeyWord_Scope_Agent_Stop As String = "Scope-Stop"
@@ -984,9 +988,6 @@ Public Class Form1
         Dim Result As Boolean = True
         Dim Line_Count As Integer = 0
         Dim KeyWord_Scope As String
-        Dim KeyWord_Status As Status_Type
-        Dim Task_Status As Status_Type
-        Dim Task_Item_Status As Status_Type
         Dim Helper_FileName As String = ""
 
         If IS_System Then
