@@ -455,7 +455,7 @@ Public Class Form1
     ''' <summary>
     ''' Turns the scan controls off during a scan; Do_Agent_Stop turns them back on.
     ''' </summary>
-    Public Function Do_Agent_Start(ByRef The_Experience As Experience_Type) As Boolean
+    Public Function Do_Agent_Start(ByRef The_Experience As Experience_Type, The_Scope_Time As String) As Boolean
         ' Watcher events run off the UI thread, so control changes are passed to the UI thread
         ' through Invoke.
         If Scan_Button.InvokeRequired Then
@@ -467,7 +467,7 @@ Public Class Form1
         End If
 
         AppendText("")
-        AppendText("***  Scan Start  " & vbTab & System_Scope_Time)
+        AppendText("***  Scan Start  " & vbTab & The_Scope_Time)
 
 
         Dim Result As Boolean = True
@@ -481,9 +481,9 @@ Public Class Form1
         ContextMenuStrip1.Items.Item(1).Enabled = Enabled
     End Sub
 
-    Public Function Do_Agent_Stop(ByRef The_Experience As Experience_Type) As Boolean
+    Public Function Do_Agent_Stop(ByRef The_Experience As Experience_Type, The_Scope_Time As String) As Boolean
         AppendText("")
-        AppendText("***  Scan Finish " & vbTab & System_Scope_Time)
+        AppendText("***  Scan Finish " & vbTab & The_Scope_Time)
         If Scan_Button.InvokeRequired Then
             Invoke(Sub()
                        ScanButton_Status(True)
@@ -495,20 +495,20 @@ Public Class Form1
         Return Result
     End Function
 
-    Public Function Do_Task_Start(ByRef The_Experience As Experience_Type, The_Task_Name As String)
+    Public Function Do_Task_Start(ByRef The_Experience As Experience_Type, The_Task_Name As String, The_Scope_Time As String)
         AppendText("")
         AppendText("")
         AppendText("    Start Deploy" & vbTab & "- " & The_Task_Name)
-        AppendText("    Start Time  " & vbTab & "- " & System_Scope_Time)
+        AppendText("    Start Time  " & vbTab & "- " & The_Scope_Time)
 
         Dim Result As Boolean = True
         Return Result
     End Function
 
-    Public Function Do_Task_Item_start(ByRef The_Experience As Experience_Type, The_Task_Name As String, The_Task_Item_Name As String)
+    Public Function Do_Task_Item_start(ByRef The_Experience As Experience_Type, The_Task_Name As String, The_Task_Item_Name As String, The_Scope_Time As String)
         AppendText("        ----------------------------------------------------------------------------")
         AppendText("        Start Item" & vbTab & "- " & The_Task_Item_Name)
-        AppendText("        Start Time" & vbTab & "- " & System_Scope_Time)
+        AppendText("        Start Time" & vbTab & "- " & The_Scope_Time)
 
         Dim Result As Boolean = True
         Return Result
@@ -985,16 +985,15 @@ Public Class Form1
     End Function
 
     Public Function On_Change(IS_System As Boolean) As Boolean
+        ' Each file keeps its own run ID, line count, scope, scope time and scan start flag.
+        If IS_System Then Return On_Change(System_Helper_FileName, System_Id, Last_System_Line, System_Scope, System_Scope_Time, NyStartede)
+        Return On_Change(User_Helper_FileName, User_Id, Last_User_Line, User_Scope, User_Scope_Time, NyStartede_U)
+    End Function
+
+    Private Function On_Change(Helper_FileName As String, ByRef The_Id As String, ByRef Last_Line As Integer, ByRef The_Scope As Scope_Type, ByRef The_Scope_Time As String, ByRef Started As Boolean) As Boolean
         Dim Result As Boolean = True
         Dim Line_Count As Integer = 0
         Dim KeyWord_Scope As String
-        Dim Helper_FileName As String = ""
-
-        If IS_System Then
-            Helper_FileName = System_Helper_FileName
-        Else
-            Helper_FileName = User_Helper_FileName
-        End If
 
         Try
             If File.Exists(Helper_FileName) Then
@@ -1014,9 +1013,9 @@ Public Class Form1
                     ' A new [ID] resets the global, task and item experiences and the scope to
                     ' World.
                     If The_Line.StartsWith("[ID]=") Then
-                        If System_Id = "" Then
-                            NyStartede = True
-                            System_Id = Get_Line_Value(The_Line)
+                        If The_Id = "" Then
+                            Started = True
+                            The_Id = Get_Line_Value(The_Line)
                             Init_License()
                             Init_Email()
                             Init_Experience(Experience)
@@ -1025,12 +1024,12 @@ Public Class Form1
                             Init_Status(KeyWord_Status)
                             Init_Status(Task_Status)
                             Init_Status(Task_Item_Status)
-                            System_Scope = Scope_Type.World
+                            The_Scope = Scope_Type.World
                         End If
-                        If System_Id <> Get_Line_Value(The_Line) Then
-                            NyStartede = True
-                            Last_System_Line = -1
-                            System_Id = Get_Line_Value(The_Line)
+                        If The_Id <> Get_Line_Value(The_Line) Then
+                            Started = True
+                            Last_Line = -1
+                            The_Id = Get_Line_Value(The_Line)
                             Init_License()
                             Init_Email()
                             Init_Experience(Experience)
@@ -1039,23 +1038,23 @@ Public Class Form1
                             Init_Status(KeyWord_Status)
                             Init_Status(Task_Status)
                             Init_Status(Task_Item_Status)
-                            System_Scope = Scope_Type.World
+                            The_Scope = Scope_Type.World
                         End If
                     End If
 
-                    ' Last_System_Line is a 1-based count of lines already handled, so each change
+                    ' Last_Line is a 1-based count of lines already handled, so each change
                     ' event only acts on lines appended since the last pass. A new [ID] sets it to
                     ' -1 so the whole file is handled again. The counter moves on before the line
                     ' is parsed, so a line whose parsing throws is not retried on the next pass.
-                    If Line_Count > Last_System_Line Then
+                    If Line_Count > Last_Line Then
 
-                        Last_System_Line = Line_Count
+                        Last_Line = Line_Count
                         ' Plain lines are indented by scope: 4 spaces in a task and 8 in an item.
                         If Not The_Line.StartsWith("[") Then
-                            If System_Scope = Scope_Type.Task Then
+                            If The_Scope = Scope_Type.Task Then
                                 AppendText("    " & The_Line)
                             Else
-                                If System_Scope = Scope_Type.Task_Item Then
+                                If The_Scope = Scope_Type.Task_Item Then
                                     AppendText("        " & The_Line)
                                 Else
                                     AppendText(The_Line)
@@ -1069,12 +1068,12 @@ Public Class Form1
                             Select Case KeyWord_Scope
 
                                 Case KeyWord_Scope_Agent_Start, KeyWord_Scope_Agent_Stop
-                                    System_Scope = Scope_Type.World
+                                    The_Scope = Scope_Type.World
                                 Case KeyWord_Scope_Task
-                                    System_Scope = Scope_Type.Task
+                                    The_Scope = Scope_Type.Task
                                     Task_Name = Get_Line_Value(The_Line)
                                 Case KeyWord_Scope_Task_Item
-                                    System_Scope = Scope_Type.Task_Item
+                                    The_Scope = Scope_Type.Task_Item
                                     Task_Item_Name = Get_Line_Value(The_Line)
                             End Select
                             ' A Scope-Task or Scope-Task_Item line only sets the scope and its
@@ -1082,23 +1081,23 @@ Public Class Form1
                             ' arrives, so the agent must write the scope line before its time
                             ' line.
                             If KeyWord_Scope = KeyWord_Scope_Time Then
-                                System_Scope_Time = Get_Line_Value(The_Line)
-                                Select Case System_Scope
+                                The_Scope_Time = Get_Line_Value(The_Line)
+                                Select Case The_Scope
                                     Case Scope_Type.World
-                                        ' NyStartede makes the scan start show once per [ID]; it
+                                        ' Started makes the scan start show once per [ID]; it
                                         ' is set again only when a new ID is seen.
-                                        If NyStartede Then
-                                            Do_Agent_Start(Experience)
-                                            NyStartede = False
+                                        If Started Then
+                                            Do_Agent_Start(Experience, The_Scope_Time)
+                                            Started = False
                                         End If
                                     Case Scope_Type.Task
-                                        Do_Task_Start(Task_Experience, Task_Name)
+                                        Do_Task_Start(Task_Experience, Task_Name, The_Scope_Time)
                                     Case Scope_Type.Task_Item
-                                        Do_Task_Item_start(Task_Item_Experience, Task_Name, Task_Item_Name)
+                                        Do_Task_Item_start(Task_Item_Experience, Task_Name, Task_Item_Name, The_Scope_Time)
                                 End Select
                             End If
 
-                            Select Case System_Scope
+                            Select Case The_Scope
                                 Case Scope_Type.World
                                     Catch_License(The_Line)
                                     Catch_Status(KeyWord_Status, KeyWord_Scope, The_Line)
@@ -1129,27 +1128,27 @@ Public Class Form1
                             ' Status_Finish closes one level: an item goes back to its task and a
                             ' task goes back to World. Nested scopes depend on this order.
                             If KeyWord_Scope = Keyword_Status_Finish Then
-                                Select Case System_Scope
+                                Select Case The_Scope
                                     Case Scope_Type.World
-                                        Do_Agent_Stop(Experience)
+                                        Do_Agent_Stop(Experience, The_Scope_Time)
                                     Case Scope_Type.Task
                                         Do_Task_Stop(Task_Experience, Task_Status, Task_Name)
-                                        System_Scope = Scope_Type.World
+                                        The_Scope = Scope_Type.World
                                     Case Scope_Type.Task_Item
                                         Do_Task_Item_Stop(Task_Item_Experience, Task_Item_Status, Task_Name, Task_Item_Name)
-                                        System_Scope = Scope_Type.Task
+                                        The_Scope = Scope_Type.Task
                                 End Select
                             End If
                             ' Scope-Stop logs the scan finish, turns the scan controls back on and
                             ' applies the global experience in idle mode.
                             If KeyWord_Scope = KeyWord_Scope_Agent_Stop Then
-                                System_Scope = Scope_Type.Agent_Stop
+                                The_Scope = Scope_Type.Agent_Stop
                                 Catch_Status(KeyWord_Status, KeyWord_Scope, The_Line)
-                                Do_Agent_Stop(Experience)
+                                Do_Agent_Stop(Experience, The_Scope_Time)
                                 Do_Experience(Experience, False)
                             End If
                             If KeyWord_Scope = Keyword_Deploy_Finish Then
-                                System_Scope = Scope_Type.World
+                                The_Scope = Scope_Type.World
                             End If
                         End If
 
