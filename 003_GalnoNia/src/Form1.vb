@@ -959,9 +959,10 @@ Public Class Form1
                 Dim I As Integer = -1
                 For Each The_Line As String In All_Lines
                     I += 1
-                    ' A changed [ID] starts a new update run and prints its header.
+                    ' A changed [ID] starts a new update run and prints its header; only the
+                    ' file's last [ID] can, as the runs before it have been shown.
                     If The_Line.StartsWith("[ID]=") Then
-                        If Update_Id <> Get_Line_Value(The_Line) Then
+                        If Update_Id <> Get_Line_Value(The_Line) AndAlso I = All_Lines.FindLastIndex(Function(L) L.StartsWith("[ID]=")) Then
                             Last_Update_Line = -1
                             Update_Id = Get_Line_Value(The_Line)
                             AppendText("")
@@ -1011,8 +1012,9 @@ Public Class Form1
                 For Each The_Line As String In All_Lines
                     Line_Count += 1
                     ' A new [ID] resets the global, task and item experiences and the scope to
-                    ' World.
-                    If The_Line.StartsWith("[ID]=") Then
+                    ' World. Only the file's last [ID] can start a new run: the runs before it
+                    ' have been shown.
+                    If The_Line.StartsWith("[ID]=") AndAlso Line_Count = All_Lines.FindLastIndex(Function(L) L.StartsWith("[ID]=")) + 1 Then
                         If The_Id = "" Then
                             Started = True
                             The_Id = Get_Line_Value(The_Line)

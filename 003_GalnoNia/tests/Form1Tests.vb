@@ -71,19 +71,29 @@ Public Class Form1Tests
         Assert.True(Until(Function() File.Exists(PF & "/args") AndAlso File.ReadAllText(PF & "/args").Trim() = "srv.ini pc.ini"))
     End Sub
 
+    ' The agent writes in several writes; each run shows once, the user run between them too.
     <Fact> Public Sub Tail_SystemAndUserLinesShowInLog()
         Link()
         Dim F = Open()
         Add("System.Txt", "[ID]=1", "[Scope-Time]=09:00", "[Scope-Task]=Office", "[Scope-Time]=09:01", "[Scope-Task_Item]=Setup",
-            "[Scope-Time]=09:02", "[Status_Task_Item-Sevirity]=0", "[Status_Finish]", "[Status_Task-Sevirity]=1",
-            "[Status_Task-Error]=2", "[Status_Finish]", "[Status_Finish]")
+            "[Scope-Time]=09:02", "[Status_Task_Item-Sevirity]=0", "[Status_Finish]", "[Status_Task-Sevirity]=1", "[Status_Task-Error]=2")
+        Assert.True(Shows(F, "Success" & vbTab & "- Setup"))
+        Add("System.Txt", "[Status_Finish]", "[Status_Finish]")
         Assert.True(Shows(F, "***  Scan Finish"))
         For Each S In {"***  Scan Start  " & vbTab & "09:00", "Start Deploy" & vbTab & "- Office", "Start Item" & vbTab & "- Setup",
-                       "Success" & vbTab & "- Setup", "Failed" & vbTab & "- 2  times on this system"}
+                       "Failed" & vbTab & "- 2  times on this system"}
             Assert.Contains(S, F.RichTextBox1.Text)
         Next
         Add(User & ".Txt", "[ID]=2", "user line")
         Assert.True(Shows(F, "user line"))
+        Add("System.Txt", "[ID]=3", "[Scope-Time]=10:00", "second run")
+        Assert.True(Shows(F, "second run"))
+        Add("System.Txt", "system line")
+        Add(User & ".Txt", "more user")
+        Assert.True(Shows(F, "system line") And Shows(F, "more user"))
+        For Each S In {"Office", "user line", "second run"}
+            Assert.Equal(1, F.RichTextBox1.Text.Split({S}, StringSplitOptions.None).Length - 1)
+        Next
     End Sub
 
     <Fact> Public Sub Tail_UpdateActivityShowsInLog()
@@ -91,7 +101,12 @@ Public Class Form1Tests
         Dim F = Open()
         Add("Update.Txt", "[ID]=7", "KB42 installed")
         Assert.True(Shows(F, "    KB42 installed"))
-        Assert.Contains("***  Microsoft update activity", F.RichTextBox1.Text)
+        Add("Update.Txt", "[ID]=8", "KB43 installed")
+        Assert.True(Shows(F, "    KB43 installed"))
+        Add("Update.Txt", "KB44 installed")
+        Assert.True(Shows(F, "    KB44 installed"))
+        Assert.Equal(2, F.RichTextBox1.Text.Split({"***  Microsoft update activity"}, StringSplitOptions.None).Length - 1)
+        Assert.Equal(1, F.RichTextBox1.Text.Split({"KB42"}, StringSplitOptions.None).Length - 1)
     End Sub
 
     <Fact> Public Sub TrayBlock_FlashingSetsTooltipBalloonAndAlternatesIcons()
