@@ -573,8 +573,9 @@ Public Class Form1
         ' Size, LastWrite and LastAccess can each raise an event for one write; extra events are
         ' harmless because the line counters skip lines already shown.
         System_Watcher.NotifyFilter = System.IO.NotifyFilters.Size Or System.IO.NotifyFilters.LastWrite Or System.IO.NotifyFilters.LastAccess
-        ' Changed passes sender and args, which the parameterless handler drops. It runs on a
-        ' thread-pool thread, which is why UI updates go through Invoke.
+        ' Changed passes sender and args, which the parameterless handler drops. The System and
+        ' User handlers change the tray and the window, so they run on the UI thread.
+        System_Watcher.SynchronizingObject = Me
         AddHandler System_Watcher.Changed, AddressOf Me.On_System_Change
         System_Watcher.EnableRaisingEvents = True
         Update_Watcher.Path = Get_Native_ProgramFiles() & "\SOLMEREN-Deploy\Temp"
@@ -585,6 +586,7 @@ Public Class Form1
         User_Watcher.Path = Get_Native_ProgramFiles() & "\SOLMEREN-Deploy\Temp"
         User_Watcher.Filter = "User_" & System.Environment.UserName & ".txt"
         User_Watcher.NotifyFilter = System.IO.NotifyFilters.Size Or System.IO.NotifyFilters.LastWrite Or System.IO.NotifyFilters.LastAccess
+        User_Watcher.SynchronizingObject = Me
         AddHandler User_Watcher.Changed, AddressOf Me.On_User_Change
         User_Watcher.EnableRaisingEvents = True
         ' Handlers are wired before the first read, so changes after the watchers start are not

@@ -144,15 +144,17 @@ Public Class Form1Tests
         Assert.True(F.Visible)
     End Sub
 
+    ' Through the file watcher, as the tray is changed from the window's own thread.
     <Fact> Public Sub TrayBlock_InheritsOuterBlockWithoutTraySet_AndWindowOpensLog()
+        Link()
         Dim F = Open()
         F.Minimize_Button.PerformClick()
         Add("System.Txt", "[ID]=1", "[Tray_Set]=TRUE", "[TrayIcon_Work_Style]=Hidden", "[TrayIcon_Finish]",
-            "[Scope-Task]=T", "[TrayIcon_Work_Style]=Window", "[TrayIcon_Finish]")
-        F.On_System_Change()
+            "[Scope-Task]=T", "[TrayIcon_Work_Style]=Window", "[TrayIcon_Finish]", "hidden")
+        Assert.True(Shows(F, "hidden"))
         Assert.False(F.NotifyIcon1.Visible Or F.Visible)
-        Add("System.Txt", "[Status_Finish]", "[Scope-Task]=U", "[Tray_Set]=TRUE", "[TrayIcon_Work_Style]=Window", "[TrayIcon_Finish]")
-        F.On_System_Change()
+        Add("System.Txt", "[Status_Finish]", "[Scope-Task]=U", "[Tray_Set]=TRUE", "[TrayIcon_Work_Style]=Window", "[TrayIcon_Finish]", "window")
+        Assert.True(Shows(F, "window"))
         Assert.True(F.Visible)
     End Sub
 
