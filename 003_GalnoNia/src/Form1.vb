@@ -782,7 +782,7 @@ Public Class Form1
                             If The_Experience.TrayIcon_Work_Balloon_Style <> TrayIcon_Style_Enum.Is_Hidden Then
                                 ' Styles other than Is_Hidden show the balloon; Is_Flashing and
                                 ' Is_Window are not told apart for it.
-                                NotifyIcon1.ShowBalloonTip(The_Experience.TrayIcon_Work_Balloon_Seconds)
+                                NotifyIcon1.ShowBalloonTip(The_Experience.TrayIcon_Work_Balloon_Seconds * 1000)
                             End If
                         Case TrayIcon_Style_Enum.Is_Flashing
                             Blink_ON()
@@ -800,7 +800,7 @@ Public Class Form1
                                 NotifyIcon1.Text &= vbCrLf & Work_ToolTip_Text
                             End While
                             If The_Experience.TrayIcon_Work_Balloon_Style <> TrayIcon_Style_Enum.Is_Hidden Then
-                                NotifyIcon1.ShowBalloonTip(The_Experience.TrayIcon_Work_Balloon_Seconds)
+                                NotifyIcon1.ShowBalloonTip(The_Experience.TrayIcon_Work_Balloon_Seconds * 1000)
                             End If
                         ' Is_Window opens the log window instead of setting tooltip or balloon
                         ' text.
@@ -833,7 +833,7 @@ Public Class Form1
                                 NotifyIcon1.Text &= vbCrLf & Idle_ToolTip_Text
                             End While
                             If The_Experience.TrayIcon_Idle_Balloon_Style <> TrayIcon_Style_Enum.Is_Hidden Then
-                                NotifyIcon1.ShowBalloonTip(The_Experience.TrayIcon_Idle_Balloon_Seconds)
+                                NotifyIcon1.ShowBalloonTip(The_Experience.TrayIcon_Idle_Balloon_Seconds * 1000)
                             End If
                         Case TrayIcon_Style_Enum.Is_Flashing
                             Blink_ON()
@@ -851,7 +851,7 @@ Public Class Form1
                                 NotifyIcon1.Text &= vbCrLf & Idle_ToolTip_Text
                             End While
                             If The_Experience.TrayIcon_Idle_Balloon_Style <> TrayIcon_Style_Enum.Is_Hidden Then
-                                NotifyIcon1.ShowBalloonTip(The_Experience.TrayIcon_Idle_Balloon_Seconds)
+                                NotifyIcon1.ShowBalloonTip(The_Experience.TrayIcon_Idle_Balloon_Seconds * 1000)
                             End If
                         Case TrayIcon_Style_Enum.Is_Window
                             Blink_Off()

@@ -112,11 +112,15 @@ Public Class Form1Tests
     <Fact> Public Sub TrayBlock_FlashingSetsTooltipBalloonAndAlternatesIcons()
         Dim F = Open()
         Add("System.Txt", "[ID]=1", "[Scope-Task]=T", "[Scope-Time]=1", "[Tray_Set]=TRUE", "[TrayIcon_Work_Style]=Flashing",
-            "[TrayIcon_Work_ToolTip_Text]=Busy", "[TrayIcon_Work_Balloon_Text]=Hello", "[TrayIcon_Finish]")
+            "[TrayIcon_Work_ToolTip_Text]=Busy", "[TrayIcon_Work_Balloon_Text]=Hello", "[TrayIcon_Work_Balloon_Seconds]=20", "[TrayIcon_Finish]")
         F.On_System_Change()
         Assert.True(F.Blink_Timer.Enabled)
         Assert.EndsWith("Busy", F.NotifyIcon1.Text)
         Assert.EndsWith("Hello", F.NotifyIcon1.BalloonTipText)
+        ' Mono shows the balloon as a form whose timer closes it after the time in milliseconds
+        ' (held between 10 and 30 seconds).
+        Dim Balloon As Object = Application.OpenForms.Cast(Of Form).Single(Function(W) W.GetType().Name = "BalloonWindow")
+        Assert.Equal(20000, Balloon.Timeout)
         Dim Icon2 = Global.GalnoNia.My.Resources.Icon2.ToBitmap().GetPixel(8, 8)
         Assert.True(Until(Function() F.NotifyIcon1.Icon.ToBitmap().GetPixel(8, 8) = Icon2))
     End Sub
