@@ -1170,6 +1170,8 @@ Public Class Form1
 
     Private Sub ReadAgain_Timer_Tick(sender As Object, e As EventArgs) Handles ReadAgain_Timer.Tick
         ReadAgain_Timer.Enabled = False
+        On_System_Change()
+        On_User_Change()
     End Sub
 
     Public Function Env_Substitute(Sub_String As String) As String

@@ -167,8 +167,7 @@ Public Class Form1Tests
         Add("System.Txt", "[ID]=1", "[Scope-Task]=T", "[Status_Task-Sevirity]=x", "after")
         Assert.False(F.On_System_Change())
         Assert.True(F.ReadAgain_Timer.Enabled)
-        Assert.True(F.On_System_Change())
-        Assert.Contains("    after", F.RichTextBox1.Text)
+        Assert.True(Shows(F, "    after"))
     End Sub
 
     <Fact> Public Sub NewId_RereadsFile_ScanStartOncePerId()
