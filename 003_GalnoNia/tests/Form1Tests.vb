@@ -71,19 +71,29 @@ Public Class Form1Tests
         Assert.True(Until(Function() File.Exists(PF & "/args") AndAlso File.ReadAllText(PF & "/args").Trim() = "srv.ini pc.ini"))
     End Sub
 
+    ' The agent writes in several writes; each run shows once, the user run between them too.
     <Fact> Public Sub Tail_SystemAndUserLinesShowInLog()
         Link()
         Dim F = Open()
         Add("System.Txt", "[ID]=1", "[Scope-Time]=09:00", "[Scope-Task]=Office", "[Scope-Time]=09:01", "[Scope-Task_Item]=Setup",
-            "[Scope-Time]=09:02", "[Status_Task_Item-Sevirity]=0", "[Status_Finish]", "[Status_Task-Sevirity]=1",
-            "[Status_Task-Error]=2", "[Status_Finish]", "[Status_Finish]")
+            "[Scope-Time]=09:02", "[Status_Task_Item-Sevirity]=0", "[Status_Finish]", "[Status_Task-Sevirity]=1", "[Status_Task-Error]=2")
+        Assert.True(Shows(F, "Success" & vbTab & "- Setup"))
+        Add("System.Txt", "[Status_Finish]", "[Status_Finish]")
         Assert.True(Shows(F, "***  Scan Finish"))
         For Each S In {"***  Scan Start  " & vbTab & "09:00", "Start Deploy" & vbTab & "- Office", "Start Item" & vbTab & "- Setup",
-                       "Success" & vbTab & "- Setup", "Failed" & vbTab & "- 2  times on this system"}
+                       "Failed" & vbTab & "- 2  times on this system"}
             Assert.Contains(S, F.RichTextBox1.Text)
         Next
         Add(User & ".Txt", "[ID]=2", "user line")
         Assert.True(Shows(F, "user line"))
+        Add("System.Txt", "[ID]=3", "[Scope-Time]=10:00", "second run")
+        Assert.True(Shows(F, "second run"))
+        Add("System.Txt", "system line")
+        Add(User & ".Txt", "more user")
+        Assert.True(Shows(F, "system line") And Shows(F, "more user"))
+        For Each S In {"Office", "user line", "second run"}
+            Assert.Equal(1, F.RichTextBox1.Text.Split({S}, StringSplitOptions.None).Length - 1)
+        Next
     End Sub
 
     <Fact> Public Sub Tail_UpdateActivityShowsInLog()
@@ -91,17 +101,26 @@ Public Class Form1Tests
         Dim F = Open()
         Add("Update.Txt", "[ID]=7", "KB42 installed")
         Assert.True(Shows(F, "    KB42 installed"))
-        Assert.Contains("***  Microsoft update activity", F.RichTextBox1.Text)
+        Add("Update.Txt", "[ID]=8", "KB43 installed")
+        Assert.True(Shows(F, "    KB43 installed"))
+        Add("Update.Txt", "KB44 installed")
+        Assert.True(Shows(F, "    KB44 installed"))
+        Assert.Equal(2, F.RichTextBox1.Text.Split({"***  Microsoft update activity"}, StringSplitOptions.None).Length - 1)
+        Assert.Equal(1, F.RichTextBox1.Text.Split({"KB42"}, StringSplitOptions.None).Length - 1)
     End Sub
 
     <Fact> Public Sub TrayBlock_FlashingSetsTooltipBalloonAndAlternatesIcons()
         Dim F = Open()
         Add("System.Txt", "[ID]=1", "[Scope-Task]=T", "[Scope-Time]=1", "[Tray_Set]=TRUE", "[TrayIcon_Work_Style]=Flashing",
-            "[TrayIcon_Work_ToolTip_Text]=Busy", "[TrayIcon_Work_Balloon_Text]=Hello", "[TrayIcon_Finish]")
+            "[TrayIcon_Work_ToolTip_Text]=Busy", "[TrayIcon_Work_Balloon_Text]=Hello", "[TrayIcon_Work_Balloon_Seconds]=20", "[TrayIcon_Finish]")
         F.On_System_Change()
         Assert.True(F.Blink_Timer.Enabled)
         Assert.EndsWith("Busy", F.NotifyIcon1.Text)
         Assert.EndsWith("Hello", F.NotifyIcon1.BalloonTipText)
+        ' Mono shows the balloon as a form whose timer closes it after the time in milliseconds
+        ' (held between 10 and 30 seconds).
+        Dim Balloon As Object = Application.OpenForms.Cast(Of Form).Single(Function(W) W.GetType().Name = "BalloonWindow")
+        Assert.Equal(20000, Balloon.Timeout)
         Dim Icon2 = Global.GalnoNia.My.Resources.Icon2.ToBitmap().GetPixel(8, 8)
         Assert.True(Until(Function() F.NotifyIcon1.Icon.ToBitmap().GetPixel(8, 8) = Icon2))
     End Sub
@@ -129,15 +148,17 @@ Public Class Form1Tests
         Assert.True(F.Visible)
     End Sub
 
+    ' Through the file watcher, as the tray is changed from the window's own thread.
     <Fact> Public Sub TrayBlock_InheritsOuterBlockWithoutTraySet_AndWindowOpensLog()
+        Link()
         Dim F = Open()
         F.Minimize_Button.PerformClick()
         Add("System.Txt", "[ID]=1", "[Tray_Set]=TRUE", "[TrayIcon_Work_Style]=Hidden", "[TrayIcon_Finish]",
-            "[Scope-Task]=T", "[TrayIcon_Work_Style]=Window", "[TrayIcon_Finish]")
-        F.On_System_Change()
+            "[Scope-Task]=T", "[TrayIcon_Work_Style]=Window", "[TrayIcon_Finish]", "hidden")
+        Assert.True(Shows(F, "hidden"))
         Assert.False(F.NotifyIcon1.Visible Or F.Visible)
-        Add("System.Txt", "[Status_Finish]", "[Scope-Task]=U", "[Tray_Set]=TRUE", "[TrayIcon_Work_Style]=Window", "[TrayIcon_Finish]")
-        F.On_System_Change()
+        Add("System.Txt", "[Status_Finish]", "[Scope-Task]=U", "[Tray_Set]=TRUE", "[TrayIcon_Work_Style]=Window", "[TrayIcon_Finish]", "window")
+        Assert.True(Shows(F, "window"))
         Assert.True(F.Visible)
     End Sub
 
@@ -146,8 +167,7 @@ Public Class Form1Tests
         Add("System.Txt", "[ID]=1", "[Scope-Task]=T", "[Status_Task-Sevirity]=x", "after")
         Assert.False(F.On_System_Change())
         Assert.True(F.ReadAgain_Timer.Enabled)
-        Assert.True(F.On_System_Change())
-        Assert.Contains("    after", F.RichTextBox1.Text)
+        Assert.True(Shows(F, "    after"))
     End Sub
 
     <Fact> Public Sub NewId_RereadsFile_ScanStartOncePerId()
