@@ -456,8 +456,8 @@ Public Class Form1
     ''' Turns the scan controls off during a scan; Do_Agent_Stop turns them back on.
     ''' </summary>
     Public Function Do_Agent_Start(ByRef The_Experience As Experience_Type, The_Scope_Time As String) As Boolean
-        ' Watcher events run off the UI thread, so control changes are passed to the UI thread
-        ' through Invoke.
+        ' The System and User watchers run on the UI thread; a call from another thread passes
+        ' the control changes to the UI thread through Invoke.
         If Scan_Button.InvokeRequired Then
             Invoke(Sub()
                        ScanButton_Status(False)
