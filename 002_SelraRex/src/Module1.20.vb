@@ -216,6 +216,7 @@ Partial Public Module Module1
                         Ws.Manufacturers_ID = 0
                         Ws.ParentName = ""
                         Ws.ProductCode = ""
+                        Ws.Profile = ""
                         Dim H As Long
                         ' The profile path comes from the hive's Volatile Environment key when it
                         ' can be opened.
@@ -288,6 +289,7 @@ Partial Public Module Module1
                         Ws.Manufacturers_ID = 0
                         Ws.ParentName = ""
                         Ws.ProductCode = ""
+                        Ws.Profile = ""
                         Dim H As Long
                         H = Get_Reg_Handle(HKEY_USERS, subkey & "\Volatile Environment", KEY_EXECUTE, False)
                         If H <> 0 Then
@@ -349,6 +351,7 @@ Partial Public Module Module1
         Ws.Manufacturers_ID = 0
         Ws.ParentName = ""
         Ws.ProductCode = ""
+        Ws.Profile = "All Users"
         Ws.Publisher = "Microsoft Corporation"
         Ws.Software_ID = 0
         Ws.Systems_Software_ID = 0

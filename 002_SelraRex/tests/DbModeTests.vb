@@ -56,6 +56,10 @@ Public Class DbModeTests
                 File.WriteAllLines(Root & "/updates.txt", {"a1b2-0001" & vbTab & "1" & vbTab & "Security Update KB1" & vbTab & "1", "a1b2-0002" & vbTab & "1" & vbTab & "Update KB2" & vbTab & "0"})
                 Environment.SetEnvironmentVariable("WUAPI_UPDATES", Root & "/updates.txt")
                 Agent.Seed_Software(Microsoft.Win32.Registry.LocalMachine, "Uninstall\Gamma", "DisplayName", "Gamma Suite", "DisplayVersion", "3.2", "Publisher", "Gamma Inc")
+                ' A user hive with its profile path, then one without Volatile Environment.
+                Agent.Seed_Software(Microsoft.Win32.Registry.Users, "S-1-5-21-7\Volatile Environment", "USERPROFILE", "C:\Users\alice")
+                Agent.Seed_Software(Microsoft.Win32.Registry.Users, "S-1-5-21-7\Uninstall\Delta", "DisplayName", "Delta Notes")
+                Agent.Seed_Software(Microsoft.Win32.Registry.Users, "S-1-5-21-8\Uninstall\Epsilon", "DisplayName", "Epsilon Pad")
                 Dim Log As String = Agent.Run(Root, "/HW", "/SW", "/TASKS", "/WSUS", "/HW", "/SW")
                 Environment.SetEnvironmentVariable("WUAPI_UPDATES", Nothing)
 
@@ -72,6 +76,8 @@ Public Class DbModeTests
                 Assert.Equal(1, Count("SELECT COUNT(*) FROM Systems_WU JOIN WU ON WU.WU_ID = Systems_WU.WU_ID AND WU.Title = 'Security Update KB1' JOIN Systems ON Systems.Systems_ID = Systems_WU.Systems_ID"))
                 ' The browser's version, in the Systems row (/HW) and in its Software entry (/SW).
                 Assert.Equal(1, Count("SELECT COUNT(*) FROM Systems JOIN Software ON Software.DisplayName LIKE 'Internet Explorer V%' AND Software.DisplayVersion = Systems.IEVersion AND Systems.IEVersion LIKE '_%'"))
+                ' Each record's profile: the browser's is machine-wide, a hive without a profile path gives its own name.
+                Assert.Equal(3, Count("SELECT COUNT(*) FROM Systems_Software JOIN Software ON Software.Software_ID = Systems_Software.Software_ID AND (Software.DisplayName LIKE 'Internet Explorer V%' AND Profile = 'All Users' OR Software.DisplayName = 'Delta Notes' AND Profile = 'alice' OR Software.DisplayName = 'Epsilon Pad' AND Profile = 'S-1-5-21-8') JOIN Systems ON Systems.Systems_ID = Systems_Software.Systems_ID"))
                 ' Seen twice (two /SW), stored once, with its version and publisher.
                 Assert.Equal(1, Count("SELECT COUNT(*) FROM Systems_Software JOIN Software ON Software.Software_ID = Systems_Software.Software_ID AND Software.DisplayName = 'Gamma Suite' AND Software.DisplayVersion = '3.2' JOIN Manufacturers ON Manufacturers.Manufacturers_ID = Software.Manufacturers_ID AND Manufacturers.Manufacturer_Name = 'Gamma Inc' JOIN Systems ON Systems.Systems_ID = Systems_Software.Systems_ID"))
             End Using
