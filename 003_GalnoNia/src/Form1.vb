@@ -683,6 +683,8 @@ Public Class Form1
     End Sub
 
     Private Sub ExitToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles ExitToolStripMenuItem.Click
+        ' Mono: an icon left to its finalizer can hang the exit in the tray's X calls.
+        NotifyIcon1.Dispose()
         Application.Exit()
     End Sub
 
@@ -693,6 +695,7 @@ Public Class Form1
     End Sub
 
     Private Sub Exit_Button_Click(sender As Object, e As EventArgs) Handles Exit_Button.Click
+        NotifyIcon1.Dispose()
         Application.Exit()
     End Sub
 
