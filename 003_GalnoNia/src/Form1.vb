@@ -25,6 +25,8 @@ Public Class Form1
     Private Scan_Signal_FileName As String = Get_Native_ProgramFiles() & "\solmeren-deploy\Temp\Scan.Txt"
     Private Task_Name As String = ""
     Private Task_Item_Name = ""
+    Private User_Task_Name As String = ""
+    Private User_Task_Item_Name As String = ""
     Private System_Id As String = ""
     Private Update_Id As String = ""
     Private User_Id As String = ""
@@ -33,7 +35,7 @@ Public Class Form1
     ''' On_Change and On_Update.
     ''' </summary>
     Private Last_System_Line As Integer = 0
-    Private Last_Update_Line As Integer = 0
+    Private Last_Update_Line As Integer = -1
     Private Last_User_Line As Integer = 0
     Private Enum Scope_Type
         Agent_Start
@@ -50,6 +52,9 @@ Public Class Form1
     Private KeyWord_Status As Status_Type
     Private Task_Status As Status_Type
     Private Task_Item_Status As Status_Type
+    Private User_KeyWord_Status As Status_Type
+    Private User_Task_Status As Status_Type
+    Private User_Task_Item_Status As Status_Type
     Public Const KeyWord_Scope_Time As String = "Scope-Time"
     Public Const KeyWord_Scope_Agent_Start As String = "Scope-Start"
     Public Const KeyWord_Scope_Agent_Stop As String = "Scope-Stop"
@@ -964,10 +969,10 @@ Public Class Form1
                 Dim I As Integer = -1
                 For Each The_Line As String In All_Lines
                     I += 1
-                    ' A changed [ID] starts a new update run and prints its header; only the
-                    ' file's last [ID] can, as the runs before it have been shown.
+                    ' A changed [ID] starts a new update run and prints its header: one not yet
+                    ' handled, or the file's last when the file was written anew.
                     If The_Line.StartsWith("[ID]=") Then
-                        If Update_Id <> Get_Line_Value(The_Line) AndAlso I = All_Lines.FindLastIndex(Function(L) L.StartsWith("[ID]=")) Then
+                        If Update_Id <> Get_Line_Value(The_Line) AndAlso (I > Last_Update_Line OrElse I = All_Lines.FindLastIndex(Function(L) L.StartsWith("[ID]="))) Then
                             Last_Update_Line = -1
                             Update_Id = Get_Line_Value(The_Line)
                             AppendText("")
@@ -991,12 +996,14 @@ Public Class Form1
     End Function
 
     Public Function On_Change(IS_System As Boolean) As Boolean
-        ' Each file keeps its own run ID, line count, scope, scope time and scan start flag.
-        If IS_System Then Return On_Change(System_Helper_FileName, System_Id, Last_System_Line, System_Scope, System_Scope_Time, NyStartede)
-        Return On_Change(User_Helper_FileName, User_Id, Last_User_Line, User_Scope, User_Scope_Time, NyStartede_U)
+        ' Each file keeps its own run ID, line count, scope, scope time, scan start flag, task, item
+        ' and status.
+        If IS_System Then Return On_Change(System_Helper_FileName, System_Id, Last_System_Line, System_Scope, System_Scope_Time, NyStartede, Task_Name, Task_Item_Name, KeyWord_Status, Task_Status, Task_Item_Status)
+        Return On_Change(User_Helper_FileName, User_Id, Last_User_Line, User_Scope, User_Scope_Time, NyStartede_U, User_Task_Name, User_Task_Item_Name, User_KeyWord_Status, User_Task_Status, User_Task_Item_Status)
     End Function
 
-    Private Function On_Change(Helper_FileName As String, ByRef The_Id As String, ByRef Last_Line As Integer, ByRef The_Scope As Scope_Type, ByRef The_Scope_Time As String, ByRef Started As Boolean) As Boolean
+    Private Function On_Change(Helper_FileName As String, ByRef The_Id As String, ByRef Last_Line As Integer, ByRef The_Scope As Scope_Type, ByRef The_Scope_Time As String, ByRef Started As Boolean,
+                               ByRef Task_Name As String, ByRef Task_Item_Name As String, ByRef KeyWord_Status As Status_Type, ByRef Task_Status As Status_Type, ByRef Task_Item_Status As Status_Type) As Boolean
         Dim Result As Boolean = True
         Dim Line_Count As Integer = 0
         Dim KeyWord_Scope As String
@@ -1017,9 +1024,9 @@ Public Class Form1
                 For Each The_Line As String In All_Lines
                     Line_Count += 1
                     ' A new [ID] resets the global, task and item experiences and the scope to
-                    ' World. Only the file's last [ID] can start a new run: the runs before it
-                    ' have been shown.
-                    If The_Line.StartsWith("[ID]=") AndAlso Line_Count = All_Lines.FindLastIndex(Function(L) L.StartsWith("[ID]=")) + 1 Then
+                    ' World. An [ID] not yet handled starts a new run, and so does the file's last
+                    ' [ID] when the file was written anew; the handled runs before it have been shown.
+                    If The_Line.StartsWith("[ID]=") AndAlso (Line_Count > Last_Line OrElse Line_Count = All_Lines.FindLastIndex(Function(L) L.StartsWith("[ID]=")) + 1) Then
                         If The_Id = "" Then
                             Started = True
                             The_Id = Get_Line_Value(The_Line)

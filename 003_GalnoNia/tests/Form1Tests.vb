@@ -71,27 +71,29 @@ Public Class Form1Tests
         Assert.True(Until(Function() File.Exists(PF & "/args") AndAlso File.ReadAllText(PF & "/args").Trim() = "srv.ini pc.ini"))
     End Sub
 
-    ' The agent writes in several writes; each run shows once, the user run between them too.
+    ' The agent writes in several writes; each run shows once, the user run between them too,
+    ' and two runs in one write each start.
     <Fact> Public Sub Tail_SystemAndUserLinesShowInLog()
         Link()
         Dim F = Open()
         Add("System.Txt", "[ID]=1", "[Scope-Time]=09:00", "[Scope-Task]=Office", "[Scope-Time]=09:01", "[Scope-Task_Item]=Setup",
-            "[Scope-Time]=09:02", "[Status_Task_Item-Sevirity]=0", "[Status_Finish]", "[Status_Task-Sevirity]=1", "[Status_Task-Error]=2")
+            "[Scope-Time]=09:02", "[Status_Task_Item-Sevirity]=0", "[Status_Finish]", "[Status_Task-Sevirity]=1", "[Status_Task-Error]=2", "[Status_Time]=09:05")
         Assert.True(Shows(F, "Success" & vbTab & "- Setup"))
+        ' A user run while the system task is open keeps its own task and status.
+        Add(User & ".Txt", "[ID]=2", "[Scope-Task]=User-Mid", "[Scope-Time]=11:00", "[Status_Time]=11:01", "user line")
+        Assert.True(Shows(F, "user line"))
         Add("System.Txt", "[Status_Finish]", "[Status_Finish]")
         Assert.True(Shows(F, "***  Scan Finish"))
         For Each S In {"***  Scan Start  " & vbTab & "09:00", "Start Deploy" & vbTab & "- Office", "Start Item" & vbTab & "- Setup",
-                       "Failed" & vbTab & "- 2  times on this system"}
+                       "Failed" & vbTab & "- 2  times on this system", "Failed" & vbTab & "- 09:05"}
             Assert.Contains(S, F.RichTextBox1.Text)
         Next
-        Add(User & ".Txt", "[ID]=2", "user line")
-        Assert.True(Shows(F, "user line"))
-        Add("System.Txt", "[ID]=3", "[Scope-Time]=10:00", "second run")
-        Assert.True(Shows(F, "second run"))
+        Add("System.Txt", "[ID]=3", "[Scope-Time]=10:00", "second run", "[Status_Finish]", "[ID]=4", "[Scope-Time]=10:30", "third run")
+        Assert.True(Shows(F, "third run"))
         Add("System.Txt", "system line")
         Add(User & ".Txt", "more user")
         Assert.True(Shows(F, "system line") And Shows(F, "more user"))
-        For Each S In {"Office", "user line", "second run"}
+        For Each S In {"Office", "user line", "Scan Start  " & vbTab & "10:00", "second run", "Scan Start  " & vbTab & "10:30"}
             Assert.Equal(1, F.RichTextBox1.Text.Split({S}, StringSplitOptions.None).Length - 1)
         Next
     End Sub
@@ -99,14 +101,13 @@ Public Class Form1Tests
     <Fact> Public Sub Tail_UpdateActivityShowsInLog()
         Link()
         Dim F = Open()
-        Add("Update.Txt", "[ID]=7", "KB42 installed")
-        Assert.True(Shows(F, "    KB42 installed"))
-        Add("Update.Txt", "[ID]=8", "KB43 installed")
+        Add("Update.Txt", "[ID]=7", "KB42 installed", "[ID]=8", "KB43 installed")
         Assert.True(Shows(F, "    KB43 installed"))
         Add("Update.Txt", "KB44 installed")
         Assert.True(Shows(F, "    KB44 installed"))
+        ' Each run of the one write under its own header, each line once.
         Assert.Equal(2, F.RichTextBox1.Text.Split({"***  Microsoft update activity"}, StringSplitOptions.None).Length - 1)
-        Assert.Equal(1, F.RichTextBox1.Text.Split({"KB42"}, StringSplitOptions.None).Length - 1)
+        Assert.Matches("activity[^K*]*KB42 installed\s*\*\*\*  Microsoft update activity[^K*]*KB43 installed\s*KB44 installed\s*$", F.RichTextBox1.Text)
     End Sub
 
     <Fact> Public Sub TrayBlock_FlashingSetsTooltipBalloonAndAlternatesIcons()
