@@ -1032,8 +1032,8 @@ public partial class Assign_Class : UserControl
         }
 
         Objects.Sort();
-        // The combo box holds a copy of the list it was bound to; unbound, the next Add binds it
-        // anew.
+        // The combo box holds a copy of the list it was bound to; unbound, the next Add binds a
+        // new copy.
         Objects_ComboBox.DataSource = null;
         Load_Task_Scheduling_Data();
         Buttons_Check();
@@ -1526,7 +1526,7 @@ public partial class Assign_Class : UserControl
         // choice.
         if (Information.IsNothing(Objects_ComboBox.DataSource))
         {
-            Objects_ComboBox.DataSource = Objects;
+            Objects_ComboBox.DataSource = new List<string>(Objects);
             // System tasks default to the computer name object, user tasks to the installed task
             // object, but only if that object exists in the list.
             if (System_task)
@@ -1559,7 +1559,7 @@ public partial class Assign_Class : UserControl
         ADD_Label.Text = "New DENY Rule";
         if (Information.IsNothing(Objects_ComboBox.DataSource))
         {
-            Objects_ComboBox.DataSource = Objects;
+            Objects_ComboBox.DataSource = new List<string>(Objects);
             if (System_task)
             {
                 if (Objects.Contains("PC ComputerName"))

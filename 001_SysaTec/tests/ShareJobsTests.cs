@@ -163,6 +163,7 @@ namespace SysaTec.Tests
                 Assert.Equal("HQ;Branch", Ini("Schedule_Translation_Available_Values", "Office"));
                 Main.Assign_System_Panel.Add_Allow_Click();
                 Assert.Contains("Office", Main.Assign_System_Panel.Objects_ComboBox.Items.Cast<string>());
+                Main.Assign_System_Panel.Objects_ComboBox.Text = "Office";
 
                 var Row = Panel.Schedule_Obj_ListView.Items.Cast<ListViewItem>().Single(Item => Item.Text == "Office");
                 Row.Selected = true;
@@ -187,6 +188,9 @@ namespace SysaTec.Tests
                 Panel.Sch_Obj_Delete.PerformClick();
                 Assert.Equal("", Ini("Schedule_Translation", "Office"));
                 Assert.DoesNotContain("Office", Panel.Schedule_Obj_ListView.Items.Cast<ListViewItem>().Select(Item => Item.Text));
+                Main.Assign_System_Panel.Add_Allow_Click();
+                Assert.DoesNotContain("Office", Main.Assign_System_Panel.Objects_ComboBox.Items.Cast<string>());
+                Main.Assign_System_Panel.Objects_ComboBox.Text = "Installed Task";
             }
             finally
             {
