@@ -117,50 +117,51 @@ namespace SysaTec
             // below uses TimeOfDay only.
             All_DW_Start_Time.Text = "00:00";
             All_DW_End_Time.Text = "00:00";
-            // Each Checked assignment below fires that day box's CheckStateChanged handler, which
-            // can cascade through DW_Day_Checked and the All handler. The boxes' final state
-            // therefore depends on this Monday-to-Sunday order and on the state the previous day
-            // left. Setting Checked to true on a box that is Indeterminate changes nothing,
-            // because Checked already reads true for that state. A day counts as set only when its
-            // Start key exists. Because the compare ignores case, a stored "missing" also reads as
-            // absent.
-            Monday_DW_CheckBox.Checked = Operators.CompareString("Missing", Module1.Get_Ini("Maintanance Windows", "Monday_Deploy_Start", "Missing", The_Ini), true) != 0;
+            // Leaving All mode turns every day on, so each day below goes off only when its key is
+            // missing.
+            All_DW_CheckBox.CheckState = CheckState.Unchecked;
+            // Each CheckState assignment below fires that day box's CheckStateChanged handler (a
+            // Checked assignment does not under Mono). DW_Day_Checked disables a missing day's
+            // pickers and, once no day is left on, puts the panel back in All mode. A day counts as
+            // set only when its Start key exists. Because the compare ignores case, a stored
+            // "missing" also reads as absent.
+            Monday_DW_CheckBox.CheckState = Operators.CompareString("Missing", Module1.Get_Ini("Maintanance Windows", "Monday_Deploy_Start", "Missing", The_Ini), true) != 0 ? CheckState.Checked : CheckState.Unchecked;
             if (Monday_DW_CheckBox.Checked)
             {
                 Monday_DW_Start_Time.Text = Module1.Get_Ini("Maintanance Windows", "Monday_Deploy_Start", "", The_Ini);
                 Monday_DW_End_Time.Text = Module1.Get_Ini("Maintanance Windows", "Monday_Deploy_End", "", The_Ini);
             }
-            Tuesday_DW_CheckBox.Checked = Operators.CompareString("Missing", Module1.Get_Ini("Maintanance Windows", "Tuesday_Deploy_Start", "Missing", The_Ini), true) != 0;
+            Tuesday_DW_CheckBox.CheckState = Operators.CompareString("Missing", Module1.Get_Ini("Maintanance Windows", "Tuesday_Deploy_Start", "Missing", The_Ini), true) != 0 ? CheckState.Checked : CheckState.Unchecked;
             if (Tuesday_DW_CheckBox.Checked)
             {
                 Tuesday_DW_Start_Time.Text = Module1.Get_Ini("Maintanance Windows", "Tuesday_Deploy_Start", "", The_Ini);
                 Tuesday_DW_End_Time.Text = Module1.Get_Ini("Maintanance Windows", "Tuesday_Deploy_End", "", The_Ini);
             }
-            Wednsday_DW_CheckBox.Checked = Operators.CompareString("Missing", Module1.Get_Ini("Maintanance Windows", "Wednsday_Deploy_Start", "Missing", The_Ini), true) != 0;
+            Wednsday_DW_CheckBox.CheckState = Operators.CompareString("Missing", Module1.Get_Ini("Maintanance Windows", "Wednsday_Deploy_Start", "Missing", The_Ini), true) != 0 ? CheckState.Checked : CheckState.Unchecked;
             if (Wednsday_DW_CheckBox.Checked)
             {
                 Wednsday_DW_Start_Time.Text = Module1.Get_Ini("Maintanance Windows", "Wednsday_Deploy_Start", "", The_Ini);
                 Wednsday_DW_End_Time.Text = Module1.Get_Ini("Maintanance Windows", "Wednsday_Deploy_End", "", The_Ini);
             }
-            Thursday_DW_CheckBox.Checked = Operators.CompareString("Missing", Module1.Get_Ini("Maintanance Windows", "Thursday_Deploy_Start", "Missing", The_Ini), true) != 0;
+            Thursday_DW_CheckBox.CheckState = Operators.CompareString("Missing", Module1.Get_Ini("Maintanance Windows", "Thursday_Deploy_Start", "Missing", The_Ini), true) != 0 ? CheckState.Checked : CheckState.Unchecked;
             if (Thursday_DW_CheckBox.Checked)
             {
                 Thursday_DW_Start_Time.Text = Module1.Get_Ini("Maintanance Windows", "Thursday_Deploy_Start", "", The_Ini);
                 Thursday_DW_End_Time.Text = Module1.Get_Ini("Maintanance Windows", "Thursday_Deploy_End", "", The_Ini);
             }
-            Friday_DW_CheckBox.Checked = Operators.CompareString("Missing", Module1.Get_Ini("Maintanance Windows", "Friday_Deploy_Start", "Missing", The_Ini), true) != 0;
+            Friday_DW_CheckBox.CheckState = Operators.CompareString("Missing", Module1.Get_Ini("Maintanance Windows", "Friday_Deploy_Start", "Missing", The_Ini), true) != 0 ? CheckState.Checked : CheckState.Unchecked;
             if (Friday_DW_CheckBox.Checked)
             {
                 Friday_DW_Start_Time.Text = Module1.Get_Ini("Maintanance Windows", "Friday_Deploy_Start", "", The_Ini);
                 Friday_DW_End_Time.Text = Module1.Get_Ini("Maintanance Windows", "Friday_Deploy_End", "", The_Ini);
             }
-            Saturday_DW_CheckBox.Checked = Operators.CompareString("Missing", Module1.Get_Ini("Maintanance Windows", "Saturday_Deploy_Start", "Missing", The_Ini), true) != 0;
+            Saturday_DW_CheckBox.CheckState = Operators.CompareString("Missing", Module1.Get_Ini("Maintanance Windows", "Saturday_Deploy_Start", "Missing", The_Ini), true) != 0 ? CheckState.Checked : CheckState.Unchecked;
             if (Saturday_DW_CheckBox.Checked)
             {
                 Saturday_DW_Start_Time.Text = Module1.Get_Ini("Maintanance Windows", "Saturday_Deploy_Start", "", The_Ini);
                 Saturday_DW_End_Time.Text = Module1.Get_Ini("Maintanance Windows", "Saturday_Deploy_End", "", The_Ini);
             }
-            Sunday_DW_CheckBox.Checked = Operators.CompareString("Missing", Module1.Get_Ini("Maintanance Windows", "Sunday_Deploy_Start", "Missing", The_Ini), true) != 0;
+            Sunday_DW_CheckBox.CheckState = Operators.CompareString("Missing", Module1.Get_Ini("Maintanance Windows", "Sunday_Deploy_Start", "Missing", The_Ini), true) != 0 ? CheckState.Checked : CheckState.Unchecked;
             if (Sunday_DW_CheckBox.Checked)
             {
                 Sunday_DW_Start_Time.Text = Module1.Get_Ini("Maintanance Windows", "Sunday_Deploy_Start", "", The_Ini);
@@ -168,10 +169,10 @@ namespace SysaTec
             }
             // This runs after the days, so a stored All window is applied last. Checking All, or
             // setting its times, copies them into every day picker. When only day keys exist, All
-            // keeps whatever state the day cascade left.
+            // stays off.
             if (Operators.CompareString("Missing", Module1.Get_Ini("Maintanance Windows", "All_Deploy_Start", "Missing", The_Ini), true) != 0)
             {
-                All_DW_CheckBox.Checked = true;
+                All_DW_CheckBox.CheckState = CheckState.Checked;
                 All_DW_Start_Time.Text = Module1.Get_Ini("Maintanance Windows", "All_Deploy_Start", "00:00", The_Ini);
                 All_DW_End_Time.Text = Module1.Get_Ini("Maintanance Windows", "All_Deploy_End", "00:00", The_Ini);
             }
@@ -181,43 +182,46 @@ namespace SysaTec
             All_WOL_CheckBox.Checked = true;
             All_WOL_Start_Time.Text = "00:00";
             All_WOL_End_Time.Text = "00:00";
-            Monday_WOL_CheckBox.Checked = Operators.CompareString("Missing", Module1.Get_Ini("Maintanance Windows", "Monday_WOL_Start", "Missing", The_Ini), true) != 0;
+            // Leaving All mode clears every WOL day, so each day below goes on only when its key is
+            // set.
+            All_WOL_CheckBox.CheckState = CheckState.Unchecked;
+            Monday_WOL_CheckBox.CheckState = Operators.CompareString("Missing", Module1.Get_Ini("Maintanance Windows", "Monday_WOL_Start", "Missing", The_Ini), true) != 0 ? CheckState.Checked : CheckState.Unchecked;
             if (Monday_WOL_CheckBox.Checked)
             {
                 Monday_WOL_Start_Time.Text = Module1.Get_Ini("Maintanance Windows", "Monday_WOL_Start", "", The_Ini);
                 Monday_WOL_End_Time.Text = Module1.Get_Ini("Maintanance Windows", "Monday_WOL_End", "", The_Ini);
             }
-            Tuesday_WOL_CheckBox.Checked = Operators.CompareString("Missing", Module1.Get_Ini("Maintanance Windows", "Tuesday_WOL_Start", "Missing", The_Ini), true) != 0;
+            Tuesday_WOL_CheckBox.CheckState = Operators.CompareString("Missing", Module1.Get_Ini("Maintanance Windows", "Tuesday_WOL_Start", "Missing", The_Ini), true) != 0 ? CheckState.Checked : CheckState.Unchecked;
             if (Tuesday_WOL_CheckBox.Checked)
             {
                 Tuesday_WOL_Start_Time.Text = Module1.Get_Ini("Maintanance Windows", "Tuesday_WOL_Start", "", The_Ini);
                 Tuesday_WOL_End_Time.Text = Module1.Get_Ini("Maintanance Windows", "Tuesday_WOL_End", "", The_Ini);
             }
-            Wednsday_WOL_CheckBox.Checked = Operators.CompareString("Missing", Module1.Get_Ini("Maintanance Windows", "Wednsday_WOL_Start", "Missing", The_Ini), true) != 0;
+            Wednsday_WOL_CheckBox.CheckState = Operators.CompareString("Missing", Module1.Get_Ini("Maintanance Windows", "Wednsday_WOL_Start", "Missing", The_Ini), true) != 0 ? CheckState.Checked : CheckState.Unchecked;
             if (Wednsday_WOL_CheckBox.Checked)
             {
                 Wednsday_WOL_Start_Time.Text = Module1.Get_Ini("Maintanance Windows", "Wednsday_WOL_Start", "", The_Ini);
                 Wednsday_WOL_End_Time.Text = Module1.Get_Ini("Maintanance Windows", "Wednsday_WOL_End", "", The_Ini);
             }
-            Thursday_WOL_CheckBox.Checked = Operators.CompareString("Missing", Module1.Get_Ini("Maintanance Windows", "Thursday_WOL_Start", "Missing", The_Ini), true) != 0;
+            Thursday_WOL_CheckBox.CheckState = Operators.CompareString("Missing", Module1.Get_Ini("Maintanance Windows", "Thursday_WOL_Start", "Missing", The_Ini), true) != 0 ? CheckState.Checked : CheckState.Unchecked;
             if (Thursday_WOL_CheckBox.Checked)
             {
                 Thursday_WOL_Start_Time.Text = Module1.Get_Ini("Maintanance Windows", "Thursday_WOL_Start", "", The_Ini);
                 Thursday_WOL_End_Time.Text = Module1.Get_Ini("Maintanance Windows", "Thursday_WOL_End", "", The_Ini);
             }
-            Friday_WOL_CheckBox.Checked = Operators.CompareString("Missing", Module1.Get_Ini("Maintanance Windows", "Friday_WOL_Start", "Missing", The_Ini), true) != 0;
+            Friday_WOL_CheckBox.CheckState = Operators.CompareString("Missing", Module1.Get_Ini("Maintanance Windows", "Friday_WOL_Start", "Missing", The_Ini), true) != 0 ? CheckState.Checked : CheckState.Unchecked;
             if (Friday_WOL_CheckBox.Checked)
             {
                 Friday_WOL_Start_Time.Text = Module1.Get_Ini("Maintanance Windows", "Friday_WOL_Start", "", The_Ini);
                 Friday_WOL_End_Time.Text = Module1.Get_Ini("Maintanance Windows", "Friday_WOL_End", "", The_Ini);
             }
-            Saturday_WOL_CheckBox.Checked = Operators.CompareString("Missing", Module1.Get_Ini("Maintanance Windows", "Saturday_WOL_Start", "Missing", The_Ini), true) != 0;
+            Saturday_WOL_CheckBox.CheckState = Operators.CompareString("Missing", Module1.Get_Ini("Maintanance Windows", "Saturday_WOL_Start", "Missing", The_Ini), true) != 0 ? CheckState.Checked : CheckState.Unchecked;
             if (Saturday_WOL_CheckBox.Checked)
             {
                 Saturday_WOL_Start_Time.Text = Module1.Get_Ini("Maintanance Windows", "Saturday_WOL_Start", "", The_Ini);
                 Saturday_WOL_End_Time.Text = Module1.Get_Ini("Maintanance Windows", "Saturday_WOL_End", "", The_Ini);
             }
-            Sunday_WOL_CheckBox.Checked = Operators.CompareString("Missing", Module1.Get_Ini("Maintanance Windows", "Sunday_WOL_Start", "Missing", The_Ini), true) != 0;
+            Sunday_WOL_CheckBox.CheckState = Operators.CompareString("Missing", Module1.Get_Ini("Maintanance Windows", "Sunday_WOL_Start", "Missing", The_Ini), true) != 0 ? CheckState.Checked : CheckState.Unchecked;
             if (Sunday_WOL_CheckBox.Checked)
             {
                 Sunday_WOL_Start_Time.Text = Module1.Get_Ini("Maintanance Windows", "Sunday_WOL_Start", "", The_Ini);
@@ -227,7 +231,7 @@ namespace SysaTec
             // window is copied into every WOL day picker last.
             if (Operators.CompareString("Missing", Module1.Get_Ini("Maintanance Windows", "All_WOL_Start", "Missing", The_Ini), true) != 0)
             {
-                All_WOL_CheckBox.Checked = true;
+                All_WOL_CheckBox.CheckState = CheckState.Checked;
                 All_WOL_Start_Time.Text = Module1.Get_Ini("Maintanance Windows", "All_WOL_Start", "00:00", The_Ini);
                 All_WOL_End_Time.Text = Module1.Get_Ini("Maintanance Windows", "All_WOL_End", "00:00", The_Ini);
             }
@@ -878,7 +882,7 @@ namespace SysaTec
                         {
                             // With no day left on, the panel falls back to All mode. Checking All
                             // copies its times into all days and returns them to Indeterminate.
-                            All_DW_CheckBox.Checked = true;
+                            All_DW_CheckBox.CheckState = CheckState.Checked;
                         }
 
                         break;

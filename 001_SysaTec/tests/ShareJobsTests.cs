@@ -438,15 +438,15 @@ namespace SysaTec.Tests
                 Assert.Equal("1000001", Ini("Tasks", "Beta"));
                 Assert.Equal(new[] { "Install" }, Editor.Task_Items_ListView.Items.Cast<ListViewItem>().Select(Item => Item.Text));
                 Assert.True(Directory.Exists(Share + "/Tasks/System/Beta/Install"));
-                Save_Data.Put_Ini("Maintanance Windows", "Maintanance Windows Set", "True", Module1.Get_Task_Agent_Properties_Ini(true, "Beta"));
-                Save_Data.Put_Ini("Maintanance Windows", "Grace_Count", "4", Module1.Get_Task_Agent_Properties_Ini(true, "Beta"));
+                string Windows_Keys = "[Maintanance Windows]\r\nMaintanance Windows Set=True\r\nTuesday_Deploy_Start=01:00\r\nTuesday_Deploy_End=02:00\r\nFriday_WOL_Start=03:00\r\nFriday_WOL_End=04:00\r\nGrace_Count=4\r\n";
+                File.WriteAllText(Share + "/Tasks/System/Beta/Agent_Properties.Ini", Windows_Keys);
                 var Windows = new Task_Item_Preferences(Task_Item_Preferences.Content_Types.Windows, "Beta", "Install", Main);
                 Windows.Show();
                 var Item_Windows = Windows.TabPage1.Controls.OfType<Maint_Window_Control>().Single();
                 Assert.Equal("Maintanance Windows - Inherited from Task", Item_Windows.GroupBox3.Text);
                 Assert.Equal(4, Item_Windows.Grace_Count.Value);
                 Windows.Apply_Button.PerformClick();
-                Assert.Equal("4", Module1.Get_Ini("Maintanance Windows", "Grace_Count", "", Module1.Get_Task_Item_Agent_Properties_Ini(true, "Beta", "Install")));
+                Assert.Equal(Windows_Keys + "Grace_Minutes=10\r\nWOL_Shutdown=False\r\n", File.ReadAllText(Share + "/Tasks/System/Beta/Install/Agent_Properties.Ini"));
                 Windows.Close();
                 Editor.Close_Button.PerformClick();
 
