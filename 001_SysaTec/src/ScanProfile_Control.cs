@@ -111,7 +111,7 @@ namespace SysaTec
             WSUS_Hours.Name = "WSUS_Hours";
             WSUS_Hours.Size = new Size(40, 20);
             WSUS_Hours.TabIndex = 62;
-            WSUS_Hours.TextAlign = HorizontalAlignment.Center;
+            WSUS_Hours.TextAlign = HorizontalAlignment.Left;
             // 
             // WSUS_Days
             // 
@@ -121,7 +121,7 @@ namespace SysaTec
             WSUS_Days.Name = "WSUS_Days";
             WSUS_Days.Size = new Size(40, 20);
             WSUS_Days.TabIndex = 60;
-            WSUS_Days.TextAlign = HorizontalAlignment.Center;
+            WSUS_Days.TextAlign = HorizontalAlignment.Left;
             WSUS_Days.Value = new decimal(new int[] { 5, 0, 0, 0 });
             // 
             // Label8
@@ -176,7 +176,7 @@ namespace SysaTec
             SW_Hours.Name = "SW_Hours";
             SW_Hours.Size = new Size(40, 20);
             SW_Hours.TabIndex = 62;
-            SW_Hours.TextAlign = HorizontalAlignment.Center;
+            SW_Hours.TextAlign = HorizontalAlignment.Left;
             // 
             // SW_Days
             // 
@@ -186,7 +186,7 @@ namespace SysaTec
             SW_Days.Name = "SW_Days";
             SW_Days.Size = new Size(40, 20);
             SW_Days.TabIndex = 60;
-            SW_Days.TextAlign = HorizontalAlignment.Center;
+            SW_Days.TextAlign = HorizontalAlignment.Left;
             SW_Days.Value = new decimal(new int[] { 2, 0, 0, 0 });
             // 
             // Label5
@@ -250,7 +250,7 @@ namespace SysaTec
             HW_Hours.Name = "HW_Hours";
             HW_Hours.Size = new Size(40, 20);
             HW_Hours.TabIndex = 62;
-            HW_Hours.TextAlign = HorizontalAlignment.Center;
+            HW_Hours.TextAlign = HorizontalAlignment.Left;
             // 
             // Hw_Days
             // 
@@ -260,7 +260,7 @@ namespace SysaTec
             Hw_Days.Name = "Hw_Days";
             Hw_Days.Size = new Size(40, 20);
             Hw_Days.TabIndex = 60;
-            Hw_Days.TextAlign = HorizontalAlignment.Center;
+            Hw_Days.TextAlign = HorizontalAlignment.Left;
             Hw_Days.Value = new decimal(new int[] { 2, 0, 0, 0 });
             // 
             // Label4
