@@ -1545,9 +1545,9 @@ namespace SysaTec
         }
 
         /// <summary>
-        /// Rebuilds the whole user view on each event, unlike the system view. Items are cleared
-        /// and every User_*.log file in the client folder is read again, with one ListView group
-        /// per file.
+        /// Rebuilds the whole user view on each event, unlike the system view. Items and the last
+        /// rebuild's groups are cleared and every User_*.log file in the client folder is read
+        /// again, with one ListView group per file.
         /// </summary>
         private void User_FileSystemWatcher_Changed(object sender, System.IO.FileSystemEventArgs e)
         {
@@ -1564,6 +1564,8 @@ namespace SysaTec
             Tmp1 = Module1.Deploy_Status_Dir_Gbl + @"\" + The_Client;
             Tmp2 = Tmp1 + @"\" + "User_";
             User_Log_ListView.Items.Clear();
+            while (User_Log_ListView.Groups.Count > 1)
+                User_Log_ListView.Groups.RemoveAt(1);
             try
             {
                 // GetFiles returns full paths that begin with Tmp1 exactly as passed, which the

@@ -258,6 +258,12 @@ namespace SysaTec.Tests
                     System.Threading.Thread.Sleep(50);
                 Assert.Equal("Beta started", Log.System_Log_ListView.Items[2].Text);
                 Assert.Equal(new[] { "alice logged on" }, Log.User_Log_ListView.Items.Cast<ListViewItem>().Select(Line => Line.Text));
+                File.WriteAllText(Share + "/Status/PC01/User_bob.Log", "bob logged on\r\n");
+                File.AppendAllText(Share + "/Status/PC01/User_alice.Log", "alice logged off\r\n");
+                Func<string[]> User_Lines = () => (string[])Log.Invoke((Func<string[]>)(() => Log.User_Log_ListView.Items.Cast<ListViewItem>().Select(Line => Line.Group.Header + ": " + Line.Text).OrderBy(Line => Line).ToArray()));
+                for (int i = 0; i < 100 && User_Lines().Length < 3; i++)
+                    System.Threading.Thread.Sleep(50);
+                Assert.Equal(new[] { "User: alice: alice logged off", "User: alice: alice logged on", "User: bob: bob logged on" }, User_Lines());
                 Log.Invoke((Action)Log.Close);
                 Answers.Dispose();
             }
