@@ -163,6 +163,7 @@ namespace SysaTec.Tests
                 Assert.Equal("HQ;Branch", Ini("Schedule_Translation_Available_Values", "Office"));
                 Main.Assign_System_Panel.Add_Allow_Click();
                 Assert.Contains("Office", Main.Assign_System_Panel.Objects_ComboBox.Items.Cast<string>());
+                Main.Assign_System_Panel.Objects_ComboBox.Text = "Office";
 
                 var Row = Panel.Schedule_Obj_ListView.Items.Cast<ListViewItem>().Single(Item => Item.Text == "Office");
                 Row.Selected = true;
@@ -187,6 +188,9 @@ namespace SysaTec.Tests
                 Panel.Sch_Obj_Delete.PerformClick();
                 Assert.Equal("", Ini("Schedule_Translation", "Office"));
                 Assert.DoesNotContain("Office", Panel.Schedule_Obj_ListView.Items.Cast<ListViewItem>().Select(Item => Item.Text));
+                Main.Assign_System_Panel.Add_Allow_Click();
+                Assert.DoesNotContain("Office", Main.Assign_System_Panel.Objects_ComboBox.Items.Cast<string>());
+                Main.Assign_System_Panel.Objects_ComboBox.Text = "Installed Task";
             }
             finally
             {
@@ -254,6 +258,12 @@ namespace SysaTec.Tests
                     System.Threading.Thread.Sleep(50);
                 Assert.Equal("Beta started", Log.System_Log_ListView.Items[2].Text);
                 Assert.Equal(new[] { "alice logged on" }, Log.User_Log_ListView.Items.Cast<ListViewItem>().Select(Line => Line.Text));
+                File.WriteAllText(Share + "/Status/PC01/User_bob.Log", "bob logged on\r\n");
+                File.AppendAllText(Share + "/Status/PC01/User_alice.Log", "alice logged off\r\n");
+                Func<string[]> User_Lines = () => (string[])Log.Invoke((Func<string[]>)(() => Log.User_Log_ListView.Items.Cast<ListViewItem>().Select(Line => Line.Group.Header + ": " + Line.Text).OrderBy(Line => Line).ToArray()));
+                for (int i = 0; i < 100 && User_Lines().Length < 3; i++)
+                    System.Threading.Thread.Sleep(50);
+                Assert.Equal(new[] { "User: alice: alice logged off", "User: alice: alice logged on", "User: bob: bob logged on" }, User_Lines());
                 Log.Invoke((Action)Log.Close);
                 Answers.Dispose();
             }
@@ -434,15 +444,15 @@ namespace SysaTec.Tests
                 Assert.Equal("1000001", Ini("Tasks", "Beta"));
                 Assert.Equal(new[] { "Install" }, Editor.Task_Items_ListView.Items.Cast<ListViewItem>().Select(Item => Item.Text));
                 Assert.True(Directory.Exists(Share + "/Tasks/System/Beta/Install"));
-                Save_Data.Put_Ini("Maintanance Windows", "Maintanance Windows Set", "True", Module1.Get_Task_Agent_Properties_Ini(true, "Beta"));
-                Save_Data.Put_Ini("Maintanance Windows", "Grace_Count", "4", Module1.Get_Task_Agent_Properties_Ini(true, "Beta"));
+                string Windows_Keys = "[Maintanance Windows]\r\nMaintanance Windows Set=True\r\nTuesday_Deploy_Start=01:00\r\nTuesday_Deploy_End=02:00\r\nFriday_WOL_Start=03:00\r\nFriday_WOL_End=04:00\r\nGrace_Count=4\r\n";
+                File.WriteAllText(Share + "/Tasks/System/Beta/Agent_Properties.Ini", Windows_Keys);
                 var Windows = new Task_Item_Preferences(Task_Item_Preferences.Content_Types.Windows, "Beta", "Install", Main);
                 Windows.Show();
                 var Item_Windows = Windows.TabPage1.Controls.OfType<Maint_Window_Control>().Single();
                 Assert.Equal("Maintanance Windows - Inherited from Task", Item_Windows.GroupBox3.Text);
                 Assert.Equal(4, Item_Windows.Grace_Count.Value);
                 Windows.Apply_Button.PerformClick();
-                Assert.Equal("4", Module1.Get_Ini("Maintanance Windows", "Grace_Count", "", Module1.Get_Task_Item_Agent_Properties_Ini(true, "Beta", "Install")));
+                Assert.Equal(Windows_Keys + "Grace_Minutes=10\r\nWOL_Shutdown=False\r\n", File.ReadAllText(Share + "/Tasks/System/Beta/Install/Agent_Properties.Ini"));
                 Windows.Close();
                 Editor.Close_Button.PerformClick();
 
