@@ -557,7 +557,12 @@ namespace SysaTec
             // 
             // Manufacturers_BindingNavigator
             // 
+            // Mono's DataGridView throws a NullReferenceException in CancelEdit when Add new adds the
+            // first row while the grid's empty new-row line is current, so the line is taken away for
+            // the add: one handler runs before the navigator's own, one after it.
+            ToolStripButton4.Click += (sender, e) => The_DataGridView.AllowUserToAddRows = false;
             Manufacturers_BindingNavigator.AddNewItem = ToolStripButton4;
+            ToolStripButton4.Click += (sender, e) => The_DataGridView.AllowUserToAddRows = true;
             Manufacturers_BindingNavigator.BindingSource = ManufacturersBindingSource;
             Manufacturers_BindingNavigator.CountItem = ToolStripLabel1;
             Manufacturers_BindingNavigator.DeleteItem = ToolStripButton5;

@@ -177,16 +177,20 @@ namespace SysaTec.Tests
 
         /// <summary>
         /// Job 4, the asset tables: manufacturers, vendors, cost centres and purchases are edited
-        /// in their grids and saved.
+        /// in their grids and saved; a manufacturer is added on an empty list with Add new and
+        /// typed into its box.
         /// </summary>
         [Fact]
         public void Asset_Grids_Save_New_Rows()
         {
             Connected_Share();
             string Name = New_Name("Maker ");
+            Scalar("DELETE FROM Manufacturers");
             Restart_Main();
             var Makers = Show_Panel<Inventory_Manufacturers_Class>("Manufacturers");
-            Makers.Asset_Dataset.Manufacturers.Rows.Add(Makers.Asset_Dataset.Manufacturers.NewRow().ItemArray.Select((Value, i) => i == 0 ? Name : Value).ToArray());
+            Makers.ToolStripButton4.PerformClick();
+            Makers.Manufacturer_NameTextBox.Select();
+            Makers.Manufacturer_NameTextBox.Text = Name;
             Makers.ToolStripButton39.PerformClick();
             var Vendors = Show_Panel<Inventory_Vendors_Class>("Vendors");
             var Vendor = Vendors.Asset_Dataset.Vendors.NewRow();
@@ -205,7 +209,8 @@ namespace SysaTec.Tests
             Purchases.Save_Button.PerformClick();
 
             Assert.Equal("Data Saved", Purchases.Status_Label.Text);
-            Assert.Equal(1, Convert.ToInt32(Scalar("SELECT COUNT(*) FROM Manufacturers WHERE Manufacturer_Name = @N", "@N", Name)));
+            Assert.Equal(Name, Scalar("SELECT Manufacturer_Name FROM Manufacturers"));
+            Assert.Equal(1, Convert.ToInt32(Scalar("SELECT COUNT(*) FROM Manufacturers")));
             Assert.Equal(1, Convert.ToInt32(Scalar("SELECT COUNT(*) FROM Vendors WHERE VendorName = @N", "@N", Name)));
             Assert.Equal(1, Convert.ToInt32(Scalar("SELECT COUNT(*) FROM CostCenters WHERE CenterName = @N", "@N", Name)));
             Assert.Equal(1, Convert.ToInt32(Scalar("SELECT COUNT(*) FROM Purchases WHERE Purchaser = @N", "@N", Name)));
