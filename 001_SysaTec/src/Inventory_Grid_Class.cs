@@ -129,6 +129,10 @@ namespace SysaTec
                 return;
             }
             Cursor = Cursors.WaitCursor;
+            // Mono's DataGridView puts each row a Fill adds after its new-row line, which then
+            // hides the rows and adds an empty one; the line is off during the Fill.
+            bool Adds = The_DataGridView.AllowUserToAddRows;
+            The_DataGridView.AllowUserToAddRows = false;
             try
             {
                 Load_Data();
@@ -138,6 +142,7 @@ namespace SysaTec
             {
                 Status_Label.Text = "SQL DB not found. Or no access: " + ex.Message;
             }
+            The_DataGridView.AllowUserToAddRows = Adds;
             Cursor = Cursors.Default;
         }
 

@@ -45,7 +45,11 @@ namespace SysaTec
                 // From here on the control uses the deploy form's adapter, so the later reload
                 // goes through it as well.
                 ManufacturersTableAdapter = MyProject.Forms.SOLMEREN_Deploy_Form.ManufacturersTableAdapter;
+                // Mono's DataGridView puts each row the Fill adds after its new-row line, which
+                // then hides the rows and adds an empty one; the line is off during the Fill.
+                The_DataGridView.AllowUserToAddRows = false;
                 ManufacturersTableAdapter.Fill(Asset_Dataset.Manufacturers);
+                The_DataGridView.AllowUserToAddRows = true;
                 The_DataGridView.Refresh();
                 The_DataGridView.Update();
                 Cursor = Cursors.Default;
@@ -161,7 +165,9 @@ namespace SysaTec
                     Enabled = false;
                     Status_Label.Text = "";
                     Status_Label.Text = "Read Data";
+                    The_DataGridView.AllowUserToAddRows = false;
                     ManufacturersTableAdapter.Fill(Asset_Dataset.Manufacturers);
+                    The_DataGridView.AllowUserToAddRows = true;
                     The_DataGridView.Refresh();
                     The_DataGridView.Update();
                     Status_Label.Text = "Data Read OK";

@@ -2126,8 +2126,12 @@ namespace SysaTec
                 // this property holds. If SQL_Data_OK was false, that is still the designer one.
                 VendorsTableAdapter = My.MyProject.Forms.SOLMEREN_Deploy_Form.VendorsTableAdapter;
                 // Loads the Vendors table. The grid and every bound text box follow through
-                // VendorsBindingSource, which points at this table.
+                // VendorsBindingSource, which points at this table. Mono's DataGridView puts each
+                // row the Fill adds after its new-row line, which then hides the rows and adds an
+                // empty one; the line is off during the Fill.
+                The_DataGridView.AllowUserToAddRows = false;
                 VendorsTableAdapter.Fill(Asset_Dataset.Vendors);
+                The_DataGridView.AllowUserToAddRows = true;
                 // Refresh invalidates the grid and Update paints it at once, so the rows appear
                 // before the cursor and input come back.
                 The_DataGridView.Refresh();
@@ -2290,7 +2294,9 @@ namespace SysaTec
                 // The status text goes from "Read Data" to "Data Read OK", so a status stuck at
                 // "Read Data" means Fill did not return.
                 Status_Label.Text = "Read Data";
+                The_DataGridView.AllowUserToAddRows = false;
                 VendorsTableAdapter.Fill(Asset_Dataset.Vendors);
+                The_DataGridView.AllowUserToAddRows = true;
                 Status_Label.Text = "Data Read OK";
                 Cursor = System.Windows.Forms.Cursors.Default;
                 Enabled = true;

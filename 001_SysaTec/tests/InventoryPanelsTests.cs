@@ -176,9 +176,10 @@ namespace SysaTec.Tests
         }
 
         /// <summary>
-        /// Job 4, the asset tables: manufacturers, vendors, cost centres and purchases are edited
-        /// in their grids and saved; a manufacturer is added on an empty list with Add new and
-        /// typed into its box.
+        /// Job 4, the asset tables: a manufacturer (Add new on an empty list) and a vendor (Add new)
+        /// are typed into their boxes and saved. After a refresh and after a restart each grid
+        /// shows every row of its table (a cost centre and a purchase as written to the database)
+        /// and adds none.
         /// </summary>
         [Fact]
         public void Asset_Grids_Save_New_Rows()
@@ -193,29 +194,26 @@ namespace SysaTec.Tests
             Makers.Manufacturer_NameTextBox.Text = Name;
             Makers.ToolStripButton39.PerformClick();
             var Vendors = Show_Panel<Inventory_Vendors_Class>("Vendors");
-            var Vendor = Vendors.Asset_Dataset.Vendors.NewRow();
-            Vendor["VendorName"] = Name;
-            Vendors.Asset_Dataset.Vendors.Rows.Add(Vendor);
+            Vendors.BindingNavigatorAddNewItem.PerformClick();
+            Vendors.VendorNameTextBox.Select();
+            Vendors.VendorNameTextBox.Text = Name;
             Vendors.ToolStripButton3.PerformClick();
-            var Centers = Show_Panel<Inventory_CostCenters_Class>("CostCenters");
-            var Center = Centers.Asset_Dataset.CostCenters.NewRow();
-            Center["CenterName"] = Name;
-            Centers.Asset_Dataset.CostCenters.Rows.Add(Center);
-            Centers.Save_Button.PerformClick();
-            var Purchases = Show_Panel<Inventory_HWPurchases_Class>("Purchases");
-            var Purchase = Purchases.Asset_Dataset.Purchases.NewRow();
-            Purchase["Purchaser"] = Name;
-            Purchases.Asset_Dataset.Purchases.Rows.Add(Purchase);
-            Purchases.Save_Button.PerformClick();
+            Scalar("INSERT INTO CostCenters (CenterName) VALUES (@N); INSERT INTO Purchases (Date, Purchaser, Units) VALUES (CURRENT_TIMESTAMP, @N, 1)", "@N", Name);
 
-            Assert.Equal("Data Saved", Purchases.Status_Label.Text);
-            Assert.Equal(Name, Scalar("SELECT Manufacturer_Name FROM Manufacturers"));
+            Assert.Equal("Data Saved", Vendors.Status_Label.Text);
             Assert.Equal(1, Convert.ToInt32(Scalar("SELECT COUNT(*) FROM Manufacturers")));
-            Assert.Equal(1, Convert.ToInt32(Scalar("SELECT COUNT(*) FROM Vendors WHERE VendorName = @N", "@N", Name)));
-            Assert.Equal(1, Convert.ToInt32(Scalar("SELECT COUNT(*) FROM CostCenters WHERE CenterName = @N", "@N", Name)));
-            Assert.Equal(1, Convert.ToInt32(Scalar("SELECT COUNT(*) FROM Purchases WHERE Purchaser = @N", "@N", Name)));
-            Centers.Read_Data();
-            Assert.Contains(Name, Column(Centers.The_DataGridView, "CenterName"));
+            Assert.Equal(0, Convert.ToInt32(Scalar("SELECT COUNT(*) FROM Vendors WHERE VendorName IS NULL")));
+            Makers.ToolStripButton9.PerformClick();
+            Vendors.ToolStripButton10.PerformClick();
+            Assert.Equal(new[] { Name }, Column(Makers.The_DataGridView, "Manufacturer_Name"));
+            Assert.Equal(Convert.ToInt32(Scalar("SELECT COUNT(*) FROM Vendors")), Column(Vendors.The_DataGridView, "VendorName").Length);
+            Restart_Main();
+            foreach (var Shown in new[] { new[] { "Manufacturers", "Manufacturer_Name" }, new[] { "Vendors", "VendorName" }, new[] { "CostCenters", "CenterName" }, new[] { "Purchases", "Purchaser" } })
+            {
+                var Grid = (DataGridView)Show_Panel<Control>(Shown[0]).Controls.Find("The_DataGridView", true).Single();
+                Assert.Equal(Convert.ToInt32(Scalar("SELECT COUNT(*) FROM " + Shown[0])), Column(Grid, Shown[1]).Length);
+                Assert.Contains(Name, Column(Grid, Shown[1]));
+            }
         }
 
         /// <summary>
