@@ -71,6 +71,7 @@ namespace SysaTec
             The_DataGridView.DataSource = Grid_BindingSource;
             The_DataGridView.Dock = DockStyle.Fill;
             The_DataGridView.Name = "The_DataGridView";
+            The_DataGridView.MouseDown += The_DataGridView_MouseDown;
             The_DataGridView.CellMouseDown += The_DataGridView_CellMouseDown;
             The_DataGridView.ColumnDisplayIndexChanged += (sender, e) => { if (The_DataGridView.Focused) { Keep_Layout(); Module1.User_Settings.Changes = true; } };
             Status_Label.Dock = DockStyle.Bottom;
@@ -204,6 +205,29 @@ namespace SysaTec
                 {
                     Microsoft.VisualBasic.Interaction.MsgBox("SQL Transaction Rollback" + "\r\n" + ex.Message, Microsoft.VisualBasic.MsgBoxStyle.Critical, "Error");
                 }
+            }
+        }
+
+        /// <summary>
+        /// A click into the new-row line adds the row to the table, with the line off, before the
+        /// grid takes the click, which then lands on the added row. Mono's DataGridView, entering
+        /// its new-row line, takes the line away while it is current, which ends the add it has
+        /// just begun, so it takes the row it adds for the new-row line and adds a second one; the
+        /// text typed went to neither. (A BindingSource AddNew would show twice: Mono's DataView
+        /// reports the row added again when it is committed.) The grid takes the focus first: once
+        /// a cell had been edited and Save clicked, Mono's grid took a click without the focus,
+        /// and the keys typed went to the Save button.
+        /// </summary>
+        private void The_DataGridView_MouseDown(object sender, MouseEventArgs e)
+        {
+            The_DataGridView.Focus();
+            int Row = The_DataGridView.HitTest(e.X, e.Y).RowIndex;
+            if (Row >= 0 && Row == The_DataGridView.NewRowIndex)
+            {
+                var Table = ((System.Data.DataView)Grid_BindingSource.List).Table;
+                The_DataGridView.AllowUserToAddRows = false;
+                Table.Rows.Add(Table.NewRow());
+                The_DataGridView.AllowUserToAddRows = true;
             }
         }
 

@@ -176,17 +176,37 @@ namespace SysaTec.Tests
         }
 
         /// <summary>
+        /// Input through the X server, as a user's comes (xdotool), then the events it raises.
+        /// </summary>
+        private static void X_Input(string Args)
+        {
+            System.Diagnostics.Process.Start("xdotool", Args).WaitForExit();
+            for (int i = 0; i < 50; i++)
+            {
+                Application.DoEvents();
+                System.Threading.Thread.Sleep(10);
+            }
+        }
+
+        private static void X_Click(Control Target, System.Drawing.Rectangle Area)
+        {
+            var At = Target.PointToScreen(new System.Drawing.Point(Area.X + Area.Width / 2, Area.Y + Area.Height / 2));
+            X_Input("mousemove " + At.X + " " + At.Y + " click 1");
+        }
+
+        /// <summary>
         /// Job 4, the asset tables: a manufacturer (Add new on an empty list) and a vendor (Add new)
-        /// are typed into their boxes and saved. After a refresh and after a restart each grid
-        /// shows every row of its table (a cost centre and a purchase as written to the database)
-        /// and adds none.
+        /// are typed into their boxes and saved; two cost centres are typed into the grid's new-row
+        /// line through the X server, the second after the first's Save. After a refresh and after
+        /// a restart each grid shows every row of its table (a purchase as the agent writes it) and
+        /// adds none.
         /// </summary>
         [Fact]
         public void Asset_Grids_Save_New_Rows()
         {
             Connected_Share();
             string Name = New_Name("Maker ");
-            Scalar("DELETE FROM Manufacturers");
+            Scalar("DELETE FROM Manufacturers; DELETE FROM CostCenters");
             Restart_Main();
             var Makers = Show_Panel<Inventory_Manufacturers_Class>("Manufacturers");
             Makers.ToolStripButton4.PerformClick();
@@ -198,11 +218,20 @@ namespace SysaTec.Tests
             Vendors.VendorNameTextBox.Select();
             Vendors.VendorNameTextBox.Text = Name;
             Vendors.ToolStripButton3.PerformClick();
-            Scalar("INSERT INTO CostCenters (CenterName) VALUES (@N); INSERT INTO Purchases (Date, Purchaser, Units) VALUES (CURRENT_TIMESTAMP, @N, 1)", "@N", Name);
+            var Centers = Show_Panel<Inventory_CostCenters_Class>("CostCenters");
+            foreach (string Center in new[] { Name, Name + "b" })
+            {
+                X_Click(Centers.The_DataGridView, Centers.The_DataGridView.GetCellDisplayRectangle(1, Centers.The_DataGridView.NewRowIndex, false));
+                X_Input("type \"" + Center + "\"");
+                X_Click(Centers.Save_Button, Centers.Save_Button.ClientRectangle);
+            }
+            Scalar("INSERT INTO Purchases (Date, Purchaser, Units) VALUES (CURRENT_TIMESTAMP, @N, 1)", "@N", Name);
 
-            Assert.Equal("Data Saved", Vendors.Status_Label.Text);
+            Assert.Equal("Data Saved", Centers.Status_Label.Text);
             Assert.Equal(1, Convert.ToInt32(Scalar("SELECT COUNT(*) FROM Manufacturers")));
             Assert.Equal(0, Convert.ToInt32(Scalar("SELECT COUNT(*) FROM Vendors WHERE VendorName IS NULL")));
+            Assert.Equal(2, Convert.ToInt32(Scalar("SELECT COUNT(*) FROM CostCenters")));
+            Assert.Equal(2, Convert.ToInt32(Scalar("SELECT COUNT(*) FROM CostCenters WHERE CenterName IN (@N, @M)", "@N", Name, "@M", Name + "b")));
             Makers.ToolStripButton9.PerformClick();
             Vendors.ToolStripButton10.PerformClick();
             Assert.Equal(new[] { Name }, Column(Makers.The_DataGridView, "Manufacturer_Name"));
