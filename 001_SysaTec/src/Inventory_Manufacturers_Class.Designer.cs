@@ -559,10 +559,12 @@ namespace SysaTec
             // 
             // Mono's DataGridView throws a NullReferenceException in CancelEdit when Add new adds the
             // first row while the grid's empty new-row line is current, so the line is taken away for
-            // the add: one handler runs before the navigator's own, one after it.
+            // the add: one handler runs before the navigator's own, one after it. Mono's
+            // BindingSource.AddNew leaves the position where it was, so the one after it moves to
+            // the new row, which comes last (the name typed went into the row that was current).
             ToolStripButton4.Click += (sender, e) => The_DataGridView.AllowUserToAddRows = false;
             Manufacturers_BindingNavigator.AddNewItem = ToolStripButton4;
-            ToolStripButton4.Click += (sender, e) => The_DataGridView.AllowUserToAddRows = true;
+            ToolStripButton4.Click += (sender, e) => { ManufacturersBindingSource.MoveLast(); The_DataGridView.AllowUserToAddRows = true; };
             Manufacturers_BindingNavigator.BindingSource = ManufacturersBindingSource;
             Manufacturers_BindingNavigator.CountItem = ToolStripLabel1;
             Manufacturers_BindingNavigator.DeleteItem = ToolStripButton5;

@@ -134,11 +134,14 @@ namespace SysaTec
                     // Validate and EndEdit push the pending text box edit and the current row into
                     // the DataSet first. Without them UpdateAll would miss the row being edited.
                     // Mono's Validate does nothing, so the focused box and the grid's cell being
-                    // edited write their values themselves.
+                    // edited write their values themselves. Mono's DataView reports a row from
+                    // Add new as added once more when EndEdit commits it, and the grid showed an
+                    // empty row for it; the reset shows the list's rows again.
                     Validate();
                     foreach (Binding Typed in (ActiveControl ?? this).DataBindings) Typed.WriteValue();
                     The_DataGridView.EndEdit();
                     ManufacturersBindingSource.EndEdit();
+                    ManufacturersBindingSource.ResetBindings(false);
                     MyProject.Forms.SOLMEREN_Deploy_Form.TableAdapterManager.UpdateAll(Asset_Dataset);
                     Status_Label.Text = "Data Saved";
                 }

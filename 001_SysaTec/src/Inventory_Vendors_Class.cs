@@ -1626,10 +1626,12 @@ namespace SysaTec
             // 
             // Mono's DataGridView ends the program (NullReferenceException in CancelEdit) when Add new
             // adds the first row while the grid's empty new-row line is current, so the line is taken
-            // away for the add: one handler runs before the navigator's own, one after it.
+            // away for the add: one handler runs before the navigator's own, one after it. Mono's
+            // BindingSource.AddNew leaves the position where it was, so the one after it moves to
+            // the new row, which comes last (the name typed went into the row that was current).
             BindingNavigatorAddNewItem.Click += (sender, e) => The_DataGridView.AllowUserToAddRows = false;
             BindingNavigator1.AddNewItem = BindingNavigatorAddNewItem;
-            BindingNavigatorAddNewItem.Click += (sender, e) => The_DataGridView.AllowUserToAddRows = true;
+            BindingNavigatorAddNewItem.Click += (sender, e) => { VendorsBindingSource.MoveLast(); The_DataGridView.AllowUserToAddRows = true; };
             BindingNavigator1.BindingSource = VendorsBindingSource;
             BindingNavigator1.CountItem = BindingNavigatorCountItem;
             BindingNavigator1.DeleteItem = BindingNavigatorDeleteItem;
@@ -2249,11 +2251,14 @@ namespace SysaTec
                     // commits the current row's pending edit into the DataTable. Without both
                     // steps, the field being typed in would not count as a change for UpdateAll.
                     // Mono's Validate does nothing, so the focused box and the grid's cell being
-                    // edited write their values themselves.
+                    // edited write their values themselves. Mono's DataView reports a row from
+                    // Add new as added once more when EndEdit commits it, and the grid showed an
+                    // empty row for it; the reset shows the list's rows again.
                     Validate();
                     foreach (System.Windows.Forms.Binding Typed in (ActiveControl ?? this).DataBindings) Typed.WriteValue();
                     The_DataGridView.EndEdit();
                     VendorsBindingSource.EndEdit();
+                    VendorsBindingSource.ResetBindings(false);
                     // The deploy form's TableAdapterManager writes every changed table in this
                     // control's Asset_Dataset. The generated manager runs the updates in one
                     // transaction and rolls back if one fails, which the error text below

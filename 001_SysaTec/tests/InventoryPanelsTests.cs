@@ -195,24 +195,27 @@ namespace SysaTec.Tests
         }
 
         /// <summary>
-        /// Job 4, the asset tables: a manufacturer (Add new on an empty list) and a vendor (Add new)
-        /// are typed into their boxes and saved; two cost centres are typed into the grid's new-row
-        /// line through the X server, the second after the first's Save. After a refresh and after
-        /// a restart each grid shows every row of its table (a purchase as the agent writes it) and
-        /// adds none.
+        /// Job 4, the asset tables: two manufacturers (Add new on an empty list, then on a list with
+        /// rows) and a vendor (Add new beside another) are typed into their boxes and saved; two
+        /// cost centres are typed into the grid's new-row line through the X server, the second
+        /// after the first's Save. After the Save, after a refresh and after a restart each grid
+        /// shows every row of its table (a purchase as the agent writes it) and adds none.
         /// </summary>
         [Fact]
         public void Asset_Grids_Save_New_Rows()
         {
             Connected_Share();
             string Name = New_Name("Maker ");
-            Scalar("DELETE FROM Manufacturers; DELETE FROM CostCenters");
+            Scalar("DELETE FROM Manufacturers; DELETE FROM CostCenters; DELETE FROM Vendors; INSERT INTO Vendors (VendorName) VALUES (@N)", "@N", Name + "a");
             Restart_Main();
             var Makers = Show_Panel<Inventory_Manufacturers_Class>("Manufacturers");
-            Makers.ToolStripButton4.PerformClick();
-            Makers.Manufacturer_NameTextBox.Select();
-            Makers.Manufacturer_NameTextBox.Text = Name;
-            Makers.ToolStripButton39.PerformClick();
+            foreach (string Maker in new[] { Name, Name + "b" })
+            {
+                Makers.ToolStripButton4.PerformClick();
+                Makers.Manufacturer_NameTextBox.Select();
+                Makers.Manufacturer_NameTextBox.Text = Maker;
+                Makers.ToolStripButton39.PerformClick();
+            }
             var Vendors = Show_Panel<Inventory_Vendors_Class>("Vendors");
             Vendors.BindingNavigatorAddNewItem.PerformClick();
             Vendors.VendorNameTextBox.Select();
@@ -228,14 +231,15 @@ namespace SysaTec.Tests
             Scalar("INSERT INTO Purchases (Date, Purchaser, Units) VALUES (CURRENT_TIMESTAMP, @N, 1)", "@N", Name);
 
             Assert.Equal("Data Saved", Centers.Status_Label.Text);
-            Assert.Equal(1, Convert.ToInt32(Scalar("SELECT COUNT(*) FROM Manufacturers")));
-            Assert.Equal(0, Convert.ToInt32(Scalar("SELECT COUNT(*) FROM Vendors WHERE VendorName IS NULL")));
             Assert.Equal(2, Convert.ToInt32(Scalar("SELECT COUNT(*) FROM CostCenters")));
             Assert.Equal(2, Convert.ToInt32(Scalar("SELECT COUNT(*) FROM CostCenters WHERE CenterName IN (@N, @M)", "@N", Name, "@M", Name + "b")));
-            Makers.ToolStripButton9.PerformClick();
-            Vendors.ToolStripButton10.PerformClick();
-            Assert.Equal(new[] { Name }, Column(Makers.The_DataGridView, "Manufacturer_Name"));
-            Assert.Equal(Convert.ToInt32(Scalar("SELECT COUNT(*) FROM Vendors")), Column(Vendors.The_DataGridView, "VendorName").Length);
+            for (int Refreshed = 0; Refreshed < 2; Refreshed++)
+            {
+                Assert.Equal(new[] { Name, Name + "b" }, Column(Makers.The_DataGridView, "Manufacturer_Name"));
+                Assert.Equal(new[] { Name + "a", Name }, Column(Vendors.The_DataGridView, "VendorName"));
+                Makers.ToolStripButton9.PerformClick();
+                Vendors.ToolStripButton10.PerformClick();
+            }
             Restart_Main();
             foreach (var Shown in new[] { new[] { "Manufacturers", "Manufacturer_Name" }, new[] { "Vendors", "VendorName" }, new[] { "CostCenters", "CenterName" }, new[] { "Purchases", "Purchaser" } })
             {
