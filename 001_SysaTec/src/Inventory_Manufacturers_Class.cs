@@ -45,7 +45,11 @@ namespace SysaTec
                 // From here on the control uses the deploy form's adapter, so the later reload
                 // goes through it as well.
                 ManufacturersTableAdapter = MyProject.Forms.SOLMEREN_Deploy_Form.ManufacturersTableAdapter;
+                // Mono's DataGridView puts each row the Fill adds after its new-row line, which
+                // then hides the rows and adds an empty one; the line is off during the Fill.
+                The_DataGridView.AllowUserToAddRows = false;
                 ManufacturersTableAdapter.Fill(Asset_Dataset.Manufacturers);
+                The_DataGridView.AllowUserToAddRows = true;
                 The_DataGridView.Refresh();
                 The_DataGridView.Update();
                 Cursor = Cursors.Default;
@@ -130,11 +134,14 @@ namespace SysaTec
                     // Validate and EndEdit push the pending text box edit and the current row into
                     // the DataSet first. Without them UpdateAll would miss the row being edited.
                     // Mono's Validate does nothing, so the focused box and the grid's cell being
-                    // edited write their values themselves.
+                    // edited write their values themselves. Mono's DataView reports a row from
+                    // Add new as added once more when EndEdit commits it, and the grid showed an
+                    // empty row for it; the reset shows the list's rows again.
                     Validate();
                     foreach (Binding Typed in (ActiveControl ?? this).DataBindings) Typed.WriteValue();
                     The_DataGridView.EndEdit();
                     ManufacturersBindingSource.EndEdit();
+                    ManufacturersBindingSource.ResetBindings(false);
                     MyProject.Forms.SOLMEREN_Deploy_Form.TableAdapterManager.UpdateAll(Asset_Dataset);
                     Status_Label.Text = "Data Saved";
                 }
@@ -161,7 +168,9 @@ namespace SysaTec
                     Enabled = false;
                     Status_Label.Text = "";
                     Status_Label.Text = "Read Data";
+                    The_DataGridView.AllowUserToAddRows = false;
                     ManufacturersTableAdapter.Fill(Asset_Dataset.Manufacturers);
+                    The_DataGridView.AllowUserToAddRows = true;
                     The_DataGridView.Refresh();
                     The_DataGridView.Update();
                     Status_Label.Text = "Data Read OK";

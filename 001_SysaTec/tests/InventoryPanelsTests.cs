@@ -176,41 +176,77 @@ namespace SysaTec.Tests
         }
 
         /// <summary>
-        /// Job 4, the asset tables: manufacturers, vendors, cost centres and purchases are edited
-        /// in their grids and saved.
+        /// Input through the X server, as a user's comes (xdotool), then the events it raises.
+        /// </summary>
+        private static void X_Input(string Args)
+        {
+            System.Diagnostics.Process.Start("xdotool", Args).WaitForExit();
+            for (int i = 0; i < 50; i++)
+            {
+                Application.DoEvents();
+                System.Threading.Thread.Sleep(10);
+            }
+        }
+
+        private static void X_Click(Control Target, System.Drawing.Rectangle Area)
+        {
+            var At = Target.PointToScreen(new System.Drawing.Point(Area.X + Area.Width / 2, Area.Y + Area.Height / 2));
+            X_Input("mousemove " + At.X + " " + At.Y + " click 1");
+        }
+
+        /// <summary>
+        /// Job 4, the asset tables: two manufacturers (Add new on an empty list, then on a list with
+        /// rows) and a vendor (Add new beside another) are typed into their boxes and saved; two
+        /// cost centres are typed into the grid's new-row line through the X server, the second
+        /// after the first's Save. After the Save, after a refresh and after a restart each grid
+        /// shows every row of its table (a purchase as the agent writes it) and adds none.
         /// </summary>
         [Fact]
         public void Asset_Grids_Save_New_Rows()
         {
             Connected_Share();
             string Name = New_Name("Maker ");
+            Scalar("DELETE FROM Manufacturers; DELETE FROM CostCenters; DELETE FROM Vendors; INSERT INTO Vendors (VendorName) VALUES (@N)", "@N", Name + "a");
             Restart_Main();
             var Makers = Show_Panel<Inventory_Manufacturers_Class>("Manufacturers");
-            Makers.Asset_Dataset.Manufacturers.Rows.Add(Makers.Asset_Dataset.Manufacturers.NewRow().ItemArray.Select((Value, i) => i == 0 ? Name : Value).ToArray());
-            Makers.ToolStripButton39.PerformClick();
+            foreach (string Maker in new[] { Name, Name + "b" })
+            {
+                Makers.ToolStripButton4.PerformClick();
+                Makers.Manufacturer_NameTextBox.Select();
+                Makers.Manufacturer_NameTextBox.Text = Maker;
+                Makers.ToolStripButton39.PerformClick();
+            }
             var Vendors = Show_Panel<Inventory_Vendors_Class>("Vendors");
-            var Vendor = Vendors.Asset_Dataset.Vendors.NewRow();
-            Vendor["VendorName"] = Name;
-            Vendors.Asset_Dataset.Vendors.Rows.Add(Vendor);
+            Vendors.BindingNavigatorAddNewItem.PerformClick();
+            Vendors.VendorNameTextBox.Select();
+            Vendors.VendorNameTextBox.Text = Name;
             Vendors.ToolStripButton3.PerformClick();
             var Centers = Show_Panel<Inventory_CostCenters_Class>("CostCenters");
-            var Center = Centers.Asset_Dataset.CostCenters.NewRow();
-            Center["CenterName"] = Name;
-            Centers.Asset_Dataset.CostCenters.Rows.Add(Center);
-            Centers.Save_Button.PerformClick();
-            var Purchases = Show_Panel<Inventory_HWPurchases_Class>("Purchases");
-            var Purchase = Purchases.Asset_Dataset.Purchases.NewRow();
-            Purchase["Purchaser"] = Name;
-            Purchases.Asset_Dataset.Purchases.Rows.Add(Purchase);
-            Purchases.Save_Button.PerformClick();
+            foreach (string Center in new[] { Name, Name + "b" })
+            {
+                X_Click(Centers.The_DataGridView, Centers.The_DataGridView.GetCellDisplayRectangle(1, Centers.The_DataGridView.NewRowIndex, false));
+                X_Input("type \"" + Center + "\"");
+                X_Click(Centers.Save_Button, Centers.Save_Button.ClientRectangle);
+            }
+            Scalar("INSERT INTO Purchases (Date, Purchaser, Units) VALUES (CURRENT_TIMESTAMP, @N, 1)", "@N", Name);
 
-            Assert.Equal("Data Saved", Purchases.Status_Label.Text);
-            Assert.Equal(1, Convert.ToInt32(Scalar("SELECT COUNT(*) FROM Manufacturers WHERE Manufacturer_Name = @N", "@N", Name)));
-            Assert.Equal(1, Convert.ToInt32(Scalar("SELECT COUNT(*) FROM Vendors WHERE VendorName = @N", "@N", Name)));
-            Assert.Equal(1, Convert.ToInt32(Scalar("SELECT COUNT(*) FROM CostCenters WHERE CenterName = @N", "@N", Name)));
-            Assert.Equal(1, Convert.ToInt32(Scalar("SELECT COUNT(*) FROM Purchases WHERE Purchaser = @N", "@N", Name)));
-            Centers.Read_Data();
-            Assert.Contains(Name, Column(Centers.The_DataGridView, "CenterName"));
+            Assert.Equal("Data Saved", Centers.Status_Label.Text);
+            Assert.Equal(2, Convert.ToInt32(Scalar("SELECT COUNT(*) FROM CostCenters")));
+            Assert.Equal(2, Convert.ToInt32(Scalar("SELECT COUNT(*) FROM CostCenters WHERE CenterName IN (@N, @M)", "@N", Name, "@M", Name + "b")));
+            for (int Refreshed = 0; Refreshed < 2; Refreshed++)
+            {
+                Assert.Equal(new[] { Name, Name + "b" }, Column(Makers.The_DataGridView, "Manufacturer_Name"));
+                Assert.Equal(new[] { Name + "a", Name }, Column(Vendors.The_DataGridView, "VendorName"));
+                Makers.ToolStripButton9.PerformClick();
+                Vendors.ToolStripButton10.PerformClick();
+            }
+            Restart_Main();
+            foreach (var Shown in new[] { new[] { "Manufacturers", "Manufacturer_Name" }, new[] { "Vendors", "VendorName" }, new[] { "CostCenters", "CenterName" }, new[] { "Purchases", "Purchaser" } })
+            {
+                var Grid = (DataGridView)Show_Panel<Control>(Shown[0]).Controls.Find("The_DataGridView", true).Single();
+                Assert.Equal(Convert.ToInt32(Scalar("SELECT COUNT(*) FROM " + Shown[0])), Column(Grid, Shown[1]).Length);
+                Assert.Contains(Name, Column(Grid, Shown[1]));
+            }
         }
 
         /// <summary>
