@@ -973,14 +973,14 @@ Public Class Form1
                     ' handled, or the file's last when the file was written anew.
                     If The_Line.StartsWith("[ID]=") Then
                         If Update_Id <> Get_Line_Value(The_Line) AndAlso (I > Last_Update_Line OrElse I = All_Lines.FindLastIndex(Function(L) L.StartsWith("[ID]="))) Then
-                            Last_Update_Line = -1
+                            Last_Update_Line = I
                             Update_Id = Get_Line_Value(The_Line)
                             AppendText("")
                             AppendText("***  Microsoft update activity . . .  " & Now.ToString)
                         End If
                     Else
-                        ' Last_Update_Line is a 0-based index of the last line printed; a new [ID]
-                        ' sets it to -1 so every line of the new run prints. For example, with 5
+                        ' Last_Update_Line is a 0-based index of the last line handled; a new [ID]
+                        ' sets it to its own index so every line of the new run prints. For example, with 5
                         ' lines shown (indexes 0 to 4), a file grown to 7 lines prints only
                         ' indexes 5 and 6. The [ID] line itself is never printed.
                         If I > Last_Update_Line Then

@@ -108,6 +108,13 @@ Public Class Form1Tests
         ' Each run of the one write under its own header, each line once.
         Assert.Equal(2, F.RichTextBox1.Text.Split({"***  Microsoft update activity"}, StringSplitOptions.None).Length - 1)
         Assert.Matches("activity[^K*]*KB42 installed\s*\*\*\*  Microsoft update activity[^K*]*KB43 installed\s*KB44 installed\s*$", F.RichTextBox1.Text)
+        ' A write that ends with a new run's [ID] line: the next write prints only that run's line.
+        Add("Update.Txt", "[ID]=9")
+        Assert.True(Until(Function() F.RichTextBox1.Text.Split({"***  Microsoft update activity"}, StringSplitOptions.None).Length = 4))
+        Add("Update.Txt", "KB45 installed")
+        Assert.True(Shows(F, "    KB45 installed"))
+        Assert.Equal(3, F.RichTextBox1.Text.Split({"***  Microsoft update activity"}, StringSplitOptions.None).Length - 1)
+        Assert.Equal(1, F.RichTextBox1.Text.Split({"KB42"}, StringSplitOptions.None).Length - 1)
     End Sub
 
     <Fact> Public Sub TrayBlock_FlashingSetsTooltipBalloonAndAlternatesIcons()
