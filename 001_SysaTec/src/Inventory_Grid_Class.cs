@@ -35,7 +35,7 @@ namespace SysaTec
         private void InitializeComponent()
         {
             Status_Label = new Label();
-            The_DataGridView = new DataGridView();
+            The_DataGridView = new Inventory_DataGridView();
             Top_Panel = new FlowLayoutPanel();
             Select_Label = new Label();
             Select_ComboBox = new ComboBox();
@@ -209,26 +209,12 @@ namespace SysaTec
         }
 
         /// <summary>
-        /// A click into the new-row line adds the row to the table, with the line off, before the
-        /// grid takes the click, which then lands on the added row. Mono's DataGridView, entering
-        /// its new-row line, takes the line away while it is current, which ends the add it has
-        /// just begun, so it takes the row it adds for the new-row line and adds a second one; the
-        /// text typed went to neither. (A BindingSource AddNew would show twice: Mono's DataView
-        /// reports the row added again when it is committed.) The grid takes the focus first: once
-        /// a cell had been edited and Save clicked, Mono's grid took a click without the focus,
-        /// and the keys typed went to the Save button.
+        /// The grid takes the focus on a click: once a cell had been edited and Save clicked,
+        /// Mono's grid took a click without the focus, and the keys typed went to the Save button.
         /// </summary>
         private void The_DataGridView_MouseDown(object sender, MouseEventArgs e)
         {
             The_DataGridView.Focus();
-            int Row = The_DataGridView.HitTest(e.X, e.Y).RowIndex;
-            if (Row >= 0 && Row == The_DataGridView.NewRowIndex)
-            {
-                var Table = ((System.Data.DataView)Grid_BindingSource.List).Table;
-                The_DataGridView.AllowUserToAddRows = false;
-                Table.Rows.Add(Table.NewRow());
-                The_DataGridView.AllowUserToAddRows = true;
-            }
         }
 
         private void The_DataGridView_CellMouseDown(object sender, DataGridViewCellMouseEventArgs e)
@@ -257,6 +243,60 @@ namespace SysaTec
             {
                 // A header row, or a grid without a system column: nothing to act on.
             }
+        }
+    }
+
+    /// <summary>
+    /// The inventory grids' DataGridView, whose new-row line works as on .NET Framework: the row
+    /// is added to the table when an edit begins in the line, so a line entered and left with
+    /// nothing typed adds none. Mono's DataGridView, entering its new-row line by mouse or keys,
+    /// adds the row at once (OnUserAddedRow); taking the line away for it, it ends that add again
+    /// (CancelEdit) and adds a second row, and the text typed went to neither or to the second.
+    /// </summary>
+    public class Inventory_DataGridView : DataGridView
+    {
+        /// <summary>
+        /// The new-row line stays current and nothing is added. Mono's binding position, which
+        /// stops at the last row, may have moved the current cell there on the way in.
+        /// </summary>
+        protected override void OnUserAddedRow(DataGridViewRowEventArgs e)
+        {
+            if (CurrentCell != null && CurrentCell.RowIndex != NewRowIndex)
+            {
+                CurrentCell = Rows[NewRowIndex].Cells[CurrentCell.ColumnIndex];
+            }
+        }
+
+        /// <summary>
+        /// An edit begun in the new-row line adds the row to the table, with the line off, and
+        /// begins on that row instead.
+        /// </summary>
+        protected override void OnCellBeginEdit(DataGridViewCellCancelEventArgs e)
+        {
+            if (e.RowIndex >= 0 && e.RowIndex == NewRowIndex)
+            {
+                var Table = ((System.Data.DataView)((BindingSource)DataSource).List).Table;
+                AllowUserToAddRows = false;
+                Table.Rows.Add(Table.NewRow());
+                AllowUserToAddRows = true;
+                CurrentCell = Rows[e.RowIndex].Cells[e.ColumnIndex];
+                e.Cancel = true;
+                BeginEdit(true);
+                return;
+            }
+            base.OnCellBeginEdit(e);
+        }
+
+        /// <summary>
+        /// The boxes bound to the grid's row show the value the grid wrote. Mono's DataView reports
+        /// no change to a row under edit, so they kept the old value, and when the grid took the
+        /// focus back after its EndEdit, Mono validated the box last left, whose binding wrote that
+        /// value over the typed one.
+        /// </summary>
+        protected override void OnCellValueChanged(DataGridViewCellEventArgs e)
+        {
+            foreach (Binding Shown in ((BindingSource)DataSource).CurrencyManager.Bindings) Shown.ReadValue();
+            base.OnCellValueChanged(e);
         }
     }
 }

@@ -59,7 +59,7 @@ namespace SysaTec
             StreetTextBox1 = new TextBox();
             Manufacturer_NameTextBox = new TextBox();
             Manufactures_IDTextBox = new TextBox();
-            The_DataGridView = new DataGridView();
+            The_DataGridView = new Inventory_DataGridView();
             ManufacturerNameDataGridViewTextBoxColumn = new DataGridViewTextBoxColumn();
             StreetDataGridViewTextBoxColumn = new DataGridViewTextBoxColumn();
             StateDataGridViewTextBoxColumn = new DataGridViewTextBoxColumn();

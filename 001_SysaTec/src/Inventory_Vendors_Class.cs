@@ -1241,7 +1241,7 @@ namespace SysaTec
             CountryTextBox = new System.Windows.Forms.TextBox();
             WebPageTextBox = new System.Windows.Forms.TextBox();
             OfficePhoneTextBox = new System.Windows.Forms.TextBox();
-            The_DataGridView = new System.Windows.Forms.DataGridView();
+            The_DataGridView = new Inventory_DataGridView();
             VendorNameDataGridViewTextBoxColumn = new System.Windows.Forms.DataGridViewTextBoxColumn();
             StreetDataGridViewTextBoxColumn = new System.Windows.Forms.DataGridViewTextBoxColumn();
             StateDataGridViewTextBoxColumn = new System.Windows.Forms.DataGridViewTextBoxColumn();

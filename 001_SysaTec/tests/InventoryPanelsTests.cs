@@ -196,10 +196,12 @@ namespace SysaTec.Tests
 
         /// <summary>
         /// Job 4, the asset tables: two manufacturers (Add new on an empty list, then on a list with
-        /// rows) and a vendor (Add new beside another) are typed into their boxes and saved; two
-        /// cost centres are typed into the grid's new-row line through the X server, the second
-        /// after the first's Save. After the Save, after a refresh and after a restart each grid
-        /// shows every row of its table (a purchase as the agent writes it) and adds none.
+        /// rows) and a vendor (Add new beside another) are typed into their boxes and saved. Through
+        /// the X server, a vendor and two cost centres are typed into the grid's new-row line after
+        /// a click, the second centre after the first's Save; a manufacturer and a third centre
+        /// after Down from the last row; a click into the line and out again, or into it and Save,
+        /// adds none. After the Save, after a refresh and after a restart each grid shows every row
+        /// of its table (a purchase as the agent writes it) and adds none.
         /// </summary>
         [Fact]
         public void Asset_Grids_Save_New_Rows()
@@ -216,27 +218,46 @@ namespace SysaTec.Tests
                 Makers.Manufacturer_NameTextBox.Text = Maker;
                 Makers.ToolStripButton39.PerformClick();
             }
+            X_Click(Makers.The_DataGridView, Makers.The_DataGridView.GetCellDisplayRectangle(0, Makers.The_DataGridView.NewRowIndex - 1, false));
+            X_Input("key Down");
+            X_Input("type \"" + Name + "c\"");
+            Makers.ToolStripButton39.PerformClick();
             var Vendors = Show_Panel<Inventory_Vendors_Class>("Vendors");
             Vendors.BindingNavigatorAddNewItem.PerformClick();
             Vendors.VendorNameTextBox.Select();
             Vendors.VendorNameTextBox.Text = Name;
             Vendors.ToolStripButton3.PerformClick();
+            X_Click(Vendors.The_DataGridView, Vendors.The_DataGridView.GetCellDisplayRectangle(0, Vendors.The_DataGridView.NewRowIndex, false));
+            X_Input("type \"" + Name + "c\"");
+            Vendors.ToolStripButton3.PerformClick();
             var Centers = Show_Panel<Inventory_CostCenters_Class>("CostCenters");
+            var Lines = Centers.The_DataGridView;
             foreach (string Center in new[] { Name, Name + "b" })
             {
-                X_Click(Centers.The_DataGridView, Centers.The_DataGridView.GetCellDisplayRectangle(1, Centers.The_DataGridView.NewRowIndex, false));
+                X_Click(Lines, Lines.GetCellDisplayRectangle(1, Lines.NewRowIndex, false));
                 X_Input("type \"" + Center + "\"");
+                X_Click(Centers.Save_Button, Centers.Save_Button.ClientRectangle);
+            }
+            X_Click(Lines, Lines.GetCellDisplayRectangle(1, Lines.NewRowIndex - 1, false));
+            X_Input("key Down");
+            X_Input("type \"" + Name + "c\"");
+            X_Click(Centers.Save_Button, Centers.Save_Button.ClientRectangle);
+            foreach (bool Row_Above in new[] { true, false })
+            {
+                X_Click(Lines, Lines.GetCellDisplayRectangle(1, Lines.NewRowIndex, false));
+                if (Row_Above) X_Click(Lines, Lines.GetCellDisplayRectangle(1, 0, false));
                 X_Click(Centers.Save_Button, Centers.Save_Button.ClientRectangle);
             }
             Scalar("INSERT INTO Purchases (Date, Purchaser, Units) VALUES (CURRENT_TIMESTAMP, @N, 1)", "@N", Name);
 
             Assert.Equal("Data Saved", Centers.Status_Label.Text);
-            Assert.Equal(2, Convert.ToInt32(Scalar("SELECT COUNT(*) FROM CostCenters")));
-            Assert.Equal(2, Convert.ToInt32(Scalar("SELECT COUNT(*) FROM CostCenters WHERE CenterName IN (@N, @M)", "@N", Name, "@M", Name + "b")));
+            Assert.Equal(new[] { Name, Name + "b", Name + "c" }, Column(Lines, "CenterName"));
+            Assert.Equal(3, Convert.ToInt32(Scalar("SELECT COUNT(*) FROM CostCenters")));
+            Assert.Equal(3, Convert.ToInt32(Scalar("SELECT COUNT(*) FROM CostCenters WHERE CenterName IN (@N, @M, @O)", "@N", Name, "@M", Name + "b", "@O", Name + "c")));
             for (int Refreshed = 0; Refreshed < 2; Refreshed++)
             {
-                Assert.Equal(new[] { Name, Name + "b" }, Column(Makers.The_DataGridView, "Manufacturer_Name"));
-                Assert.Equal(new[] { Name + "a", Name }, Column(Vendors.The_DataGridView, "VendorName"));
+                Assert.Equal(new[] { Name, Name + "b", Name + "c" }, Column(Makers.The_DataGridView, "Manufacturer_Name"));
+                Assert.Equal(new[] { Name + "a", Name, Name + "c" }, Column(Vendors.The_DataGridView, "VendorName"));
                 Makers.ToolStripButton9.PerformClick();
                 Vendors.ToolStripButton10.PerformClick();
             }
