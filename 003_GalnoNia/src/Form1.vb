@@ -967,12 +967,13 @@ Public Class Form1
                 fs.Close()
 
                 Dim I As Integer = -1
+                Dim Last_Id_Index As Integer = All_Lines.FindLastIndex(Function(L) L.StartsWith("[ID]="))
                 For Each The_Line As String In All_Lines
                     I += 1
                     ' A changed [ID] starts a new update run and prints its header: one not yet
                     ' handled, or the file's last when the file was written anew.
                     If The_Line.StartsWith("[ID]=") Then
-                        If Update_Id <> Get_Line_Value(The_Line) AndAlso (I > Last_Update_Line OrElse I = All_Lines.FindLastIndex(Function(L) L.StartsWith("[ID]="))) Then
+                        If Update_Id <> Get_Line_Value(The_Line) AndAlso (I > Last_Update_Line OrElse I = Last_Id_Index) Then
                             Last_Update_Line = I
                             Update_Id = Get_Line_Value(The_Line)
                             AppendText("")
@@ -980,9 +981,9 @@ Public Class Form1
                         End If
                     Else
                         ' Last_Update_Line is a 0-based index of the last line handled; a new [ID]
-                        ' sets it to its own index so every line of the new run prints. For example, with 5
-                        ' lines shown (indexes 0 to 4), a file grown to 7 lines prints only
-                        ' indexes 5 and 6. The [ID] line itself is never printed.
+                        ' sets it to its own index so every line of the new run prints. For
+                        ' example, with 5 lines shown (indexes 0 to 4), a file grown to 7 lines
+                        ' prints only indexes 5 and 6. The [ID] line itself is never printed.
                         If I > Last_Update_Line Then
                             Last_Update_Line = I
                             AppendText("    " & The_Line)
@@ -1021,12 +1022,13 @@ Public Class Form1
                 End While
                 fs.Close()
 
+                Dim Last_Id_Index As Integer = All_Lines.FindLastIndex(Function(L) L.StartsWith("[ID]="))
                 For Each The_Line As String In All_Lines
                     Line_Count += 1
                     ' A new [ID] resets the global, task and item experiences and the scope to
                     ' World. An [ID] not yet handled starts a new run, and so does the file's last
                     ' [ID] when the file was written anew; the handled runs before it have been shown.
-                    If The_Line.StartsWith("[ID]=") AndAlso (Line_Count > Last_Line OrElse Line_Count = All_Lines.FindLastIndex(Function(L) L.StartsWith("[ID]=")) + 1) Then
+                    If The_Line.StartsWith("[ID]=") AndAlso (Line_Count > Last_Line OrElse Line_Count = Last_Id_Index + 1) Then
                         If The_Id = "" Then
                             Started = True
                             The_Id = Get_Line_Value(The_Line)
