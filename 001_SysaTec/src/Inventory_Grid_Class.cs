@@ -71,7 +71,6 @@ namespace SysaTec
             The_DataGridView.DataSource = Grid_BindingSource;
             The_DataGridView.Dock = DockStyle.Fill;
             The_DataGridView.Name = "The_DataGridView";
-            The_DataGridView.MouseDown += The_DataGridView_MouseDown;
             The_DataGridView.CellMouseDown += The_DataGridView_CellMouseDown;
             The_DataGridView.ColumnDisplayIndexChanged += (sender, e) => { if (The_DataGridView.Focused) { Keep_Layout(); Module1.User_Settings.Changes = true; } };
             Status_Label.Dock = DockStyle.Bottom;
@@ -208,15 +207,6 @@ namespace SysaTec
             }
         }
 
-        /// <summary>
-        /// The grid takes the focus on a click: once a cell had been edited and Save clicked,
-        /// Mono's grid took a click without the focus, and the keys typed went to the Save button.
-        /// </summary>
-        private void The_DataGridView_MouseDown(object sender, MouseEventArgs e)
-        {
-            The_DataGridView.Focus();
-        }
-
         private void The_DataGridView_CellMouseDown(object sender, DataGridViewCellMouseEventArgs e)
         {
             try
@@ -255,6 +245,17 @@ namespace SysaTec
     /// </summary>
     public class Inventory_DataGridView : DataGridView
     {
+        /// <summary>
+        /// The grid takes the focus on a click. Once a cell of an inventory grid had been edited and
+        /// Save clicked, Mono left the focus on no control, and a click into this grid or another
+        /// made it the active control without the focus, so the keys typed went nowhere.
+        /// </summary>
+        protected override void OnMouseDown(MouseEventArgs e)
+        {
+            Focus();
+            base.OnMouseDown(e);
+        }
+
         /// <summary>
         /// The new-row line stays current and nothing is added. Mono's binding position, which
         /// stops at the last row, may have moved the current cell there on the way in.
