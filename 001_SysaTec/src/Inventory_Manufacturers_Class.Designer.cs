@@ -634,6 +634,9 @@ namespace SysaTec
             ToolStripTextBox1.AutoSize = false;
             ToolStripTextBox1.Name = "ToolStripTextBox1";
             ToolStripTextBox1.Size = new Size(50, 23);
+            // The position box keeps this width as it counts on, so the buttons after it stay where
+            // they were (Mono lays it out at its text's width, as the Find box).
+            ToolStripTextBox1.TextBox.MinimumSize = ToolStripTextBox1.TextBox.MaximumSize = new Size(50, 0);
             ToolStripTextBox1.Text = "0";
             ToolStripTextBox1.ToolTipText = "Current position";
             // 

@@ -371,6 +371,9 @@ namespace SysaTec {
             ToolStripTextBox4.Font = new System.Drawing.Font("Segoe UI", 9F);
             ToolStripTextBox4.Name = "ToolStripTextBox4";
             ToolStripTextBox4.Size = new System.Drawing.Size(50, 23);
+            // The position box keeps this width as it counts on, so the buttons after it stay where
+            // they were (Mono lays it out at its text's width, as the Find box).
+            ToolStripTextBox4.TextBox.MinimumSize = ToolStripTextBox4.TextBox.MaximumSize = new System.Drawing.Size(50, 0);
             ToolStripTextBox4.Text = "0";
             ToolStripTextBox4.ToolTipText = "Current position";
             // 

@@ -1701,6 +1701,9 @@ namespace SysaTec
             BindingNavigatorPositionItem.AutoSize = false;
             BindingNavigatorPositionItem.Name = "BindingNavigatorPositionItem";
             BindingNavigatorPositionItem.Size = new System.Drawing.Size(50, 23);
+            // The position box keeps this width as it counts on, so the buttons after it stay where
+            // they were (Mono lays it out at its text's width, as the Find box).
+            BindingNavigatorPositionItem.TextBox.MinimumSize = BindingNavigatorPositionItem.TextBox.MaximumSize = new System.Drawing.Size(50, 0);
             BindingNavigatorPositionItem.Text = "0";
             BindingNavigatorPositionItem.ToolTipText = "Current position";
             // 

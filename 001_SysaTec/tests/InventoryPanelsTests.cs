@@ -200,8 +200,10 @@ namespace SysaTec.Tests
         /// the X server, a vendor and two cost centres are typed into the grid's new-row line after
         /// a click, the second centre after the first's Save; a manufacturer and a third centre
         /// after Down from the last row; a click into the line and out again, or into it and Save,
-        /// adds none. After the Save, after a refresh and after a restart each grid shows every row
-        /// of its table (a purchase as the agent writes it) and adds none.
+        /// adds none; after the third centre's Save, a manufacturer after one click. After the Save,
+        /// after a refresh and after a restart each grid shows every row of its table (a purchase as
+        /// the agent writes it) and adds none. Filled to ten, each list takes an 11th row typed into
+        /// the line and a 12th after Add new, both buttons clicked where they stood on the short list.
         /// </summary>
         [Fact]
         public void Asset_Grids_Save_New_Rows()
@@ -211,6 +213,7 @@ namespace SysaTec.Tests
             Scalar("DELETE FROM Manufacturers; DELETE FROM CostCenters; DELETE FROM Vendors; INSERT INTO Vendors (VendorName) VALUES (@N)", "@N", Name + "a");
             Restart_Main();
             var Makers = Show_Panel<Inventory_Manufacturers_Class>("Manufacturers");
+            var Maker_Places = new[] { Makers.ToolStripButton4.Bounds, Makers.ToolStripButton39.Bounds };
             foreach (string Maker in new[] { Name, Name + "b" })
             {
                 Makers.ToolStripButton4.PerformClick();
@@ -223,6 +226,7 @@ namespace SysaTec.Tests
             X_Input("type \"" + Name + "c\"");
             Makers.ToolStripButton39.PerformClick();
             var Vendors = Show_Panel<Inventory_Vendors_Class>("Vendors");
+            var Vendor_Places = new[] { Vendors.BindingNavigatorAddNewItem.Bounds, Vendors.ToolStripButton3.Bounds };
             Vendors.BindingNavigatorAddNewItem.PerformClick();
             Vendors.VendorNameTextBox.Select();
             Vendors.VendorNameTextBox.Text = Name;
@@ -238,16 +242,20 @@ namespace SysaTec.Tests
                 X_Input("type \"" + Center + "\"");
                 X_Click(Centers.Save_Button, Centers.Save_Button.ClientRectangle);
             }
-            X_Click(Lines, Lines.GetCellDisplayRectangle(1, Lines.NewRowIndex - 1, false));
-            X_Input("key Down");
-            X_Input("type \"" + Name + "c\"");
-            X_Click(Centers.Save_Button, Centers.Save_Button.ClientRectangle);
             foreach (bool Row_Above in new[] { true, false })
             {
                 X_Click(Lines, Lines.GetCellDisplayRectangle(1, Lines.NewRowIndex, false));
                 if (Row_Above) X_Click(Lines, Lines.GetCellDisplayRectangle(1, 0, false));
                 X_Click(Centers.Save_Button, Centers.Save_Button.ClientRectangle);
             }
+            X_Click(Lines, Lines.GetCellDisplayRectangle(1, Lines.NewRowIndex - 1, false));
+            X_Input("key Down");
+            X_Input("type \"" + Name + "c\"");
+            X_Click(Centers.Save_Button, Centers.Save_Button.ClientRectangle);
+            Show_Panel<Inventory_Manufacturers_Class>("Manufacturers");
+            X_Click(Makers.The_DataGridView, Makers.The_DataGridView.GetCellDisplayRectangle(0, Makers.The_DataGridView.NewRowIndex, false));
+            X_Input("type \"" + Name + "d\"");
+            Makers.ToolStripButton39.PerformClick();
             Scalar("INSERT INTO Purchases (Date, Purchaser, Units) VALUES (CURRENT_TIMESTAMP, @N, 1)", "@N", Name);
 
             Assert.Equal("Data Saved", Centers.Status_Label.Text);
@@ -256,18 +264,43 @@ namespace SysaTec.Tests
             Assert.Equal(3, Convert.ToInt32(Scalar("SELECT COUNT(*) FROM CostCenters WHERE CenterName IN (@N, @M, @O)", "@N", Name, "@M", Name + "b", "@O", Name + "c")));
             for (int Refreshed = 0; Refreshed < 2; Refreshed++)
             {
-                Assert.Equal(new[] { Name, Name + "b", Name + "c" }, Column(Makers.The_DataGridView, "Manufacturer_Name"));
+                Assert.Equal(new[] { Name, Name + "b", Name + "c", Name + "d" }, Column(Makers.The_DataGridView, "Manufacturer_Name"));
                 Assert.Equal(new[] { Name + "a", Name, Name + "c" }, Column(Vendors.The_DataGridView, "VendorName"));
                 Makers.ToolStripButton9.PerformClick();
                 Vendors.ToolStripButton10.PerformClick();
             }
+            foreach (string Table in new[] { "Manufacturers (Manufacturer_Name)", "Vendors (VendorName)" })
+            {
+                while (Convert.ToInt32(Scalar("SELECT COUNT(*) FROM " + Table.Split(' ')[0])) < 10) Scalar("INSERT INTO " + Table + " VALUES (@N)", "@N", New_Name("Row "));
+            }
             Restart_Main();
-            foreach (var Shown in new[] { new[] { "Manufacturers", "Manufacturer_Name" }, new[] { "Vendors", "VendorName" }, new[] { "CostCenters", "CenterName" }, new[] { "Purchases", "Purchaser" } })
+            Makers = Show_Panel<Inventory_Manufacturers_Class>("Manufacturers");
+            Add_11th_And_12th(Makers.The_DataGridView, Makers.Manufacturers_BindingNavigator, Maker_Places, Makers.Manufacturer_NameTextBox, Name);
+            Vendors = Show_Panel<Inventory_Vendors_Class>("Vendors");
+            Add_11th_And_12th(Vendors.The_DataGridView, Vendors.BindingNavigator1, Vendor_Places, Vendors.VendorNameTextBox, Name);
+            Assert.Equal("12 12", Scalar("SELECT COUNT(*) FROM Manufacturers") + " " + Scalar("SELECT COUNT(*) FROM Vendors"));
+            Restart_Main();
+            foreach (var Shown in new[] { new[] { "Manufacturers", "Manufacturer_Name", Name + "11", Name + "12" }, new[] { "Vendors", "VendorName", Name + "11", Name + "12" }, new[] { "CostCenters", "CenterName" }, new[] { "Purchases", "Purchaser" } })
             {
                 var Grid = (DataGridView)Show_Panel<Control>(Shown[0]).Controls.Find("The_DataGridView", true).Single();
                 Assert.Equal(Convert.ToInt32(Scalar("SELECT COUNT(*) FROM " + Shown[0])), Column(Grid, Shown[1]).Length);
-                Assert.Contains(Name, Column(Grid, Shown[1]));
+                foreach (string Row in Shown.Skip(2).Concat(new[] { Name })) Assert.Contains(Row, Column(Grid, Shown[1]));
             }
+        }
+
+        /// <summary>
+        /// An 11th row typed into the grid's new-row line and a 12th after Add new, Add new and Save
+        /// clicked at Places, where they stood on the navigator before.
+        /// </summary>
+        private static void Add_11th_And_12th(DataGridView Grid, ToolStrip Navigator, System.Drawing.Rectangle[] Places, TextBox Name_Box, string Name)
+        {
+            X_Click(Grid, Grid.GetCellDisplayRectangle(0, Grid.NewRowIndex, false));
+            X_Input("type \"" + Name + "11\"");
+            X_Click(Navigator, Places[1]);
+            X_Click(Navigator, Places[0]);
+            Name_Box.Select();
+            Name_Box.Text = Name + "12";
+            X_Click(Navigator, Places[1]);
         }
 
         /// <summary>
