@@ -2154,7 +2154,6 @@ public partial class Assign_Class : UserControl
                         break;
                     }
 
-                    num = Conversions.ToInteger(dataGridViewRow3.Cells[4].Value);
                     if (Operators.ConditionalCompareObjectEqual(dataGridViewRow3.Cells[1].Value, dataGridViewRow.Cells[1].Value, TextCompare: true))
                     {
                         if (Operators.ConditionalCompareObjectGreaterEqual(dataGridViewRow3.Cells[3].Value, dataGridViewRow.Cells[3].Value, TextCompare: true))
@@ -2178,6 +2177,8 @@ public partial class Assign_Class : UserControl
 
                         dataGridViewRow.Cells[4].Value = Operators.AddObject(dataGridViewRow3.Cells[4].Value, Operators.IntDivideObject(Operators.SubtractObject(num2, dataGridViewRow3.Cells[4].Value), 2));
                     }
+
+                    num = Conversions.ToInteger(dataGridViewRow3.Cells[4].Value);
                 }
             }
             finally
@@ -2192,7 +2193,7 @@ public partial class Assign_Class : UserControl
         // The row is appended and saved with its computed index. The sort then moves it into
         // place, so its grid position comes only from the index.
         DGV.Rows.Add(dataGridViewRow);
-        Save_Data.Save_Task_Assignment(System_task, The_Task, Conversions.ToString(dataGridViewRow.Cells[1].Value), Conversions.ToString(dataGridViewRow.Cells[3].Value), Operators.ConditionalCompareObjectEqual(dataGridViewRow.Cells[0].Value, "ALLOW", TextCompare: true), Conversions.ToInteger(dataGridViewRow.Cells[4].Value));
+        result = Save_Data.Save_Task_Assignment(System_task, The_Task, Conversions.ToString(dataGridViewRow.Cells[1].Value), Conversions.ToString(dataGridViewRow.Cells[3].Value), Operators.ConditionalCompareObjectEqual(dataGridViewRow.Cells[0].Value, "ALLOW", TextCompare: true), Conversions.ToInteger(dataGridViewRow.Cells[4].Value));
         DGV.Sort(DGV.Columns[4], ListSortDirection.Ascending);
         return result;
     }

@@ -102,6 +102,16 @@ namespace SysaTec.Tests
                 Direct.Assign_Remove_Button.PerformClick();
                 Assert.Empty(Rules("Alpha"));
                 Direct.Close();
+                // A deny whose value sorts first goes halfway before the other deny, not onto it.
+                Direct = new Assign_Direct_Form { Target = new StringCollection { "PC05", "PC01" }, Target_Type = 2 };
+                Direct.Show();
+                Application.DoEvents();
+                Direct.Not_Assigned_ListView.Items.Cast<ListViewItem>().First(Row => Row.Text == "Alpha").Selected = true;
+                Direct.Assign_Deny_Add_Button.PerformClick();
+                Assert.Equal(new[] { "100_Exclude_PC_ComputerName=PC05", "50_Exclude_PC_ComputerName=PC01" }, Rules("Alpha"));
+                Direct.Close();
+                foreach (string Rule in Rules("Alpha"))
+                    Save_Data.Put_Ini("Alpha", Rule.Split('=')[0], null, Module1.System_Ini);
 
                 Main.TreeView1.SelectedNode = Main.TreeView1.Nodes[2].Nodes["Assign_Systems"];
                 var Panel = Main.Assign_System_Panel;
