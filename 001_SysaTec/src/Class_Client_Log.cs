@@ -1588,28 +1588,34 @@ namespace SysaTec
                         // the length is 21 - 18 = 3, giving "bob".
                         Tmp4 = Strings.Mid(Conversions.ToString(f), Tmp2.Length + 1, Strings.Len(Conversions.ToString(f)) - (Tmp2.Length + 4));
                         Tmp6 = System.IO.File.OpenText(Conversions.ToString(f));
-                        Tmp7 = new ListViewGroup("User: " + Conversions.ToString(Tmp4));
-                        User_Log_ListView.Groups.Add(Tmp7);
-                        i = i + 1;
-                        while (Tmp6.Peek() != -1)
+                        try
                         {
-                            Tmp5 = Tmp6.ReadLine();
-                            // Blank lines are skipped, as in the system log.
-                            if (Operators.CompareString(Conversions.ToString(Tmp5), "", true) != 0)
+                            Tmp7 = new ListViewGroup("User: " + Conversions.ToString(Tmp4));
+                            User_Log_ListView.Groups.Add(Tmp7);
+                            i = i + 1;
+                            while (Tmp6.Peek() != -1)
                             {
-                                Tmp8 = new ListViewItem(Conversions.ToString(Tmp5));
-                                Tmp8.Group = User_Log_ListView.Groups[i];
-                                User_Log_ListView.Items.Add(Tmp8);
+                                Tmp5 = Tmp6.ReadLine();
+                                // Blank lines are skipped, as in the system log.
+                                if (Operators.CompareString(Conversions.ToString(Tmp5), "", true) != 0)
+                                {
+                                    Tmp8 = new ListViewItem(Conversions.ToString(Tmp5));
+                                    Tmp8.Group = User_Log_ListView.Groups[i];
+                                    User_Log_ListView.Items.Add(Tmp8);
+                                }
+                            }
+                            // Scrolls only for the file that raised the event. Files are read
+                            // in order, so Items.Count - 1 is the last line added so far. That is
+                            // the end of this file when it has at least one non-empty line.
+                            if (Operators.CompareString(e.FullPath.ToUpper(), Conversions.ToString(f).ToUpper(), true) == 0 && User_Log_ListView.Items.Count > 0)
+                            {
+                                User_Log_ListView.EnsureVisible(User_Log_ListView.Items.Count - 1);
                             }
                         }
-                        // Scrolls only for the file that raised the event. Files are read in
-                        // order, so Items.Count - 1 is the last line added so far. That is the end
-                        // of this file when it has at least one non-empty line.
-                        if (Operators.CompareString(e.FullPath.ToUpper(), Conversions.ToString(f).ToUpper(), true) == 0)
+                        finally
                         {
-                            User_Log_ListView.EnsureVisible(User_Log_ListView.Items.Count - 1);
+                            Tmp6.Close();
                         }
-                        Tmp6.Close();
                     }
                 }
                 finally
