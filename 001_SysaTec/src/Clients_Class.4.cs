@@ -115,7 +115,7 @@ namespace SysaTec
                     // padding for the longest account name: it starts at 8 and grows in steps of
                     // 2. Example: names of length 5, 11 and 9 give k = 12.
                     k = j;
-                    while (k < sam.Length)
+                    while (sam != null && k < sam.Length)
                     {
                         k += 2;
                         j = k;
