@@ -226,7 +226,7 @@ namespace SysaTec
                 }
                 else if (e.Button == MouseButtons.Left && The_DataGridView.Columns[e.ColumnIndex].Name == "MoreInfoUrl")
                 {
-                    Process.Start(Conversions.ToString(The_DataGridView["MoreInfoUrl", e.RowIndex].Value));
+                    Module1.Open_Web_Link(The_DataGridView["MoreInfoUrl", e.RowIndex].Value);
                 }
             }
             catch (Exception)

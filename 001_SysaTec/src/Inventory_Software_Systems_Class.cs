@@ -243,7 +243,7 @@ public partial class Inventory_Software_Systems_Class : UserControl
                 else if (Column_Number == The_DataGridView.Columns["MoreInfoUrl"].Index)
                 {
                     // Open link in explorer
-                    NewLateBinding.LateCall(null, typeof(Process), "Start", new object[] { The_DataGridView["MoreInfoUrl", e.RowIndex].Value }, null, null, new bool[] { true }, true);
+                    Module1.Open_Web_Link(The_DataGridView["MoreInfoUrl", e.RowIndex].Value);
                 }
             }
             catch (Exception ex)
@@ -278,8 +278,10 @@ public partial class Inventory_Software_Systems_Class : UserControl
                         {
                             myCommand.CommandText = "DELETE FROM Software WHERE (DisplayName=@DisplayName) AND (IsUpdate = '0') AND (IsSystemComponent='1')";
                         }
-
-                        myCommand.CommandText = "DELETE FROM Software WHERE (DisplayName=@DisplayName)";
+                        else
+                        {
+                            myCommand.CommandText = "DELETE FROM Software WHERE (DisplayName=@DisplayName)";
+                        }
                         myCommand.Parameters.AddWithValue("@DisplayName", Inventory_Select_SW_ComboBox.SelectedValue.ToString());
                         // The shared connection is opened only if it is not already open. It is
                         // closed afterwards on success and on error.

@@ -277,7 +277,7 @@ namespace SysaTec {
                     }
                     else if (ColumnNumber == The_DataGridView.Columns["MoreInfoUrl"].Index) // Left pressed on MoreInfoUrl column
                     {
-                        Process.Start(Conversions.ToString(The_DataGridView["MoreInfoUrl", e.RowIndex].Value));
+                        Module1.Open_Web_Link(The_DataGridView["MoreInfoUrl", e.RowIndex].Value);
                     }
                 }
                 catch (Exception)

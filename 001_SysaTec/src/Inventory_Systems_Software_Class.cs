@@ -1064,7 +1064,7 @@ namespace SysaTec
 
 						case var case1 when case1 == The_DataGridView.Columns["MoreInfoUrl"].Index: // clicked on MoreInfoUrl
 						{
-							Process.Start(Conversions.ToString(The_DataGridView["MoreInfoUrl", e.RowIndex].Value));
+							Module1.Open_Web_Link(The_DataGridView["MoreInfoUrl", e.RowIndex].Value);
 							break;
 						}
 					}

@@ -136,7 +136,7 @@ Public Class Inventory_Systems_Updates_Class
                         Call Initiate_Action(True, The_DataGridView.Item("SystemName", e.RowIndex).Value, 22, Status_Label)
 
                     Case The_DataGridView.Columns("MoreInfoUrl").Index
-                        Process.Start(The_DataGridView.Item("MoreInfoURL", e.RowIndex).Value)
+                        Open_Web_Link(The_DataGridView.Item("MoreInfoURL", e.RowIndex).Value)
 
                 End Select
             Catch ex As Exception

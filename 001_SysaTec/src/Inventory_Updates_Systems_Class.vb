@@ -129,7 +129,7 @@ Public Class Inventory_Updates_Systems_Class
                         Initiate_Action(True, The_DataGridView("SystemName", e.RowIndex).Value, Client_Actions.Inventory, Status_Label)
 
                     Case The_DataGridView.Columns("MoreInfoUrl").Index
-                        Process.Start(The_DataGridView("MoreInfoUrl", e.RowIndex).Value)
+                        Open_Web_Link(The_DataGridView("MoreInfoUrl", e.RowIndex).Value)
 
                 End Select
 

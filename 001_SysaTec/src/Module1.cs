@@ -1882,6 +1882,16 @@ namespace SysaTec
         #region DataGridView_Stuff
 
         /// <summary>
+        /// Opens a link read from the inventory. Only http and https addresses are started, so a
+        /// value that a client stored cannot start a local program.
+        /// </summary>
+        public static void Open_Web_Link(object The_Url)
+        {
+            if (Uri.TryCreate(Conversions.ToString(The_Url), UriKind.Absolute, out Uri The_Uri) && (The_Uri.Scheme == Uri.UriSchemeHttp || The_Uri.Scheme == Uri.UriSchemeHttps))
+                Process.Start(The_Uri.AbsoluteUri);
+        }
+
+        /// <summary>
         /// Writes the grid as an Excel 2003 XML spreadsheet in the temp folder and opens it with
         /// Excel.Exe. Only visible columns are written, in column index order rather than display
         /// order. Every cell is typed String, so numbers and dates arrive as text. The file is left

@@ -625,7 +625,7 @@ public partial class Sys_Updates : UserControl
                     // MoreInfoURL reach the same column.
                     string text2 = Conversions.ToString(DataGridView1["MoreInfoURL", e.RowIndex].Value);
                     if (Operators.CompareString(text2.Trim(), "", TextCompare: true) != 0)
-                        Process.Start(text2);
+                        Module1.Open_Web_Link(text2);
                 }
             }
             catch (Exception ex)

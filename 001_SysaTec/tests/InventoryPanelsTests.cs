@@ -169,9 +169,11 @@ namespace SysaTec.Tests
             Show_Panel<Control>("Client_Type_Inventory_Systems_SW");
             By_System.Delete_Button.PerformClick();
             Assert.Equal(0, Convert.ToInt32(Scalar("SELECT COUNT(*) FROM Systems_Software WHERE Systems_ID = @S", "@S", Systems_ID)));
+            // The products view deletes the product, and an update of the same name stays.
+            Scalar("INSERT INTO Software (DisplayName, DisplayVersion, IsUpdate, IsSystemComponent) VALUES (@P, '2.2', '1', '0')", "@P", Product);
             Show_Panel<Control>("Client_Type_Inventory_SW_Systems");
             By_Product.Delete_Button.PerformClick();
-            Assert.Equal(0, Convert.ToInt32(Scalar("SELECT COUNT(*) FROM Software WHERE DisplayName = @P", "@P", Product)));
+            Assert.True(Convert.ToBoolean(Scalar("SELECT IsUpdate FROM Software WHERE DisplayName = @P", "@P", Product)));
             Timer.Dispose();
         }
 
