@@ -180,6 +180,7 @@ namespace SysaTec
                 catch (Exception ex)
                 {
                     // Undoes the busy state so the control is usable again after a failed read.
+                    The_DataGridView.AllowUserToAddRows = true;
                     Cursor = Cursors.Default;
                     Enabled = true;
                     Interaction.MsgBox("SQL Transaction Rollback" + "\r\n" + ex.Message, Constants.vbCritical, "Error");

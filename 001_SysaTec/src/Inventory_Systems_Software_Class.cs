@@ -1014,6 +1014,8 @@ namespace SysaTec
 			{
 				// On failure the message is shown and the selected view is still reloaded below.
 				Interaction.MsgBox("SQL Transaction Rollback" + "\r\n" + ex.Message, MsgBoxStyle.Critical, "Error");
+				this.Cursor = Cursors.Default;
+				this.Enabled = true;
 			}
 			Get_Selected_System_Software();
 		}

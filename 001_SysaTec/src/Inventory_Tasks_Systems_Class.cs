@@ -141,6 +141,8 @@ namespace SysaTec
             catch (Exception ex)
             {
                 Microsoft.VisualBasic.Interaction.MsgBox("SQL Transaction Rollback" + Constants.vbCrLf + ex.Message, MsgBoxStyle.Critical, "Error");
+                Cursor = Cursors.Default;
+                Enabled = true;
             }
         }
 

@@ -96,6 +96,8 @@ Public Class Inventory_Updates_Systems_Class
 
         Catch ex As Exception
             MsgBox("SQL Transaction Rollback" & vbCrLf & ex.Message, MsgBoxStyle.Critical + MsgBoxStyle.OkOnly, "Error")
+            Me.Cursor = Cursors.Default
+            Me.Enabled = True
         End Try
         ' Fill above loads every machine row, so this filters the grid back to the selected update
         ' and source.

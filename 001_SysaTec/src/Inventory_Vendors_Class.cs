@@ -2295,8 +2295,7 @@ namespace SysaTec
         {
             try
             {
-                // Input is blocked and the wait cursor shown during Fill. These are restored only
-                // on the success path.
+                // Input is blocked and the wait cursor shown during Fill.
                 Cursor = System.Windows.Forms.Cursors.WaitCursor;
                 Enabled = false;
                 // The status text goes from "Read Data" to "Data Read OK", so a status stuck at
@@ -2312,6 +2311,9 @@ namespace SysaTec
             catch (System.Exception ex)
             {
                 Microsoft.VisualBasic.Interaction.MsgBox("SQL Transaction Rollback\r\n" + ex.Message, Microsoft.VisualBasic.MsgBoxStyle.Critical, "Error");
+                The_DataGridView.AllowUserToAddRows = true;
+                Cursor = System.Windows.Forms.Cursors.Default;
+                Enabled = true;
             }
         }
 
