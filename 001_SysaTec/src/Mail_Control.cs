@@ -281,30 +281,33 @@ public partial class Mail_Control
                 {
                     Mail_After_Minutes.Value = Conversions.ToDecimal(Temp_String);
                 }
+            }
 
-                // Priority text is compared without regard to case. Any other value leaves the
-                // radio buttons as they were.
-                Temp_String = Module1.Get_Ini("eMail", "Success_Priority", "Normal", The_File);
+            // Priority text is compared without regard to case. Any other value leaves the
+            // radio buttons as they were.
+            Temp_String = Module1.Get_Ini("eMail", "Success_Priority", "Normal", The_File);
 
-                if (string.Equals(Temp_String, "Low", StringComparison.CurrentCultureIgnoreCase))
-                {
-                    Succes_Priority_Low_RadioButton.Checked = true;
-                    Succes_Priority_Normal_RadioButton.Checked = false;
-                    Succes_Priority_High_RadioButton.Checked = false;
-                }
-                else if (string.Equals(Temp_String, "Normal", StringComparison.CurrentCultureIgnoreCase))
-                {
-                    Succes_Priority_Low_RadioButton.Checked = false;
-                    Succes_Priority_Normal_RadioButton.Checked = true;
-                    Succes_Priority_High_RadioButton.Checked = false;
-                }
-                else if (string.Equals(Temp_String, "High", StringComparison.CurrentCultureIgnoreCase))
-                {
-                    Succes_Priority_Low_RadioButton.Checked = false;
-                    Succes_Priority_Normal_RadioButton.Checked = false;
-                    Succes_Priority_High_RadioButton.Checked = true;
-                }
+            if (string.Equals(Temp_String, "Low", StringComparison.CurrentCultureIgnoreCase))
+            {
+                Succes_Priority_Low_RadioButton.Checked = true;
+                Succes_Priority_Normal_RadioButton.Checked = false;
+                Succes_Priority_High_RadioButton.Checked = false;
+            }
+            else if (string.Equals(Temp_String, "Normal", StringComparison.CurrentCultureIgnoreCase))
+            {
+                Succes_Priority_Low_RadioButton.Checked = false;
+                Succes_Priority_Normal_RadioButton.Checked = true;
+                Succes_Priority_High_RadioButton.Checked = false;
+            }
+            else if (string.Equals(Temp_String, "High", StringComparison.CurrentCultureIgnoreCase))
+            {
+                Succes_Priority_Low_RadioButton.Checked = false;
+                Succes_Priority_Normal_RadioButton.Checked = false;
+                Succes_Priority_High_RadioButton.Checked = true;
+            }
 
+            if (Mail_On_Error_CheckBox.Checked)
+            {
                 Temp_String = Module1.Get_Ini("eMail", "Error_Priority", "Normal", The_File);
 
                 if (string.Equals(Temp_String, "Low", StringComparison.CurrentCultureIgnoreCase))

@@ -326,6 +326,7 @@ namespace SysaTec.Tests
                 var Mail = Page<Mail_Control>(Main, Global_Preferences.Content_Types.eMail);
                 Mail.Mail_On_Success_CheckBox.Checked = true;
                 Mail.Success_To_TextBox.Text = "admin@lab.example";
+                Mail.Succes_Priority_High_RadioButton.Checked = true;
                 Apply_And_Close();
                 Page<User_Exp_Control>(Main, Global_Preferences.Content_Types.User_Experience).Idle_Flashing_RadioButton.Checked = true;
                 Apply_And_Close();
@@ -344,7 +345,9 @@ namespace SysaTec.Tests
                 My.MyProject.Forms.Global_Preferences.Close();
                 Assert.Equal("127.0.0.1", Page<SMTP_Control>(Main, Global_Preferences.Content_Types.SMTP).SMTP_Server_TextBox.Text);
                 My.MyProject.Forms.Global_Preferences.Close();
-                Assert.Equal("admin@lab.example", Page<Mail_Control>(Main, Global_Preferences.Content_Types.eMail).Success_To_TextBox.Text);
+                Mail = Page<Mail_Control>(Main, Global_Preferences.Content_Types.eMail);
+                Assert.Equal("admin@lab.example", Mail.Success_To_TextBox.Text);
+                Assert.True(Mail.Succes_Priority_High_RadioButton.Checked);
                 My.MyProject.Forms.Global_Preferences.Close();
                 Assert.True(Page<User_Exp_Control>(Main, Global_Preferences.Content_Types.User_Experience).Idle_Flashing_RadioButton.Checked);
                 My.MyProject.Forms.Global_Preferences.Close();
