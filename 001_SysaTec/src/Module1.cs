@@ -1181,6 +1181,7 @@ namespace SysaTec
                 catch(Exception A_Ex)
                 {
                     var _Ex = A_Ex;
+                    cn.Close();
                     Interaction.MsgBox("Error getting MAC address for system " + The_Client + " " + _Ex.Message, MsgBoxStyle.OkOnly);
                 }
                     return Data_Row;
@@ -1818,7 +1819,7 @@ namespace SysaTec
             StringCollection Keys = new StringCollection();
             bool is_found = false;
             string The_Ini;
-            if (Flag_System_Task)
+            if (System_Task)
             {
                 The_Ini = System_Ini;
             }
@@ -1914,8 +1915,7 @@ namespace SysaTec
                 // Style Section
                 oStreamWriter.WriteLine("    <ss:Styles>");
                 oStreamWriter.WriteLine("        <ss:Style ss:ID=\"1\">");
-                oStreamWriter.WriteLine("           <ss:Font ss:Bold=\"1\"/>");
-                oStreamWriter.WriteLine("           <ss:FontName=\"Courier New\"/>");
+                oStreamWriter.WriteLine("           <ss:Font ss:Bold=\"1\" ss:FontName=\"Courier New\"/>");
                 oStreamWriter.WriteLine("        </ss:Style>");
                 oStreamWriter.WriteLine("    </ss:Styles>");
                 oStreamWriter.WriteLine("    <ss:Worksheet ss:Name=\"Sheet1\">");
