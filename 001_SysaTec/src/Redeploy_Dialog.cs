@@ -499,10 +499,9 @@ namespace SysaTec
 		private void Whole_Task_Button_Click(object sender, EventArgs e)
 		{
 			Module1.Flag_Redeploy_Type = "Whole Task";
-			// FocusedItem must be set and have at least seven subitems, or this throws before any
-			// renumbering. The caller must also fill The_TaskItems_ListView and The_Task before
-			// showing the dialog.
-			Redeploy(The_Task, The_TaskItems_ListView.FocusedItem.SubItems[6].Text);
+			// FocusedItem may be unset, since the whole-task path does not use the row. The caller
+			// must fill The_TaskItems_ListView and The_Task before showing the dialog.
+			Redeploy(The_Task, The_TaskItems_ListView.FocusedItem == null ? "" : The_TaskItems_ListView.FocusedItem.SubItems[6].Text);
 			Interaction.MsgBox("Task: " + The_Task + "\r\r This task is beeing deployed again\r" + "Deployment will target all assigned computers or users", MsgBoxStyle.Information, "SOLMEREN-Deploy" + "   Task Redeployment");
 			Close();
 		}
