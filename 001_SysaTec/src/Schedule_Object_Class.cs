@@ -14,8 +14,11 @@ namespace SysaTec
 
         public Schedule_Object_Class(bool Is_System_Object)
         {
-            KeyPress += Tasks_Class_KeyPress;
             InitializeComponent();
+            Schedule_Obj_ListView.KeyDown += Schedule_Obj_ListView_KeyDown;
+            // A click gives the list the focus for its keys; under Mono it only made the list the
+            // panel's active control.
+            Schedule_Obj_ListView.MouseDown += (sender, e) => Schedule_Obj_ListView.Focus();
             Status_Label.Text = "";
             System_Object = Is_System_Object;
             // The flag picks the ini file that every later read on this panel uses.
@@ -85,11 +88,10 @@ namespace SysaTec
                     while (SectionList_Entry2.MoveNext())
                     {
                         string SectionList_Entry = Conversions.ToString(SectionList_Entry2.Current);
-                        // A task counts as using the schedule when one of its keys holds
-                        // "_Exclude_" or "_Include_" plus the focused item's name, found after the
-                        // key's first character. Example: with the name Night, the key
-                        // A_Include_Nightly also matches.
-                        if ((SectionList_Entry.IndexOf("_Exclude_" + Schedule_Obj_ListView.FocusedItem.SubItems[0].Text) > 0) | (SectionList_Entry.IndexOf("_Include_" + Schedule_Obj_ListView.FocusedItem.SubItems[0].Text) > 0))
+                        // A task counts as using the schedule when one of its keys ends with
+                        // "_Exclude_" or "_Include_" plus the focused item's name. Example: with
+                        // the name Night, the key A_Include_Nightly does not match.
+                        if (SectionList_Entry.EndsWith("_Exclude_" + Schedule_Obj_ListView.FocusedItem.SubItems[0].Text, StringComparison.Ordinal) | SectionList_Entry.EndsWith("_Include_" + Schedule_Obj_ListView.FocusedItem.SubItems[0].Text, StringComparison.Ordinal))
                         {
                             IsUsed = true;
                         }
@@ -129,13 +131,13 @@ namespace SysaTec
                 }
             }
         }
-        private void Tasks_Class_KeyPress(object sender, KeyPressEventArgs e)
+        private void Schedule_Obj_ListView_KeyDown(object sender, KeyEventArgs e)
         {
-            if (-(e.Handled ? 1 : 0) == 45)
+            if (e.KeyCode == Keys.Insert)
             {
                 Add_Schedule_Object();
             }
-            else if (-(e.Handled ? 1 : 0) == 46)
+            else if (e.KeyCode == Keys.Delete)
             {
                 if (Schedule_Obj_ListView.SelectedItems.Count != 0)
                 {

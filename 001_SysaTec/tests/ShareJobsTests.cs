@@ -195,7 +195,12 @@ namespace SysaTec.Tests
                 }
                 Assert.Equal("LOCATION", Ini("Schedule_Translation", "Office"));
                 Save_Data.Delete_Task_Assignment(true, "Alpha", "Office", "HQ", true, 100);
-                Panel.Sch_Obj_Delete.PerformClick();
+                // An object whose name only begins this one's does not keep it in use.
+                Save_Data.Save_Task_Assignment(true, "Alpha", "Offices", "HQ", true, 200);
+                using (Answering(DialogResult.OK))
+                {
+                    Panel.Sch_Obj_Delete.PerformClick();
+                }
                 Assert.Equal("", Ini("Schedule_Translation", "Office"));
                 Assert.DoesNotContain("Office", Panel.Schedule_Obj_ListView.Items.Cast<ListViewItem>().Select(Item => Item.Text));
                 Main.Assign_System_Panel.Add_Allow_Click();
