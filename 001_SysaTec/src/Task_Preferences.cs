@@ -248,8 +248,8 @@ namespace SysaTec
 
         internal virtual ComboBox User_Select_Task { get; set; }
         /// <summary>
-        /// True selects the system-task branch and false the user-task branch in every handler. It
-        /// defaults to true.
+        /// True opens the dialog on the system-task tab and false on the user-task tab; the handlers
+        /// then act on the tab shown. It defaults to true.
         /// </summary>
         public bool Flag_System_Task = true;
         private Content_Types The_Content;
@@ -294,14 +294,14 @@ namespace SysaTec
             // With the STD licence type nothing is saved; the licence form is shown instead.
             if (My.MyProject.Forms.SOLMEREN_Deploy_Form.Preferences_Panel.License_Type != Preferences_Class.License_Types.STD)
             {
-                if (Flag_System_Task == true)
+                if (System_User_TabControl.SelectedIndex == 0)
                 {
                     // Save_Data is late-bound, and its result is negated through NotObject and
                     // ToBoolean, so only a false-like result shows the error. On success the
                     // settings now exist, so Delete is enabled and the data is reloaded.
                     if (Conversions.ToBoolean(Operators.NotObject(NewLateBinding.LateGet(System_Info_Content, null, "Save_Data", new object[] { }, null, null, null))))
                     {
-                        Interaction.MsgBox("Error saving eMail settings to: " + Module1.Get_Task_Agent_Properties_Ini(Flag_System_Task, System_Select_Task.Text), MsgBoxStyle.Critical, "SOLMEREN-Deploy Save Error");
+                        Interaction.MsgBox("Error saving eMail settings to: " + Module1.Get_Task_Agent_Properties_Ini(true, System_Select_Task.Text), MsgBoxStyle.Critical, "SOLMEREN-Deploy Save Error");
                     }
                     else
                     {
@@ -311,7 +311,7 @@ namespace SysaTec
                 }
                 else if (Conversions.ToBoolean(Operators.NotObject(NewLateBinding.LateGet(User_Info_Content, null, "Save_Data", new object[] { }, null, null, null))))
                 {
-                    Interaction.MsgBox("Error saving eMail settings to: " + Module1.Get_Task_Agent_Properties_Ini(Flag_System_Task, User_Select_Task.Text), MsgBoxStyle.Critical, "SOLMEREN-Deploy Save Error");
+                    Interaction.MsgBox("Error saving eMail settings to: " + Module1.Get_Task_Agent_Properties_Ini(false, User_Select_Task.Text), MsgBoxStyle.Critical, "SOLMEREN-Deploy Save Error");
                 }
                 else
                 {
@@ -327,12 +327,12 @@ namespace SysaTec
 
         private void Delete_Button_Click(object sender, EventArgs e)
         {
-            if (Flag_System_Task == true)
+            if (System_User_TabControl.SelectedIndex == 0)
             {
                 // On success nothing is stored any more, so after the reload Delete is disabled.
                 if (Conversions.ToBoolean(Operators.NotObject(NewLateBinding.LateGet(System_Info_Content, null, "Delete", new object[] { }, null, null, null))))
                 {
-                    Interaction.MsgBox("Error deleting system-task data from: " + Module1.Get_Task_Agent_Properties_Ini(Flag_System_Task, System_Select_Task.Text), MsgBoxStyle.Critical, "SOLMEREN-Deploy Save Error");
+                    Interaction.MsgBox("Error deleting system-task data from: " + Module1.Get_Task_Agent_Properties_Ini(true, System_Select_Task.Text), MsgBoxStyle.Critical, "SOLMEREN-Deploy Save Error");
                 }
                 else
                 {
@@ -342,7 +342,7 @@ namespace SysaTec
             }
             else if (Conversions.ToBoolean(Operators.NotObject(NewLateBinding.LateGet(User_Info_Content, null, "Delete", new object[] { }, null, null, null))))
             {
-                Interaction.MsgBox("Error deleting user-task data from: " + Module1.Get_Task_Agent_Properties_Ini(Flag_System_Task, User_Select_Task.Text), MsgBoxStyle.Critical, "SOLMEREN-Deploy Save Error");
+                Interaction.MsgBox("Error deleting user-task data from: " + Module1.Get_Task_Agent_Properties_Ini(false, User_Select_Task.Text), MsgBoxStyle.Critical, "SOLMEREN-Deploy Save Error");
             }
             else
             {
@@ -437,35 +437,36 @@ namespace SysaTec
         /// </summary>
         public void TabControl_Load()
         {
-            System_Select_Task.Items.Clear();
-            System_Select_Task.Enabled = false;
+            ComboBox Select_Task = System_User_TabControl.SelectedIndex == 0 ? System_Select_Task : User_Select_Task;
+            Select_Task.Items.Clear();
+            Select_Task.Enabled = false;
             NewLateBinding.LateSet(User_Info_Content, null, "Enabled", new object[] { false }, null, null);
 
-            if (Flag_System_Task == true)
+            if (System_User_TabControl.SelectedIndex == 0)
             {
                 foreach (ListViewItem Task_Item in My.MyProject.Forms.SOLMEREN_Deploy_Form.Tasks_System_Panel.Task_ListView.Items)
-                    System_Select_Task.Items.Add(Task_Item.Text);
+                    Select_Task.Items.Add(Task_Item.Text);
             }
             else
             {
                 foreach (ListViewItem Task_Item in My.MyProject.Forms.SOLMEREN_Deploy_Form.Tasks_User_Panel.Task_ListView.Items)
-                    System_Select_Task.Items.Add(Task_Item.Text);
+                    Select_Task.Items.Add(Task_Item.Text);
             }
 
             // The task passed in is added even when no list view row has that name, so it can
             // still be selected.
-            if (System_Select_Task.Items.IndexOf(The_Task) == -1)
-                System_Select_Task.Items.Add(The_Task);
+            if (Select_Task.Items.IndexOf(The_Task) == -1)
+                Select_Task.Items.Add(The_Task);
 
-            if (System_Select_Task.Items.Count > 0)
-                System_Select_Task.Enabled = true;
+            if (Select_Task.Items.Count > 0)
+                Select_Task.Enabled = true;
 
             // Setting Text on a DropDownList selects the matching item. That selection raises
             // Select_Task_SelectedValueChanged, which loads the data.
-            if (System_Select_Task.Items.IndexOf(The_Task) != -1)
-                System_Select_Task.Text = The_Task;
-            else if (System_Select_Task.Items.Count > 0)
-                System_Select_Task.SelectedIndex = 0;
+            if (Select_Task.Items.IndexOf(The_Task) != -1)
+                Select_Task.Text = The_Task;
+            else if (Select_Task.Items.Count > 0)
+                Select_Task.SelectedIndex = 0;
         }
 
         private void System_User_TabControl_SelectedIndexChanged(object sender, EventArgs e)
@@ -493,7 +494,7 @@ namespace SysaTec
             else
             {
                 NewLateBinding.LateSet(User_Info_Content, null, "Flag_System_Task", new object[] { System_User_TabControl.SelectedIndex == 0 }, null, null);
-                NewLateBinding.LateSet(User_Info_Content, null, "The_Task", new object[] { System_Select_Task.Text }, null, null);
+                NewLateBinding.LateSet(User_Info_Content, null, "The_Task", new object[] { User_Select_Task.Text }, null, null);
                 NewLateBinding.LateSet(User_Info_Content, null, "The_Task_Item", new object[] { null }, null, null);
                 NewLateBinding.LateSet(User_Info_Content, null, "The_System", new object[] { null }, null, null);
                 NewLateBinding.LateSet(User_Info_Content, null, "The_User", new object[] { null }, null, null);
@@ -502,7 +503,7 @@ namespace SysaTec
             }
 
             // Delete is enabled only when the content control reports stored data for this task.
-            if (Flag_System_Task == true)
+            if (System_User_TabControl.SelectedIndex == 0)
                 Delete_Button.Enabled = Conversions.ToBoolean(NewLateBinding.LateGet(System_Info_Content, null, "Data_Exist", new object[] { }, null, null, null));
             else
                 Delete_Button.Enabled = Conversions.ToBoolean(NewLateBinding.LateGet(User_Info_Content, null, "Data_Exist", new object[] { }, null, null, null));

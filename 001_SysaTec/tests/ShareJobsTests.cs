@@ -472,6 +472,20 @@ namespace SysaTec.Tests
                 Windows.Apply_Button.PerformClick();
                 Assert.Equal(Windows_Keys + "Grace_Minutes=10\r\nWOL_Shutdown=False\r\n", File.ReadAllText(Share + "/Tasks/System/Beta/Install/Agent_Properties.Ini"));
                 Windows.Close();
+                // Opened for a system task, the user tab lists the user tasks and saves its own page.
+                File.WriteAllText(Module1.User_Ini, "[Tasks]\r\nGamma=1000000\r\n[Gamma]\r\nDescription=G\r\n");
+                var User_Tasks = Main.Tasks_User_Panel.Task_ListView;
+                Module1.Load_Tasks(false, ref User_Tasks);
+                var Mail_Settings = new Task_Preferences(Task_Preferences.Content_Types.eMail, "Beta", Main);
+                Mail_Settings.Show();
+                Mail_Settings.System_User_TabControl.SelectedIndex = 1;
+                Mail_Settings.User_Select_Task.Text = "Gamma";
+                var User_Mail = Mail_Settings.TabPage2.Controls.OfType<Mail_Control>().Single();
+                User_Mail.Mail_On_Success_CheckBox.Checked = true;
+                User_Mail.Success_To_TextBox.Text = "user@lab.example";
+                Mail_Settings.Apply_Button.PerformClick();
+                Assert.Equal("user@lab.example", Module1.Get_Ini("eMail", "Success_To", "", Module1.Get_Task_Agent_Properties_Ini(false, "Gamma")));
+                Mail_Settings.Close();
                 Editor.Close_Button.PerformClick();
 
                 Assert.Equal(new[] { "Alpha", "Beta" }, Panel.Task_ListView.Items.Cast<ListViewItem>().Select(Item => Item.Text));
