@@ -1151,9 +1151,12 @@ namespace SysaTec
         /// </summary>
         public Tasks_Class(bool Is_System_Task)
         {
-            KeyPress += Tasks_Class_KeyPress;
             Load += Tasks_Class_Load;
             InitializeComponent();
+            Task_ListView.KeyDown += Task_ListView_KeyDown;
+            // A click gives the list the focus for its keys; under Mono it only made the list the
+            // panel's active control.
+            Task_ListView.MouseDown += (sender, e) => Task_ListView.Focus();
             // Clears the designer placeholder text.
             Status_Label.Text = "";
             System_Task = Is_System_Task;
@@ -1248,17 +1251,17 @@ namespace SysaTec
 
         #region Keystroke for Task Screen
 
-        private void Tasks_Class_KeyPress(object sender, KeyPressEventArgs e)
+        private void Task_ListView_KeyDown(object sender, KeyEventArgs e)
         {
 
-            switch (e.Handled ? 1 : 0)
+            switch (e.KeyCode)
             {
-                case 45:
+                case Keys.Insert:
                     {
                         Task_Add();
                         break;
                     }
-                case 46:
+                case Keys.Delete:
                     {
                         if (Task_ListView.SelectedItems.Count != 0)
                         {
