@@ -108,7 +108,10 @@ namespace SysaTec
                             // The display name comes from the cache entry that FindItemWithText
                             // finds for the username read from the database.
                             if (My.MyProject.Forms.SOLMEREN_Deploy_Form.AD_Panel.AD_User_Cache.Items.Count > 0)
-                                UserName = My.MyProject.Forms.SOLMEREN_Deploy_Form.AD_Panel.AD_User_Cache.FindItemWithText(LVI.Text).SubItems[2].Text;
+                            {
+                                var Found_LVI = My.MyProject.Forms.SOLMEREN_Deploy_Form.AD_Panel.AD_User_Cache.FindItemWithText(LVI.Text);
+                                UserName = Found_LVI is object ? Found_LVI.SubItems[2].Text : "";
+                            }
                             LVI.SubItems.Add(UserName);
                             Affinity_ListView.Items.Add(LVI);
                         }
@@ -116,6 +119,7 @@ namespace SysaTec
                     }
                     catch (Exception ex)
                     {
+                        Module1.cn.Close();
                         Interaction.MsgBox(ex.Message, MsgBoxStyle.OkOnly, null);
                     }
                 }
@@ -138,6 +142,7 @@ namespace SysaTec
                     }
                     catch (Exception ex)
                     {
+                        Module1.cn.Close();
                         Interaction.MsgBox(ex.Message, MsgBoxStyle.OkOnly, null);
                     }
                 }
