@@ -8,7 +8,7 @@ using Xunit;
 namespace SysaTec.Tests
 {
     /// <summary>
-    /// Issue 9, job 1: the AD panel against Debian's slapd serving the sample directory
+    /// The AD panel against Debian's slapd serving the sample directory
     /// (stubs/ldap) on 127.0.0.1:3891, pointed at by the console's LDAP settings.
     /// </summary>
     public class AdTests

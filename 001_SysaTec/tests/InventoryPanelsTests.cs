@@ -108,7 +108,7 @@ namespace SysaTec.Tests
         }
 
         /// <summary>
-        /// Job 6: the per-system inventory window opens on the view of its button type, shows the
+        /// The per-system inventory window opens on the view of its button type, shows the
         /// agent's page rows, switches to the software list and keeps that choice; the user info
         /// window lists the systems the user was seen on.
         /// </summary>
@@ -137,7 +137,7 @@ namespace SysaTec.Tests
         }
 
         /// <summary>
-        /// Job 4, software and tasks: software per system and systems per product, each with its
+        /// Software and tasks: software per system and systems per product, each with its
         /// delete; the results of a task per system.
         /// </summary>
         [Fact]
@@ -197,7 +197,7 @@ namespace SysaTec.Tests
         }
 
         /// <summary>
-        /// Job 4, the asset tables: two manufacturers (Add new on an empty list, then on a list with
+        /// The asset tables: two manufacturers (Add new on an empty list, then on a list with
         /// rows) and a vendor (Add new beside another) are typed into their boxes and saved. Through
         /// the X server, a vendor and two cost centres are typed into the grid's new-row line after
         /// a click, the second centre after the first's Save; a manufacturer and a third centre
@@ -306,7 +306,7 @@ namespace SysaTec.Tests
         }
 
         /// <summary>
-        /// Job 5: the update views (by title and source, by KB, missing), the Windows builds and
+        /// The update views (by title and source, by KB, missing), the Windows builds and
         /// the tasks of a system, over rows as the agent's /WSUS and /TASKS scans write them; with
         /// no KB article chosen, the updates without one are not listed.
         /// </summary>
@@ -350,7 +350,7 @@ namespace SysaTec.Tests
         }
 
         /// <summary>
-        /// Job 6, with SQL: User_Affinity_Form gives a user affinity for a system, lists it when
+        /// With SQL: User_Affinity_Form gives a user affinity for a system, lists it when
         /// reopened from either side and takes it away again; the update-report filter saves what
         /// its boxes show.
         /// </summary>

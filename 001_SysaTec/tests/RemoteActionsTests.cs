@@ -10,7 +10,7 @@ using Xunit;
 namespace SysaTec.Tests
 {
     /// <summary>
-    /// Issue 9, job 2: the remote client actions from the console's own classes to the call on the
+    /// The remote client actions from the console's own classes to the call on the
     /// client, with "localhost" as the client. Its admin share \\localhost\C$ is, under Mono's
     /// path mapping, the folder /localhost/C$ of this machine.
     /// </summary>

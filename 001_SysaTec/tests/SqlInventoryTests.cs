@@ -118,7 +118,7 @@ namespace SysaTec.Tests
         }
 
         /// <summary>
-        /// Job 1: Global_Preferences → SQL saves the settings (password encrypted), the schema is
+        /// Global_Preferences → SQL saves the settings (password encrypted), the schema is
         /// created and the console reads SQL_Data_OK; a second check finds every table there.
         /// </summary>
         [Fact]
@@ -152,7 +152,7 @@ namespace SysaTec.Tests
         }
 
         /// <summary>
-        /// Job 2: with SQL set, the Systems and Users trees come from the database, each system
+        /// With SQL set, the Systems and Users trees come from the database, each system
         /// with its users and each user with its systems; a ticked user offers Set User Affinity.
         /// </summary>
         [Fact]
@@ -178,7 +178,7 @@ namespace SysaTec.Tests
         }
 
         /// <summary>
-        /// Job 3: the Inventory → Systems grid loads, a row edited there is saved (UpdateAll) and
+        /// The Inventory → Systems grid loads, a row edited there is saved (UpdateAll) and
         /// read back by Refresh, and Find selects it. The rules under the save: a new row gets its
         /// key from the database; a row changed meanwhile by someone else is not overwritten. The
         /// row holds an empty text, as the agent writes them, and Save takes the value typed into
