@@ -1497,15 +1497,15 @@ namespace SysaTec
         /// </summary>
         private void System_FileSystemWatcher_Changed(object sender, System.IO.FileSystemEventArgs e)
         {
-            string Tmp1;
-            string Tmp2;
+            string Log_File;
+            string Line;
             int i;
             int q;
-            System.IO.StreamReader Tmp4;
+            System.IO.StreamReader Reader;
             // The path is Deploy_Status_Dir_Gbl\The_Client\System.Log, the file the watcher's
             // filter names.
-            Tmp1 = Module1.Deploy_Status_Dir_Gbl + @"\" + The_Client + @"\" + "System.Log";
-            Tmp2 = "";
+            Log_File = Module1.Deploy_Status_Dir_Gbl + @"\" + The_Client + @"\" + "System.Log";
+            Line = "";
             // Example: 3 items are already shown and the file now holds 5 non-empty lines. q
             // reaches 4 and 5, both past i, so only those two lines are added.
             i = System_Log_ListView.Items.Count;
@@ -1514,23 +1514,23 @@ namespace SysaTec
             {
                 // The file is reopened and read from the start on every change event. Nothing but
                 // the item count is carried between events.
-                Tmp4 = System.IO.File.OpenText(Tmp1);
-                while (Tmp4.Peek() != -1)
+                Reader = System.IO.File.OpenText(Log_File);
+                while (Reader.Peek() != -1)
                 {
-                    Tmp2 = Tmp4.ReadLine();
+                    Line = Reader.ReadLine();
                     // A text comparison against "" matches only the empty string. Blank lines are
                     // neither shown nor counted, so blank lines in the file never shift the count.
-                    if (Operators.CompareString(Tmp2, "", true) != 0)
+                    if (Operators.CompareString(Line, "", true) != 0)
                     {
                         q = q + 1;
                         if (q > i)
                         {
-                            System_Log_ListView.Items.Add(Tmp2);
+                            System_Log_ListView.Items.Add(Line);
                         }
                     }
                 }
                 System_Log_ListView.EnsureVisible(System_Log_ListView.Items.Count - 1);
-                Tmp4.Close();
+                Reader.Close();
             }
             catch (Exception ex)
             {
@@ -1551,27 +1551,27 @@ namespace SysaTec
         /// </summary>
         private void User_FileSystemWatcher_Changed(object sender, System.IO.FileSystemEventArgs e)
         {
-            string Tmp1;
-            string Tmp2;
+            string Client_Dir;
+            string User_Prefix;
             Array Dir;
             int i;
-            object f, Tmp4, Tmp5;
-            System.IO.StreamReader Tmp6;
-            ListViewGroup Tmp7;
-            ListViewItem Tmp8;
-            // Tmp2 is the common prefix of every matching path. Its length is used below to cut
-            // the user name out of each file path.
-            Tmp1 = Module1.Deploy_Status_Dir_Gbl + @"\" + The_Client;
-            Tmp2 = Tmp1 + @"\" + "User_";
+            object f, User_Name, Line;
+            System.IO.StreamReader Reader;
+            ListViewGroup User_Group;
+            ListViewItem Item;
+            // User_Prefix is the common prefix of every matching path. Its length is used below to
+            // cut the user name out of each file path.
+            Client_Dir = Module1.Deploy_Status_Dir_Gbl + @"\" + The_Client;
+            User_Prefix = Client_Dir + @"\" + "User_";
             User_Log_ListView.Items.Clear();
             while (User_Log_ListView.Groups.Count > 1)
                 User_Log_ListView.Groups.RemoveAt(1);
             try
             {
-                // GetFiles returns full paths that begin with Tmp1 exactly as passed, which the
-                // name cut below depends on. A missing client folder throws here and lands in the
-                // outer catch, leaving the list empty.
-                Dir = Array.FindAll(System.IO.Directory.GetFiles(Tmp1, "User_" + "*"), F => F.EndsWith(".log", StringComparison.OrdinalIgnoreCase));
+                // GetFiles returns full paths that begin with Client_Dir exactly as passed, which
+                // the name cut below depends on. A missing client folder throws here and lands in
+                // the outer catch, leaving the list empty.
+                Dir = Array.FindAll(System.IO.Directory.GetFiles(Client_Dir, "User_" + "*"), F => F.EndsWith(".log", StringComparison.OrdinalIgnoreCase));
                 // i starts at 0 and is raised before each use, because Groups[0] is the "User Log
                 // Information" group created in InitializeComponent.
                 i = 0;
@@ -1582,26 +1582,26 @@ namespace SysaTec
                     while (enumerator.MoveNext())
                     {
                         f = enumerator.Current;
-                        // Strings.Mid is 1-based. It skips the Tmp2 prefix and drops the
-                        // 4-character ".log". Example: Tmp1 "D:\S\PC1" makes Tmp2 "D:\S\PC1\User_"
+                        // Strings.Mid is 1-based. It skips User_Prefix and drops the 4-character
+                        // ".log". Example: Client_Dir "D:\S\PC1" makes User_Prefix "D:\S\PC1\User_"
                         // (14 chars). For f "D:\S\PC1\User_bob.log" (21 chars) the start is 15 and
                         // the length is 21 - 18 = 3, giving "bob".
-                        Tmp4 = Strings.Mid(Conversions.ToString(f), Tmp2.Length + 1, Strings.Len(Conversions.ToString(f)) - (Tmp2.Length + 4));
-                        Tmp6 = System.IO.File.OpenText(Conversions.ToString(f));
+                        User_Name = Strings.Mid(Conversions.ToString(f), User_Prefix.Length + 1, Strings.Len(Conversions.ToString(f)) - (User_Prefix.Length + 4));
+                        Reader = System.IO.File.OpenText(Conversions.ToString(f));
                         try
                         {
-                            Tmp7 = new ListViewGroup("User: " + Conversions.ToString(Tmp4));
-                            User_Log_ListView.Groups.Add(Tmp7);
+                            User_Group = new ListViewGroup("User: " + Conversions.ToString(User_Name));
+                            User_Log_ListView.Groups.Add(User_Group);
                             i = i + 1;
-                            while (Tmp6.Peek() != -1)
+                            while (Reader.Peek() != -1)
                             {
-                                Tmp5 = Tmp6.ReadLine();
+                                Line = Reader.ReadLine();
                                 // Blank lines are skipped, as in the system log.
-                                if (Operators.CompareString(Conversions.ToString(Tmp5), "", true) != 0)
+                                if (Operators.CompareString(Conversions.ToString(Line), "", true) != 0)
                                 {
-                                    Tmp8 = new ListViewItem(Conversions.ToString(Tmp5));
-                                    Tmp8.Group = User_Log_ListView.Groups[i];
-                                    User_Log_ListView.Items.Add(Tmp8);
+                                    Item = new ListViewItem(Conversions.ToString(Line));
+                                    Item.Group = User_Log_ListView.Groups[i];
+                                    User_Log_ListView.Items.Add(Item);
                                 }
                             }
                             // Scrolls only for the file that raised the event. Files are read
@@ -1614,7 +1614,7 @@ namespace SysaTec
                         }
                         finally
                         {
-                            Tmp6.Close();
+                            Reader.Close();
                         }
                     }
                 }
