@@ -262,8 +262,8 @@ Public Class Assign_Dialog
             For Each Temp_Item As String In Get_Sch_Obj_Available_Values(System_Assignment, The_Select_ListView.SelectedItems.Item(0).Text)
                 If Temp_Item <> "" Then
                     Available_Values_ComboBox.Items.Insert(Spot, Temp_Item)
+                    Spot += 1
                 End If
-                Spot += 1
             Next
         End If
 
