@@ -303,12 +303,19 @@ namespace SysaTec {
                                         The_SID = Strings.Split(The_SID, @"\", -1, Microsoft.VisualBasic.CompareMethod.Text)[1];
                                     }
 
-                                    using (var searcher = new DirectorySearcher(new DirectoryEntry()))
+                                    using (var Root = new DirectoryEntry())
+                                    using (var searcher = new DirectorySearcher(Root))
                                     {
                                         searcher.Filter = "(cn=" + The_SID + ")";
-                                        foreach (SearchResult x in searcher.FindAll())
+                                        using (SearchResultCollection Results = searcher.FindAll())
                                         {
-                                            The_SID = x.GetDirectoryEntry().Path.Remove(0, "LDAP://".Length);
+                                            foreach (SearchResult x in Results)
+                                            {
+                                                using (DirectoryEntry Entry = x.GetDirectoryEntry())
+                                                {
+                                                    The_SID = Entry.Path.Remove(0, "LDAP://".Length);
+                                                }
+                                            }
                                         }
                                     }
                                 }

@@ -71,8 +71,9 @@ Public Class Assign_Direct_form
 
     Private Sub Direct_Assign_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         ' The main form is re-enabled on every close, whether by OK, Escape or the window's close
-        ' box.
+        ' box. Task_Form, which the Load handler may disable, is re-enabled as well.
         SOLMEREN_Deploy_Form.Enabled = True
+        Task_Form.Enabled = True
     End Sub
 
     ''' <summary>
@@ -115,6 +116,8 @@ Public Class Assign_Direct_form
                 The_Query_Domain_Name = NTAccount.Translate(GetType(Global.System.Security.Principal.SecurityIdentifier)).ToString
             Catch e_ As Exception
                 MsgBox("Error translating group to SID" & vbCrLf & "Group: " & The_Query_Domain_Name)
+                Cursor = Cursors.Default
+                SOLMEREN_Deploy_Form.Cursor = Cursors.Default
                 Return False
             End Try
         End If
@@ -145,15 +148,21 @@ Public Class Assign_Direct_form
 
                             If SID_String.IndexOf("\") > 0 Then SID_String = Split(SID_String, "\")(1)
 
-                            Dim deSearch As New DirectoryServices.DirectorySearcher(New DirectoryServices.DirectoryEntry)
-                            Using deSearch
-                                ' The backslash is escaped first so that the escapes added for *,
-                                ' ( and ) are not escaped again.
-                                deSearch.Filter = "(cn=" & SID_String.Replace("\", "\5c").Replace("*", "\2a").Replace("(", "\28").Replace(")", "\29") & ")"
-                                Dim deSearchResults As DirectoryServices.SearchResult
-                                For Each deSearchResults In deSearch.FindAll
-                                    SID_String = deSearchResults.GetDirectoryEntry.Path.Remove(0, "LDAP://".Length)
-                                Next
+                            Using deRoot As New DirectoryServices.DirectoryEntry
+                                Dim deSearch As New DirectoryServices.DirectorySearcher(deRoot)
+                                Using deSearch
+                                    ' The backslash is escaped first so that the escapes added for *,
+                                    ' ( and ) are not escaped again.
+                                    deSearch.Filter = "(cn=" & SID_String.Replace("\", "\5c").Replace("*", "\2a").Replace("(", "\28").Replace(")", "\29") & ")"
+                                    Dim deSearchResults As DirectoryServices.SearchResult
+                                    Using deResults As DirectoryServices.SearchResultCollection = deSearch.FindAll
+                                        For Each deSearchResults In deResults
+                                            Using deEntry As DirectoryServices.DirectoryEntry = deSearchResults.GetDirectoryEntry
+                                                SID_String = deEntry.Path.Remove(0, "LDAP://".Length)
+                                            End Using
+                                        Next
+                                    End Using
+                                End Using
                             End Using
                         Catch e As Exception
                             MsgBox("Error loading task assignment" & vbCrLf & _
