@@ -66,6 +66,7 @@ Public Class Client_Log
 
         If FileOrDirExists(System_File) Then
             File_Reader = File.OpenText(System_File)
+            If File_Reader Is Nothing Then Exit Sub
             While File_Reader.Peek <> -1
                 My_Line = File_Reader.ReadLine
                 If My_Line <> "" Then
@@ -98,6 +99,9 @@ Public Class Client_Log
 
         ' Unlike the system tab, the user tab is rebuilt from every user log on each change.
         User_Log_ListView.Items.Clear()
+        While User_Log_ListView.Groups.Count > 1
+            User_Log_ListView.Groups.RemoveAt(1)
+        End While
 
         Target_Log_Files = Directory.GetFiles(User_Task_Log_Dir, "User_*.log")
 
@@ -110,7 +114,9 @@ Public Class Client_Log
             ' "...\PC1\User_bob.log" gives "bob".
             UserName = Target_Log_File.Substring(Trim_Front.Length, Target_Log_File.Length - (Trim_Front.Length + 4))
 
+            File_Reader = Nothing
             File_Reader = File.OpenText(Target_Log_File)
+            If File_Reader Is Nothing Then Continue For
             MyGroup = New ListViewGroup("User: " & UserName)
             User_Log_ListView.Groups.Add(MyGroup)
             Count = Count + 1
