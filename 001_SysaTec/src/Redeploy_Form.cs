@@ -2006,7 +2006,7 @@ namespace SysaTec
                 foreach (string Target in The_Targets)
                 {
                     The_File = Module1.Get_Client_System_Ini(Target);
-                    if (Operators.CompareString(Module1.Get_Ini("Tasks", Select_Task.Text, "0", The_File), index, true) >= 0)
+                    if (Conversion.Val(Module1.Get_Ini("Tasks", Select_Task.Text, "0", The_File)) >= Conversion.Val(index))
                         IDeploy = IDeploy + 1;
                 }
 

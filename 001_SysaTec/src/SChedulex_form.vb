@@ -62,6 +62,7 @@ Public Class SChedulex_form
         ' Undoes the disabling done in Load, so the main form is usable again after this dialog
         ' closes.
         SOLMEREN_Deploy_Form.Enabled = True
+        Task_Form.Enabled = True
     End Sub
 
     Public Sub Set_Single_Context()
@@ -249,7 +250,7 @@ Public Class SChedulex_form
             ' The task's value under [Tasks] in the client ini file is compared with the item
             ' number. A missing entry reads "0", so every item shows as scheduled.
             the_last_deployed_task = Get_Ini("Tasks", Select_Task.Text, "0", the_user_ini_file)
-            If the_last_deployed_task >= the_task_item_string_number Then
+            If Val(the_last_deployed_task) >= Val(the_task_item_string_number) Then
                 the_item.SubItems.Add("Deploy OK")
             Else
                 the_item.SubItems.Add("Deploy Scheduled")
