@@ -97,6 +97,15 @@ Partial Public Module Module1
 			' Description is set to an empty string rather than Nothing, so slot 0 counts as
 			' filled once any module is stored.
 			MemDevice_Rec.Description = ""
+			MemDevice_Rec.Manufacturer = ""
+			MemDevice_Rec.PartNumber = ""
+			MemDevice_Rec.FormFactor = ""
+			MemDevice_Rec.BankLabel = ""
+			MemDevice_Rec.MemoryType = ""
+			MemDevice_Rec.DataWidth = ""
+			MemDevice_Rec.DeviceLocator = ""
+			MemDevice_Rec.Size = ""
+			MemDevice_Rec.Speed = ""
 			MemDevice_Rec.Manufacturer = queryObj("Manufacturer").ToString
 			MemDevice_Rec.PartNumber = queryObj("PartNumber").ToString
 			' The WMI code is used directly as an index. Indexes 0 to 23 have names, 24 to 30 hold
