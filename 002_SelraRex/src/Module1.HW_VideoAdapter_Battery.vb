@@ -129,7 +129,8 @@ Partial Module Module1
         Dim Rec As VideoAdapters_Type
 
         Dim Wmit As New ManagementObjectSearcher("Select * from Win32_VideoController") 'Root\\CimV2
-        For Each WmitObj In Wmit.Get()
+        Dim WmitCol As ManagementObjectCollection = Wmit.Get()
+        For Each WmitObj In WmitCol
             FirstPass = True
             ' Fields are cleared on every pass so a property that fails to read leaves "" and not
             ' the previous adapter's value.
@@ -183,9 +184,11 @@ Partial Module Module1
 
             Str = Str & GetRow("Device ID", WmitObj("DeviceID").ToString)
 
-            For Each Obj In WmitObj("AcceleratorCapabilities")
-                Str = Str & GetRow("Accelerator Capability", Obj)
-            Next
+            If Not IsNothing(WmitObj("AcceleratorCapabilities")) Then
+                For Each Obj In WmitObj("AcceleratorCapabilities")
+                    Str = Str & GetRow("Accelerator Capability", Obj)
+                Next
+            End If
 
             Str = Str & GetRow("Adapter Compatibility", WmitObj("AdapterCompatibility").ToString)
             Str = Str & GetRow("Adapter DAC Type", WmitObj("AdapterDACType").ToString)
@@ -193,9 +196,11 @@ Partial Module Module1
             Str = Str & GetRow("Availability", WmitObj("Availability").ToString)
             '      Status & Data dosnt seem to be returned by Win2k
 
-            For Each Obj In WmitObj("CapabilityDescriptions")
-                Str = Str & GetRow("Capability", Obj)
-            Next
+            If Not IsNothing(WmitObj("CapabilityDescriptions")) Then
+                For Each Obj In WmitObj("CapabilityDescriptions")
+                    Str = Str & GetRow("Capability", Obj)
+                Next
+            End If
 
             Str = Str & GetRow("Color Table Entries", WmitObj("ColorTableEntries").ToString)
             ' Raw WMI codes index straight into the lookup tables. A code past the table bound
@@ -249,6 +254,8 @@ Partial Module Module1
             If Not IsNothing(System_Rec.VideoAdapters_Rec_Array(0).Description) Then ReDim Preserve System_Rec.VideoAdapters_Rec_Array(System_Rec.VideoAdapters_Rec_Array.Length)
             System_Rec.VideoAdapters_Rec_Array(System_Rec.VideoAdapters_Rec_Array.Length - 1) = Rec
         Next
+        WmitCol.Dispose()
+        Wmit.Dispose()
 
         ' With no instances, Str holds nothing, so the page shows a notice in place of tables.
         If FirstPass = False Then
@@ -309,7 +316,8 @@ Partial Module Module1
         Dim Rec As Batteries_Type
 
         Dim Wmit As New ManagementObjectSearcher("Select * from Win32_Battery") 'Root\\CimV2
-        For Each WmitObj In Wmit.Get()
+        Dim WmitCol As ManagementObjectCollection = Wmit.Get()
+        For Each WmitObj In WmitCol
             FirstPass = True
             ' Cleared per battery so a failed read leaves "" and not the last battery's value.
             Rec.Manufacturer = ""
@@ -368,6 +376,8 @@ Partial Module Module1
             If Not IsNothing(System_Rec.Batteries_Rec_Array(0).Description) Then ReDim Preserve System_Rec.Batteries_Rec_Array(System_Rec.Batteries_Rec_Array.Length)
             System_Rec.Batteries_Rec_Array(System_Rec.Batteries_Rec_Array.Length - 1) = Rec
         Next
+        WmitCol.Dispose()
+        Wmit.Dispose()
         ' With no battery the page gets the notice only.
         If FirstPass = False Then
             Str = "          * * * No Data Available * * *" & vbNewLine
