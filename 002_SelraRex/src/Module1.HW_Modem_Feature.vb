@@ -13,22 +13,22 @@ Partial Public Module Module1
 
         ' Used to convert numbers to text 
         Dim CompressionInfoString(6) As String
-        ' Indexed by the numeric CompressionInfo value. Index 0 and 6 stay Nothing, and a value
+        ' Indexed by the numeric CompressionInfo value. Index 5 and 6 stay Nothing, and a value
         ' above 6 raises an error, which drops the row.
-        CompressionInfoString(1) = "Unknown"
-        CompressionInfoString(2) = "Other"
-        CompressionInfoString(3) = "No Compression"
-        CompressionInfoString(4) = "MNP 5"
-        CompressionInfoString(5) = "V.42bis"
+        CompressionInfoString(0) = "Unknown"
+        CompressionInfoString(1) = "Other"
+        CompressionInfoString(2) = "No Compression"
+        CompressionInfoString(3) = "MNP 5"
+        CompressionInfoString(4) = "V.42bis"
 
-        ' Indexed by the numeric ErrorControlInfo value, with the same 1 to 5 coverage as
+        ' Indexed by the numeric ErrorControlInfo value, with the same 0 to 4 coverage as
         ' CompressionInfoString.
         Dim ErrorControlInfo(6) As String
-        ErrorControlInfo(1) = "Unknown"
-        ErrorControlInfo(2) = "Other"
-        ErrorControlInfo(3) = "No Error Correction"
-        ErrorControlInfo(4) = "MNP 4"
-        ErrorControlInfo(5) = "LAPM"
+        ErrorControlInfo(0) = "Unknown"
+        ErrorControlInfo(1) = "Other"
+        ErrorControlInfo(2) = "No Error Correction"
+        ErrorControlInfo(3) = "MNP 4"
+        ErrorControlInfo(4) = "LAPM"
 
         ' Indexed by ConfigManagerErrorCode. Only 0 to 31 are filled, so 32 to 40 give Nothing.
         Dim ConfigManCode(40) As String
