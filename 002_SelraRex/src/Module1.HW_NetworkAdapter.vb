@@ -37,7 +37,8 @@ Partial Module Module1
 		Sql_Str.Add("DELETE FROM [HW_NetworkAdapters] WHERE Systems_ID = '" & System_Rec.Systems_ID.ToString.Replace("'", "''") & "'")
 
 		Dim query As New ManagementObjectSearcher("Select * from Win32_NetworkAdapterConfiguration ")
-		For Each WmiObject As ManagementBaseObject In query.Get
+		Dim queryResults As ManagementObjectCollection = query.Get
+		For Each WmiObject As ManagementBaseObject In queryResults
 			Dim NetworkAdapters_Rec As NetworkAdapters_Type
 			' Every field starts as "" so a skipped statement still leaves a string, not Nothing.
 			NetworkAdapters_Rec.Description = ""
@@ -96,7 +97,7 @@ Partial Module Module1
 			i = 1
 			Dim Y As Integer = 1
 			For Each element As Object In WmiObject("IPAddress")
-				If element.ToString.Length < KEY_NOTIFY Then
+				If Not element.ToString.Contains(":") Then
 					If i = 1 Then
 						NetworkAdapters_Rec.IPv4_Address = element.ToString
 					Else
@@ -120,7 +121,7 @@ Partial Module Module1
 			i = 1
 			Y = 1
 			For Each element As Object In WmiObject("IPSubnet")
-				If element.ToString.Length < KEY_NOTIFY Then
+				If element.ToString.Contains(".") Then
 					If i = 1 Then
 						NetworkAdapters_Rec.IPv4_Subnet = element.ToString
 					Else
@@ -162,7 +163,7 @@ Partial Module Module1
 			TableRows = TableRows & GetRow("Dead GW Detect Enabled", WmiObject("DeadGWDetectEnabled").ToString)
 			' Flags are stored as "1" or "0". Anything other than "TRUE" after upper-casing,
 			' including an unreadable value, is kept as "0".
-			If WmiObject("DHCPEnabled").ToString.ToUpper = "TRUE" Then
+			If Convert.ToString(WmiObject("DHCPEnabled")).ToUpper = "TRUE" Then
 				NetworkAdapters_Rec.DHCP_Enabled = "1"
 			Else
 				NetworkAdapters_Rec.DHCP_Enabled = "0"
@@ -185,19 +186,19 @@ Partial Module Module1
 			NetworkAdapters_Rec.DNS_Domain = WmiObject("DNSDomain").ToString
 			NetworkAdapters_Rec.DNS_Hostname = WmiObject("DNSHostName").ToString
 
-			If WmiObject("DNSEnabledForWINSResolution").ToString.ToUpper = "TRUE" Then
+			If Convert.ToString(WmiObject("DNSEnabledForWINSResolution")).ToUpper = "TRUE" Then
 				NetworkAdapters_Rec.DNS_Enabled_For_WINS = "1"
 			Else
 				NetworkAdapters_Rec.DNS_Enabled_For_WINS = "0"
 			End If
 
-			If WmiObject("DomainDNSRegistrationEnabled").ToString.ToUpper = "TRUE" Then
+			If Convert.ToString(WmiObject("DomainDNSRegistrationEnabled")).ToUpper = "TRUE" Then
 				NetworkAdapters_Rec.DNS_Enabled_Domain_Registration = "1"
 			Else
 				NetworkAdapters_Rec.DNS_Enabled_Domain_Registration = "0"
 			End If
 
-			If WmiObject("FullDNSRegistrationEnabled").ToString.ToUpper = "TRUE" Then
+			If Convert.ToString(WmiObject("FullDNSRegistrationEnabled")).ToUpper = "TRUE" Then
 				NetworkAdapters_Rec.DNS_Enabled_Full_Registration = "1"
 			Else
 				NetworkAdapters_Rec.DNS_Enabled_Full_Registration = "0"
@@ -236,7 +237,7 @@ Partial Module Module1
 			NetworkAdapters_Rec.WINS_Primary = WmiObject("WINSPrimaryServer").ToString
 			NetworkAdapters_Rec.WINS_Secondary = WmiObject("WINSSecondaryServer").ToString
 
-			If WmiObject("WINSEnableLMHostsLookup").ToString.ToUpper = "TRUE" Then
+			If Convert.ToString(WmiObject("WINSEnableLMHostsLookup")).ToUpper = "TRUE" Then
 				NetworkAdapters_Rec.WINS_Enable_LMHosts = "1"
 			Else
 				NetworkAdapters_Rec.WINS_Enable_LMHosts = "0"
@@ -252,10 +253,10 @@ Partial Module Module1
 
 			' The numeric option indexes NetbiosOptions. If the index is out of range, the
 			' statement is skipped and the field stays "".
-			NetworkAdapters_Rec.Netbios_Options = NetbiosOptions(WmiObject("TcpipNetbiosOptions"))
-			TableRows = TableRows & GetRow("TcpIp Netbios Options", NetbiosOptions(WmiObject("TcpipNetbiosOptions")))
+			NetworkAdapters_Rec.Netbios_Options = NetbiosOptions(CInt(WmiObject("TcpipNetbiosOptions").ToString))
+			TableRows = TableRows & GetRow("TcpIp Netbios Options", NetbiosOptions(CInt(WmiObject("TcpipNetbiosOptions").ToString)))
 
-			If WmiObject("IPFilterSecurityEnabled").ToString.ToUpper = "TRUE" Then
+			If Convert.ToString(WmiObject("IPFilterSecurityEnabled")).ToUpper = "TRUE" Then
 				NetworkAdapters_Rec.IP_Filter_Security_Enabled = "1"
 			Else
 				NetworkAdapters_Rec.IP_Filter_Security_Enabled = "0"
@@ -332,7 +333,10 @@ Partial Module Module1
 				ReDim Preserve System_Rec.NetworkAdapters_Rec_Array(System_Rec.NetworkAdapters_Rec_Array.Length)
 			End If
 			System_Rec.NetworkAdapters_Rec_Array(System_Rec.NetworkAdapters_Rec_Array.Length - 1) = NetworkAdapters_Rec
+			WmiObject.Dispose()
 		Next
+		queryResults.Dispose()
+		query.Dispose()
 
 		' A section with no adapters still gets a placeholder line.
 		If TableTCP = "" Then TableTCP = "          * * * No Data Available * * *" & vbCrLf
