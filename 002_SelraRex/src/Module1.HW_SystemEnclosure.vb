@@ -92,9 +92,19 @@ Partial Public Module Module1
             Single_Rec.LockPresent = ob.Item("LockPresent").ToString
             Single_Rec.SerialNumber = ob.Item("SerialNumber").ToString
             For Each prop In ob.Item("ServicePhilosophy")
-                Single_Rec.ServicePhilosophy = ob.Item("ServicePhilosophy").ToString
+                If Single_Rec.ServicePhilosophy = "" Then
+                    Single_Rec.ServicePhilosophy = ServicePhilosophy_Array(prop)
+                Else
+                    Single_Rec.ServicePhilosophy = Single_Rec.ServicePhilosophy & "," & ServicePhilosophy_Array(prop)
+                End If
             Next
-            Single_Rec.ChassisType = ob.Item("ChassisType").ToString
+            For Each prop In ob.Item("ChassisTypes")
+                If Single_Rec.ChassisType = "" Then
+                    Single_Rec.ChassisType = ChassisTypes_Array(prop)
+                Else
+                    Single_Rec.ChassisType = Single_Rec.ChassisType & "," & ChassisTypes_Array(prop)
+                End If
+            Next
             Single_Rec.Description = ob.Item("Description").ToString
 
             For Each Sql_Line As String In DB_SQL_Enclosures(Single_Rec)
