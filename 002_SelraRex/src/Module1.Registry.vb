@@ -78,6 +78,7 @@ Partial Module Module1
                         End If
                     ElseIf vReg_Key_Type = 3 Or vReg_Key_Type = 4 Then
                         Uvalue = 0
+                        BuffSize = 4
                         RegStatus = RegQueryValueExi(CType(Reg_Handle, IntPtr), ValueName, 0, 0, Uvalue, BuffSize)
                         If RegStatus = 0 Then Get_Reg_Val = Uvalue.ToString
                     End If
@@ -224,17 +225,14 @@ Partial Module Module1
                 SC.Clear()
                 SC64.Clear()
 
-                ' The 32-bit view is always enumerated. The native view is enumerated only on
-                ' 64-bit Windows.
+                ' The 32-bit view and the native view are both always enumerated.
                 Reg_Key = Get_Reg_Handle(HKEY_USERS, The_Key + "\SOFTWARE\Wow6432Node\Microsoft\Windows\CurrentVersion\Uninstall", KEY_EXECUTE, False)
                 If Reg_Key <> 0 Then SC = Enum_Reg_Keys(Reg_Key)
                 RegCloseKey(Reg_Key)
 
-                If IsWindows64() Then
-                    Reg_Key = Get_Reg_Handle(HKEY_USERS, The_Key + "\SOFTWARE\Microsoft\Windows\CurrentVersion\Uninstall", KEY_EXECUTE, False)
-                    If Reg_Key <> 0 Then SC64 = Enum_Reg_Keys(Reg_Key)
-                    RegCloseKey(Reg_Key)
-                End If
+                Reg_Key = Get_Reg_Handle(HKEY_USERS, The_Key + "\SOFTWARE\Microsoft\Windows\CurrentVersion\Uninstall", KEY_EXECUTE, False)
+                If Reg_Key <> 0 Then SC64 = Enum_Reg_Keys(Reg_Key)
+                RegCloseKey(Reg_Key)
 
                 For Each TMP_SCEnum In SC
                     TMP_Reg_Key = TMP_SCEnum
