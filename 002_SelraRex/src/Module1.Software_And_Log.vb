@@ -115,6 +115,8 @@ Partial Public Module Module1
                         ReDim Preserve SW_Rec_Array(SW_Rec_Array.Length)
                     End If
                     SW_Rec_Array(SW_Rec_Array.Length - 1) = Ws
+                Else
+                    RegCloseKey(HKEY_Hdl)
                 End If
             Next subkey
         End If
@@ -176,6 +178,8 @@ Partial Public Module Module1
                     ReDim Preserve SW_Rec_Array(SW_Rec_Array.Length)
                 End If
                 SW_Rec_Array(SW_Rec_Array.Length - 1) = Ws
+            Else
+                RegCloseKey(HKEY_Hdl)
             End If
         Next subkey
 
@@ -263,6 +267,8 @@ Partial Public Module Module1
                             ReDim Preserve SW_Rec_Array(SW_Rec_Array.Length)
                         End If
                         SW_Rec_Array(SW_Rec_Array.Length - 1) = Ws
+                    Else
+                        RegCloseKey(HKEY_Hdl)
                     End If
                 Next SW_Key
 
@@ -332,6 +338,8 @@ Partial Public Module Module1
                             ReDim Preserve SW_Rec_Array(SW_Rec_Array.Length)
                         End If
                         SW_Rec_Array(SW_Rec_Array.Length - 1) = Ws
+                    Else
+                        RegCloseKey(HKEY_Hdl)
                     End If
                 Next SW_Key
             Next subkey
