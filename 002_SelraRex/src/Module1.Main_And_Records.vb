@@ -39,8 +39,7 @@ Partial Public Module Module1
                     If System.IO.File.Exists(HW_Ini) Then
                         System.IO.File.SetLastWriteTimeUtc(HW_Ini, DateTime.UtcNow)
                     End If
-                Case "/USERAFFINITY"
-                Case "/SYSTEMAFFINITY"
+                Case "/USERAFFINITY", "/SYSTEMAFFINITY"
                     If System.IO.File.Exists(USERAFFINITY_Ini) Then
                         System.IO.File.SetLastWriteTimeUtc(USERAFFINITY_Ini, DateTime.UtcNow)
                     End If
@@ -263,8 +262,7 @@ Partial Public Module Module1
                     Catch ex As Exception
                         Log(ex.Message)
                     End Try
-                Case "/USERAFFINITY"
-                Case "/SYSTEMAFFINITY"
+                Case "/USERAFFINITY", "/SYSTEMAFFINITY"
                     System_Rec = Nothing
 
                     ' When no logons are returned, nothing is written, neither to the database nor

@@ -44,11 +44,17 @@ Public Class SwitchTests
     End Sub
 
     <Fact>
-    Public Sub SYSTEMAFFINITY_without_users_writes_nothing()
+    Public Sub SYSTEMAFFINITY_and_USERAFFINITY_without_users_write_nothing()
         Dim Log As String = Agent.Run(Root, "/SYSTEMAFFINITY")
         Assert.Contains("Get_Users_Logon", Log)
         Assert.DoesNotContain("Get connection string", Log)
         Assert.Contains("Finish", Log)
+        ' /USERAFFINITY does the same, and stamps the same ini.
+        Dim Ini As String = Root & "/pf/solmeren-deploy/Inventory/SYSTEMAFFINITY.Ini"
+        File.WriteAllText(Ini, "")
+        File.SetLastWriteTimeUtc(Ini, New DateTime(2020, 1, 1))
+        Assert.Contains("Get_Users_Logon", Agent.Run(Root, "/USERAFFINITY"))
+        Assert.True(File.GetLastWriteTimeUtc(Ini).Year > 2020)
     End Sub
 
     <Fact>
