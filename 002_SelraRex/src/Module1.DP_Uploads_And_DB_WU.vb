@@ -103,41 +103,43 @@ Partial Public Module Module1
                 HTTP_WebRequest.ClientCertificates.Add(The_Client_Certificate)
                 HTTP_WebRequest.Credentials = System.Net.CredentialCache.DefaultCredentials
 
-                Dim Request_Stream As Stream = HTTP_WebRequest.GetRequestStream()
+                Using Request_Stream As Stream = HTTP_WebRequest.GetRequestStream()
 
 
-                Dim formItem As String = String.Format("DomainName={0}&SystemName={1}&UserName={2}", DomainName, MachineName, UserName)
-                Dim formItemBytes = Encoding.UTF8.GetBytes(formItem)
-                Request_Stream.Write(beginBoundary, 0, beginBoundary.Length)
-                Request_Stream.Write(formItemBytes, 0, formItemBytes.Length)
-
-                If File.Exists(FilePath & "\Payload.Zip") Then
-                    Dim Bytes_Read As Integer = 0
-                    Dim buffer As Byte() = New Byte(2047) {}
-
-                    Dim headerTemplate As String = "Content-Disposition: form-data; name=""{0}""; filename=""{1}""" + vbCrLf & "Content-Type: application/zip" + vbCrLf + vbCrLf
-
-                    Dim header = String.Format(headerTemplate, "The_Payload", "Payload.Zip")
-
-                    Dim headerByte = Encoding.UTF8.GetBytes(header)
-
+                    Dim formItem As String = String.Format("DomainName={0}&SystemName={1}&UserName={2}", DomainName, MachineName, UserName)
+                    Dim formItemBytes = Encoding.UTF8.GetBytes(formItem)
                     Request_Stream.Write(beginBoundary, 0, beginBoundary.Length)
-                    Request_Stream.Write(headerByte, 0, headerByte.Length)
+                    Request_Stream.Write(formItemBytes, 0, formItemBytes.Length)
 
-                    ' Copied in 2048-byte chunks so the zip is never held whole in memory. For
-                    ' example, 5000 bytes go as 2048, 2048 and 904, and a read of 0 ends the loop.
-                    Dim Payload_File As New FileStream(FilePath & "\Payload.Zip", FileMode.Open, FileAccess.Read)
-                    Bytes_Read = Payload_File.Read(buffer, 0, buffer.Length)
+                    If File.Exists(FilePath & "\Payload.Zip") Then
+                        Dim Bytes_Read As Integer = 0
+                        Dim buffer As Byte() = New Byte(2047) {}
 
-                    While Bytes_Read <> 0
-                        Request_Stream.Write(buffer, 0, Bytes_Read)
-                        Bytes_Read = Payload_File.Read(buffer, 0, buffer.Length)
-                    End While
-                    Payload_File.Close()
-                End If
+                        Dim headerTemplate As String = "Content-Disposition: form-data; name=""{0}""; filename=""{1}""" + vbCrLf & "Content-Type: application/zip" + vbCrLf + vbCrLf
 
-                Request_Stream.Write(endBoundary, 0, endBoundary.Length)
-                Request_Stream.Close()
+                        Dim header = String.Format(headerTemplate, "The_Payload", "Payload.Zip")
+
+                        Dim headerByte = Encoding.UTF8.GetBytes(header)
+
+                        Request_Stream.Write(beginBoundary, 0, beginBoundary.Length)
+                        Request_Stream.Write(headerByte, 0, headerByte.Length)
+
+                        ' Copied in 2048-byte chunks so the zip is never held whole in memory. For
+                        ' example, 5000 bytes go as 2048, 2048 and 904, and a read of 0 ends the loop.
+                        Using Payload_File As New FileStream(FilePath & "\Payload.Zip", FileMode.Open, FileAccess.Read)
+                            Bytes_Read = Payload_File.Read(buffer, 0, buffer.Length)
+
+                            While Bytes_Read <> 0
+                                Request_Stream.Write(buffer, 0, Bytes_Read)
+                                Bytes_Read = Payload_File.Read(buffer, 0, buffer.Length)
+                            End While
+                            Payload_File.Close()
+                        End Using
+                    End If
+
+                    Request_Stream.Write(endBoundary, 0, endBoundary.Length)
+                    Request_Stream.Close()
+                End Using
 
                 Dim Data As String
 
@@ -147,6 +149,7 @@ Partial Public Module Module1
 
                 Dim The_Reader As New StreamReader(The_Response_Stream)
                 Data = The_Reader.ReadToEnd()
+                The_Reader.Close()
 
                 DP_File_Put = True
 
@@ -183,11 +186,11 @@ Partial Public Module Module1
 
                 Dim SW_XML As String = XML.structToXML(UR)
 
-                Dim strPost As String = String.Format("DomainName={0}&SystemName={1}&UserName={2}&XML={3}", DomainName, MachineName, UserName, SW_XML)
+                Dim strPost As String = String.Format("DomainName={0}&SystemName={1}&UserName={2}&XML={3}", WebUtility.UrlEncode(DomainName), WebUtility.UrlEncode(MachineName), WebUtility.UrlEncode(UserName), WebUtility.UrlEncode(SW_XML))
 
                 Dim Ascii_Encoding As New ASCIIEncoding()
-                ' ASCIIEncoding turns every non-ASCII character, for example in a user or machine
-                ' name, into "?". ContentLength below is the byte count after that change.
+                ' UrlEncode leaves only ASCII characters (others become their UTF-8 bytes as %XX), so
+                ' ContentLength below is the length of strPost.
                 Dim postData As Byte() = Ascii_Encoding.GetBytes(strPost)
 
                 Dim Request As HttpWebRequest = WebRequest.Create(URL)
@@ -210,6 +213,7 @@ Partial Public Module Module1
 
                 Dim The_Reader As New StreamReader(The_Response_Stream)
                 Dim Data As String = The_Reader.ReadToEnd()
+                Response.Close()
                 DP_SystemAffinity = True
                 Log("DP_SystemAffinity OK : " & Data)
 
@@ -260,6 +264,7 @@ Partial Public Module Module1
 
                 Dim The_Reader As New StreamReader(The_Response_Stream)
                 DP_LatestNewsUTC = The_Reader.ReadToEnd()
+                Response.Close()
 
             Catch ex As Exception
                 ' On failure the exception text is returned in place of the server reply, so
@@ -289,13 +294,14 @@ Partial Public Module Module1
                 Dim SW_XML As String = XML.structToXML(SW)
                 Dim FE_XML As String = XML.structToXML(FE)
 
-                Dim strPost As String = String.Format("DomainName={0}&SystemName={1}&UserName={2}&XML_SW={3}&XML_Feature={4}", DomainName, MachineName, UserName, SW_XML, FE_XML)
+                Dim strPost As String = String.Format("DomainName={0}&SystemName={1}&UserName={2}&XML_SW={3}&XML_Feature={4}", WebUtility.UrlEncode(DomainName), WebUtility.UrlEncode(MachineName), WebUtility.UrlEncode(UserName), WebUtility.UrlEncode(SW_XML), WebUtility.UrlEncode(FE_XML))
 
                 Dim Ascii_Encoding As New ASCIIEncoding()
                 Dim postData As Byte() = Ascii_Encoding.GetBytes(strPost)
 
                 Dim Request As HttpWebRequest = WebRequest.Create(URL)
                 Request.ClientCertificates.Add(The_Client_Certificate)
+                Request.Credentials = CredentialCache.DefaultCredentials
                 Request.Method = "POST"
                 Request.ContentType = "application/x-www-form-urlencoded"
                 Request.ContentLength = postData.Length
@@ -311,6 +317,7 @@ Partial Public Module Module1
 
                 Dim The_Reader As New StreamReader(The_Response_Stream)
                 Dim Data As String = The_Reader.ReadToEnd()
+                Response.Close()
                 DP_SW = True
                 Log("DP_SW OK : " & Data)
 
@@ -341,7 +348,7 @@ Partial Public Module Module1
 
                 Dim SW_XML As String = XML.structToXML(HW)
 
-                Dim strPost As String = String.Format("DomainName={0}&SystemName={1}&UserName={2}&XML_HW={3}", DomainName, MachineName, UserName, SW_XML)
+                Dim strPost As String = String.Format("DomainName={0}&SystemName={1}&UserName={2}&XML_HW={3}", WebUtility.UrlEncode(DomainName), WebUtility.UrlEncode(MachineName), WebUtility.UrlEncode(UserName), WebUtility.UrlEncode(SW_XML))
 
                 Dim Ascii_Encoding As New ASCIIEncoding()
                 Dim postData As Byte() = Ascii_Encoding.GetBytes(strPost)
@@ -364,6 +371,7 @@ Partial Public Module Module1
 
                 Dim The_Reader As New StreamReader(The_Response_Stream)
                 Dim Data As String = The_Reader.ReadToEnd()
+                Response.Close()
                 DP_HW = True
                 Log("DP_HW OK : " & Data)
 
@@ -447,7 +455,7 @@ Partial Public Module Module1
 
                 Dim SW_XML As String = XML.structToXML(W)
 
-                Dim strPost As String = String.Format("DomainName={0}&SystemName={1}&UserName={2}&XML_WU={3}", DomainName, MachineName, UserName, SW_XML)
+                Dim strPost As String = String.Format("DomainName={0}&SystemName={1}&UserName={2}&XML_WU={3}", WebUtility.UrlEncode(DomainName), WebUtility.UrlEncode(MachineName), WebUtility.UrlEncode(UserName), WebUtility.UrlEncode(SW_XML))
 
                 Dim Ascii_Encoding As New ASCIIEncoding()
                 Dim postData As Byte() = Ascii_Encoding.GetBytes(strPost)
@@ -470,6 +478,7 @@ Partial Public Module Module1
 
                 Dim The_Reader As New StreamReader(The_Response_Stream)
                 Dim Data As String = The_Reader.ReadToEnd()
+                Response.Close()
                 DP_WU = True
                 Log("DP_WU OK : " & Data)
 
@@ -497,7 +506,7 @@ Partial Public Module Module1
 
                 Dim SW_XML As String = XML.structToXML(T)
 
-                Dim strPost As String = String.Format("DomainName={0}&SystemName={1}&UserName={2}&XML_TASKS={3}", DomainName, MachineName, UserName, SW_XML)
+                Dim strPost As String = String.Format("DomainName={0}&SystemName={1}&UserName={2}&XML_TASKS={3}", WebUtility.UrlEncode(DomainName), WebUtility.UrlEncode(MachineName), WebUtility.UrlEncode(UserName), WebUtility.UrlEncode(SW_XML))
 
                 Dim Ascii_Encoding As New ASCIIEncoding()
                 Dim postData As Byte() = Ascii_Encoding.GetBytes(strPost)
@@ -520,6 +529,7 @@ Partial Public Module Module1
 
                 Dim The_Reader As New StreamReader(The_Response_Stream)
                 Dim Data As String = The_Reader.ReadToEnd()
+                Response.Close()
                 DP_TASKS = True
                 Log("DP_Tasks OK : " & Data)
 
@@ -761,7 +771,7 @@ Partial Public Module Module1
 
 
         Try
-            Dim Format As String = "yyyymmdd"
+            Dim Format As String = "yyyyMMdd"
             Dim Parsed_Date As DateTime
 
             ' A Deadline that fails this parse is stored as an empty string instead of the raw
