@@ -306,7 +306,7 @@ Partial Public Module Module1
             End If
 
         End If
-        Dim format As String = "yyyymmdd"
+        Dim format As String = "yyyyMMdd"
         Dim dateResult As Date
         ' An InstallDate that does not parse exactly with this format is stored as an empty
         ' string. A valid one is stored as the original text, not as dateResult.
@@ -451,7 +451,7 @@ Partial Public Module Module1
         End If
         Dim ParentSoftware_ID As Integer
         Dim Systems_Software_ID As Integer
-        Dim format As String = "yyyymmdd"
+        Dim format As String = "yyyyMMdd"
         Dim dateResult As Date
         If Not Date.TryParseExact(SW.InstallDate, format, New System.Globalization.CultureInfo("en-US"), System.Globalization.DateTimeStyles.None, dateResult) Then
             SW.InstallDate = ""
@@ -545,7 +545,7 @@ Partial Public Module Module1
                 SQL_Command.CommandText = "Select Systems_Software_Updates_ID FROM Systems_Software_Updates WHERE " _
                         & "Systems_ID='" & Systems_ID.ToString _
                         & "' AND Software_ID='" & SW.Software_ID.ToString _
-                        & "' AND Systems_Software_ID='" & SW.Systems_Software_ID.ToString _
+                        & "' AND Systems_Software_ID='" & Systems_Software_ID.ToString _
                         & "'"
                 SQL_Datareader = SQL_Command.ExecuteReader
 
@@ -634,7 +634,7 @@ Partial Public Module Module1
                 SQL_Command.CommandText = "Select Systems_Software_Updates_ID FROM Systems_Software_Updates WHERE " _
                         & "Systems_ID='" & Systems_ID.ToString _
                         & "' AND Software_ID='" & SW.Software_ID.ToString _
-                        & "' AND Systems_Software_ID='" & SW.Systems_Software_ID.ToString _
+                        & "' AND Systems_Software_ID='" & Systems_Software_ID.ToString _
                         & "'"
                 SQL_Datareader = SQL_Command.ExecuteReader
 
