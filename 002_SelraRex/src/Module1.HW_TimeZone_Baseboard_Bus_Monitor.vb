@@ -41,7 +41,8 @@ Partial Public Module Module1
 
         'Collect data using Windows Management Instrumentation (WMI)
         Dim objWMIService As New ManagementObjectSearcher("Select * from Win32_TimeZone")
-        For Each objItem As ManagementBaseObject In objWMIService.Get
+        Dim objResults As ManagementObjectCollection = objWMIService.Get
+        For Each objItem As ManagementBaseObject In objResults
             AtLeastOneProcessed = True
 
             Str = Str & GetTableHeader()
@@ -117,6 +118,8 @@ Partial Public Module Module1
 
             Str = Str & GetTableFooter()
         Next
+        objResults.Dispose()
+        objWMIService.Dispose()
 
         ' An empty result set replaces the buffer with a placeholder line, so the page is never
         ' written without a body.
