@@ -357,7 +357,7 @@ Partial Module Module1
             Str = Str & GetRow("BlockSize", objItem("BlockSize").ToString)
             Str = Str & GetRow("Access", Access(objItem("Access")))
             Str = Str & GetRow("Config Manager Error Code", Config_Manager_Error_Code(objItem("ConfigManagerErrorCode")))
-            Str = Str & GetRow("Error Description", Access(objItem("ErrorDescription")))
+            Str = Str & GetRow("Error Description", objItem("ErrorDescription").ToString)
             Str = Str & GetRow("Error Information", Error_Information(objItem("ErrorInfo")))
             Str = Str & GetRow("Error Methodology", objItem("ErrorMethodology").ToString)
             Str = Str & GetRow("Error Time", objItem("ErrorTime").ToString)
@@ -453,11 +453,11 @@ Partial Module Module1
             Str = Str & GetRow("Model", objItem("Model").ToString)
             Str = Str & GetRow("Tag", objItem("Tag").ToString)
             Str = Str & GetRow("Version", objItem("Version").ToString)
-            Str = Str & GetRow("Part Number", PartNumber_DeviceType_SKUNumber(objItem("PartNumber")))
+            Str = Str & GetRow("Part Number", objItem("PartNumber").ToString)
             ' DeviceType is shown through the code table. A code above 10 raises an error, and the
             ' row is then skipped.
             Str = Str & GetRow("Device Type", PartNumber_DeviceType_SKUNumber(objItem("DeviceType")))
-            Str = Str & GetRow("SKU Number", PartNumber_DeviceType_SKUNumber(objItem("SKU")))
+            Str = Str & GetRow("SKU Number", objItem("SKU").ToString)
 
             Str = Str & GetTableFooter()
 
