@@ -142,8 +142,9 @@ Partial Public Module Module1
         Str = ""
         Dim dataexists As Boolean = False
         Dim objSearcher As New System.Management.ManagementObjectSearcher("Select * from Win32_PortConnector")
+        Dim objResults As ManagementObjectCollection = objSearcher.Get
         Dim obj As ManagementBaseObject
-        For Each obj In objSearcher.Get
+        For Each obj In objResults
             dataexists = True
             Str = Str & GetTableHeader()
             ' Description is shown only when it differs from Name, so the same text is not printed
@@ -171,6 +172,8 @@ Partial Public Module Module1
             Str = Str & GetRow("Internal Reference Designator", obj("InternalReferenceDesignator").ToString())
             Str = Str & GetTableFooter()
         Next
+        objResults.Dispose()
+        objSearcher.Dispose()
         ' With no instances at all, the whole body is this placeholder line instead of an empty
         ' table.
         If dataexists = False Then
@@ -193,8 +196,9 @@ Partial Public Module Module1
         ' Each instance is one resolution setting the adapter supports, so each gets its own
         ' table.
         Dim objSearcher As New System.Management.ManagementObjectSearcher("Select * from CIM_VideoControllerResolution")
+        Dim objResults As ManagementObjectCollection = objSearcher.Get
         Dim obj As ManagementBaseObject
-        For Each obj In objSearcher.Get
+        For Each obj In objResults
             dataexists = True
             Str = Str & GetTableHeader()
             Str = Str & GetRow("Setting ID", obj("SettingID").ToString())
@@ -205,6 +209,8 @@ Partial Public Module Module1
             Str = Str & GetRow("Scan Mode", obj("ScanMode").ToString())
             Str = Str & GetTableFooter()
         Next
+        objResults.Dispose()
+        objSearcher.Dispose()
 
         ' With no instances at all, the whole body is this placeholder line instead of an empty
         ' table.
