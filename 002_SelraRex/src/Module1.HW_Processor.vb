@@ -265,9 +265,11 @@ Partial Public Module Module1
         ' Returns one object per processor the management interface reports, so a multi-socket
         ' machine gives several tables and records.
         Dim searcher As New ManagementObjectSearcher("Select * from Win32_Processor")
-        For Each Item As ManagementBaseObject In searcher.Get
+        Dim results As ManagementObjectCollection = searcher.Get
+        For Each Item As ManagementBaseObject In results
             ' Set inside the loop, so it stays False only when the query returns no processors.
             flgExists = True
+            tmp_Processor_Rec = New Processor_Type
             tmp_Processor_Rec.Name = Item("Name").ToString
             ' Set to "" before reading so the field is not Nothing even if the read below fails.
             ' The check at the end of the loop then still counts this slot as filled.
@@ -368,6 +370,8 @@ Partial Public Module Module1
             ' the first processor.
             System_Rec.Processor_Rec_Array(System_Rec.Processor_Rec_Array.Length - 1) = tmp_Processor_Rec
         Next
+        results.Dispose()
+        searcher.Dispose()
         If flgExists = False Then
             ' Replaces the whole page body with a marker line when no processor was returned.
             ' Chr(42) is "*" and Chr(32) is a space, which gives "* * * No Data Available * * *"
