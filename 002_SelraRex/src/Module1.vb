@@ -231,7 +231,7 @@ Partial Module Module1
             sBuffer = Space(iBufferSize)
             iBufferSize = Len(sBuffer)
             rc = GetPrivateProfileString(sSection, sKeyName, sDefValue, sBuffer, iBufferSize, sInifile)
-        Loop Until (iBufferSize + 2) > rc Or rc = 0
+        Loop Until rc < (iBufferSize - 1) Or rc = 0
 
         If rc > 0 Then
             ' rc counts only the real characters, so Left$ removes the trailing space padding of
@@ -461,6 +461,7 @@ Partial Module Module1
         Dim SQLDataReader As SqlDataReader
         Dim SQLCmd As SqlCommand = SQL_Connection.CreateCommand
         Try
+            SQLCmd.Transaction = SQL_Transaction
             SQLCmd.CommandText = "SELECT AD_Description FROM [Systems] WHERE System_Name=@System_Name"
             SQLCmd.Parameters.AddWithValue("@System_Name", If(SystemName, ""))
             SQLDataReader = SQLCmd.ExecuteReader()
@@ -488,6 +489,7 @@ Partial Module Module1
             SQL_Datareader.Close()
         Catch ex As Exception
             Log("DB_Get_Version: " & ex.Message)
+            If SQL_Datareader IsNot Nothing Then SQL_Datareader.Close()
             DB_Get_Version = -1
             Exit Function
         End Try
@@ -552,6 +554,7 @@ Partial Module Module1
                 Log("SQL : " & SQL_Query)
                 Log("SQL Error: " & ex.Message)
             End If
+            If SQL_Datareader IsNot Nothing Then SQL_Datareader.Close()
         End Try
         SQL_Transaction.Commit()
         SQL_Transaction = SQL_Connection.BeginTransaction(IsolationLevel.Snapshot)
@@ -606,6 +609,7 @@ Partial Module Module1
                 SQL_Datareader.Close()
             Catch ex As Exception
                 rvalue = "0"
+                If SQL_Datareader IsNot Nothing Then SQL_Datareader.Close()
             End Try
 
         End If
@@ -648,6 +652,7 @@ Partial Module Module1
             SQL_Datareader.Close()
         Catch ex As Exception
             Log("DB_DO_Tasks: " & ex.Message)
+            If SQL_Datareader IsNot Nothing Then SQL_Datareader.Close()
             DB_DO_Tasks = 0
             Exit Function
         End Try

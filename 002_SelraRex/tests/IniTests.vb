@@ -1,6 +1,7 @@
 ''' <summary>
 ''' The agent's INI path under Mono (stubs/win32): Write_Schedule creates the folders and a new
-''' inventory.ini under a backslash path, and Get_Ini reads the key back or gives the default.
+''' inventory.ini under a backslash path, and Get_Ini reads the key back, whole past its first
+''' 4096-character buffer, or gives the default.
 ''' </summary>
 Public Class IniTests
 
@@ -13,6 +14,8 @@ Public Class IniTests
         Assert.True(File.Exists(Ini.Replace("\", "/")))
         Assert.Equal("127.0.0.1", SelraRex.Module1.Get_Ini("inventory", "NET_IP", "", Ini))
         Assert.Equal("none", SelraRex.Module1.Get_Ini("Inventory", "Net_IP_Subnet", "none", Ini))
+        SelraRex.Module1.Write_Schedule("ChassisTypes", New String("x"c, 5000))
+        Assert.Equal(5000, SelraRex.Module1.Get_Ini("Inventory", "ChassisTypes", "", Ini).Length)
         File.Delete(Ini.Replace("\", "/"))
     End Sub
 
