@@ -390,20 +390,20 @@ Partial Module Module1
 
         Dim OutFile As String
         ' Codes 1 to 7 have text. Index 0 and codes 8 to 10 are empty.
-        Dim PartNumber_DeviceType_SKUNumber(10) As String
+        Dim Device_Type(10) As String
         Dim objWMI As System.Management.ManagementObjectSearcher
         Dim objItem As System.Management.ManagementBaseObject
         Dim DataFound As Boolean
         Dim Item_Rec As OnboardDevices_Type
 
         OutFile = Outfile_HWDir() & "\OnboardDevices.Html"
-        PartNumber_DeviceType_SKUNumber(1) = "Other"
-        PartNumber_DeviceType_SKUNumber(2) = "Unknown"
-        PartNumber_DeviceType_SKUNumber(3) = "Video"
-        PartNumber_DeviceType_SKUNumber(4) = "SCSI Controller"
-        PartNumber_DeviceType_SKUNumber(5) = "Ethernet"
-        PartNumber_DeviceType_SKUNumber(6) = "Token Ring"
-        PartNumber_DeviceType_SKUNumber(7) = "Sound"
+        Device_Type(1) = "Other"
+        Device_Type(2) = "Unknown"
+        Device_Type(3) = "Video"
+        Device_Type(4) = "SCSI Controller"
+        Device_Type(5) = "Ethernet"
+        Device_Type(6) = "Token Ring"
+        Device_Type(7) = "Sound"
         Call DisplayOutputHeader(OutFile, "Onboard Devices")
 
         Str = ""
@@ -456,7 +456,7 @@ Partial Module Module1
             Str = Str & GetRow("Part Number", objItem("PartNumber").ToString)
             ' DeviceType is shown through the code table. A code above 10 raises an error, and the
             ' row is then skipped.
-            Str = Str & GetRow("Device Type", PartNumber_DeviceType_SKUNumber(objItem("DeviceType")))
+            Str = Str & GetRow("Device Type", Device_Type(objItem("DeviceType")))
             Str = Str & GetRow("SKU Number", objItem("SKU").ToString)
 
             Str = Str & GetTableFooter()
