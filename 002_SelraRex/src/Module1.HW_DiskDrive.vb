@@ -77,15 +77,15 @@ Partial Public Module Module1
         ErrorArray(31) = "Device is not working properly. Windows cannot load the required device drivers."
 
         ' Description for PowerManagementCapabilities
-        Dim Str2(8) As String
-        Str2(0) = "Unknown"
-        Str2(1) = "Not Supported"
-        Str2(2) = "Disabled"
-        Str2(3) = "Enabled - The power management features are currently enabled but the exact feature set is unknown or the information is unavailable."
-        Str2(4) = "Power Saving Modes Entered Automatically - The device can change its power state based on usage or other criteria."
-        Str2(5) = "Power State Settable"
-        Str2(6) = "Power Cycling Supported"
-        Str2(7) = "Timed Power-On Supported"
+        Dim PowerManagementArray(8) As String
+        PowerManagementArray(0) = "Unknown"
+        PowerManagementArray(1) = "Not Supported"
+        PowerManagementArray(2) = "Disabled"
+        PowerManagementArray(3) = "Enabled - The power management features are currently enabled but the exact feature set is unknown or the information is unavailable."
+        PowerManagementArray(4) = "Power Saving Modes Entered Automatically - The device can change its power state based on usage or other criteria."
+        PowerManagementArray(5) = "Power State Settable"
+        PowerManagementArray(6) = "Power Cycling Supported"
+        PowerManagementArray(7) = "Timed Power-On Supported"
 
 
         DisplayOutputHeader(FName, "Logical storage devices")
@@ -233,7 +233,7 @@ Partial Public Module Module1
 
             For Each PowerManagementCapabilities_Rec In DiskDriveObject("PowerManagementCapabilities")
                 ' Only values 0 to 7 have text; the value 8 gives an empty string.
-                Str = Str & GetRow("PowerManagementCapabilities", Str2(CInt(PowerManagementCapabilities_Rec)))
+                Str = Str & GetRow("PowerManagementCapabilities", PowerManagementArray(CInt(PowerManagementCapabilities_Rec)))
             Next
 
             Str = Str & GetRow("PowerManagementSupported", DiskDriveObject("PowerManagementSupported").ToString)

@@ -357,8 +357,8 @@ Partial Public Module Module1
             Str &= GetTableFooter()
             ' Insert statements are added after the DELETE queued above, so running the queue in
             ' order replaces the old rows.
-            For Each Str1 As String In DB_SQL_Processors(tmp_Processor_Rec)
-                Sql_Str.Add(Str1)
+            For Each Sql_Line As String In DB_SQL_Processors(tmp_Processor_Rec)
+                Sql_Str.Add(Sql_Line)
             Next
 
             ' The first processor reuses slot 0 from the initial ReDim. Each later one grows the

@@ -39,7 +39,7 @@ Partial Public Module Module1
 
         Dim outfile As String
         Dim page_title As String
-        Dim Str2 As String
+        Dim Sql_Line As String
 
         outfile = String.Concat(Outfile_HWDir, "\SoundCard.Html")
 
@@ -162,8 +162,8 @@ Partial Public Module Module1
             Rec.ProductName = objItem("ProductName").ToString
 
             '  Sound Cards Table
-            For Each Str2 In DB_SQL_SoundCards(Rec)
-                Sql_Str.Add(Str2)
+            For Each Sql_Line In DB_SQL_SoundCards(Rec)
+                Sql_Str.Add(Sql_Line)
             Next
 
             '  .Name
