@@ -48,7 +48,7 @@ Partial Public Module Module1
         ChassisTypes_Array(13) = "All in One"
         ChassisTypes_Array(14) = "Sub Notebook"
         ChassisTypes_Array(15) = "Space-Saving"
-        ChassisTypes_Array(KEY_NOTIFY) = "Lunch Box"
+        ChassisTypes_Array(16) = "Lunch Box"
         ChassisTypes_Array(17) = "Main System Chassis"
         ChassisTypes_Array(18) = "Expansion Chassis"
         ChassisTypes_Array(19) = "SubChassis"

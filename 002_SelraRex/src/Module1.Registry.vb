@@ -56,19 +56,17 @@ Partial Module Module1
         If Reg_Handle <> 0 Then
             BuffSize = 65535
             Buff = Space(BuffSize)
-            ' The first call only finds the value's type and size, using a 65535 buffer. Status
-            ' 234 is ERROR_MORE_DATA.
+            ' The first call only finds the value's type and size, using a 65535 buffer.
             RegStatus = RegQueryValueEx(CType(Reg_Handle, IntPtr), ValueName, 0, vReg_Key_Type, Buff, BuffSize)
 
-            If RegStatus = 234 Or RegStatus = 0 Then
+            If RegStatus = ERROR_MORE_DATA Or RegStatus = 0 Then
                 ' BuffSize now holds the size reported by the first call, so the buffer is
                 ' reallocated to it before the typed read.
                 Buff = Space(BuffSize)
 
                 If RegStatus = 0 Then
-                    ' Types 1 and 2 are REG_SZ and REG_EXPAND_SZ. Expandable strings come back
-                    ' unexpanded.
-                    If vReg_Key_Type = 1 Or vReg_Key_Type = 2 Then
+                    ' Expandable strings come back unexpanded.
+                    If vReg_Key_Type = REG_SZ Or vReg_Key_Type = REG_EXPAND_SZ Then
                         RegStatus = RegQueryValueEx(CType(Reg_Handle, IntPtr), ValueName, 0, 0, Buff, BuffSize)
                         If RegStatus = 0 Then
                             ' The data includes the terminating null and may leave padding, so
@@ -76,7 +74,7 @@ Partial Module Module1
                             Buff = Buff.Replace(vbNullChar, "")
                             Get_Reg_Val = Buff.Trim
                         End If
-                    ElseIf vReg_Key_Type = 3 Or vReg_Key_Type = 4 Then
+                    ElseIf vReg_Key_Type = REG_BINARY Or vReg_Key_Type = REG_DWORD Then
                         Uvalue = 0
                         BuffSize = 4
                         RegStatus = RegQueryValueExi(CType(Reg_Handle, IntPtr), ValueName, 0, 0, Uvalue, BuffSize)
