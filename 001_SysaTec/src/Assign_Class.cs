@@ -812,7 +812,7 @@ public partial class Assign_Class : UserControl
     {
         // Rows are renumbered 100, 200, 300, ... in display order. This leaves 99 free slots
         // between neighbours for later midpoint inserts.
-        int num = 100;
+        int Next_Index = 100;
         IEnumerator enumerator = default;
         try
         {
@@ -824,11 +824,11 @@ public partial class Assign_Class : UserControl
                 // before the cell is overwritten. It is then saved under the new one. Reversing
                 // these two steps would leave the old entry behind in the INI.
                 Save_Data.Delete_Task_Assignment(System_task, Task_Select.Text, Conversions.ToString(DGV[1, dataGridViewRow.Index].Value), Conversions.ToString(DGV[3, dataGridViewRow.Index].Value), Operators.ConditionalCompareObjectEqual(DGV[0, dataGridViewRow.Index].Value, "ALLOW", TextCompare: true), Conversions.ToInteger(DGV[4, dataGridViewRow.Index].Value));
-                DGV[4, dataGridViewRow.Index].Value = num;
+                DGV[4, dataGridViewRow.Index].Value = Next_Index;
                 Save_Data.Save_Task_Assignment(System_task, Task_Select.Text, Conversions.ToString(DGV[1, dataGridViewRow.Index].Value), Conversions.ToString(DGV[3, dataGridViewRow.Index].Value), Operators.ConditionalCompareObjectEqual(DGV[0, dataGridViewRow.Index].Value, "ALLOW", TextCompare: true), Conversions.ToInteger(DGV[4, dataGridViewRow.Index].Value));
                 // Checked arithmetic, so an overflowing index throws OverflowException rather than
                 // wrapping to a negative number that would sort first.
-                num = checked(num + 100);
+                Next_Index = checked(Next_Index + 100);
             }
         }
         finally
@@ -844,9 +844,9 @@ public partial class Assign_Class : UserControl
     {
         IEnumerator enumerator = default;
         // Required minimum difference between consecutive indexes; see the check below.
-        int num = 2;
-        int num2 = 0;
-        bool flag = false;
+        int Min_Gap = 2;
+        int Previous_Index = 0;
+        bool Needs_ReIndex = false;
         try
         {
             enumerator = ((IEnumerable)DGV.Rows).GetEnumerator();
@@ -857,12 +857,12 @@ public partial class Assign_Class : UserControl
                 // midpoint insert. Indexes 100,101 fail (101 < 102), which triggers a full
                 // renumbering. Indexes 100,102 pass. The first row is not checked against
                 // anything.
-                if (dataGridViewRow.Index != 0 && Operators.ConditionalCompareObjectLess(dataGridViewRow.Cells[4].Value, checked(num2 + num), TextCompare: true))
+                if (dataGridViewRow.Index != 0 && Operators.ConditionalCompareObjectLess(dataGridViewRow.Cells[4].Value, checked(Previous_Index + Min_Gap), TextCompare: true))
                 {
-                    flag = true;
+                    Needs_ReIndex = true;
                     break;
                 }
-                num2 = Conversions.ToInteger(DGV[4, dataGridViewRow.Index].Value);
+                Previous_Index = Conversions.ToInteger(DGV[4, dataGridViewRow.Index].Value);
             }
         }
         finally
@@ -872,7 +872,7 @@ public partial class Assign_Class : UserControl
                 (enumerator as IDisposable).Dispose();
             }
         }
-        if (flag)
+        if (Needs_ReIndex)
         {
             ReIndex();
         }
@@ -993,42 +993,42 @@ public partial class Assign_Class : UserControl
 
     public void Load_Assignments_Task()
     {
-        ListView listView = new ListView();
-        ListView listView2;
+        ListView Task_ListView = new ListView();
+        ListView Schedule_Obj_ListView;
         if (System_task)
         {
-            listView2 = MyProject.Forms.SOLMEREN_Deploy_Form.Schedule_Object_System_Panel.Schedule_Obj_ListView;
-            listView = MyProject.Forms.SOLMEREN_Deploy_Form.Tasks_System_Panel.Task_ListView;
+            Schedule_Obj_ListView = MyProject.Forms.SOLMEREN_Deploy_Form.Schedule_Object_System_Panel.Schedule_Obj_ListView;
+            Task_ListView = MyProject.Forms.SOLMEREN_Deploy_Form.Tasks_System_Panel.Task_ListView;
         }
         else
         {
-            listView2 = MyProject.Forms.SOLMEREN_Deploy_Form.Schedule_Object_User_Panel.Schedule_Obj_ListView;
-            listView = MyProject.Forms.SOLMEREN_Deploy_Form.Tasks_User_Panel.Task_ListView;
+            Schedule_Obj_ListView = MyProject.Forms.SOLMEREN_Deploy_Form.Schedule_Object_User_Panel.Schedule_Obj_ListView;
+            Task_ListView = MyProject.Forms.SOLMEREN_Deploy_Form.Tasks_User_Panel.Task_ListView;
         }
 
         Task_Select.Items.Clear();
         Task_Select.Text = "";
 
-        int num = checked(listView.Items.Count - 1);
-        for (int num2 = 0; num2 <= num; num2 = checked(num2 + 1))
+        int Last_Task_Index = checked(Task_ListView.Items.Count - 1);
+        for (int Task_Index = 0; Task_Index <= Last_Task_Index; Task_Index = checked(Task_Index + 1))
         {
-            string text = listView.Items[num2].Text;
-            Task_Select.Items.Add(text);
+            string Task_Name = Task_ListView.Items[Task_Index].Text;
+            Task_Select.Items.Add(Task_Name);
         }
 
         // Task_Select is sorted, so the first task of the source list is not always its first
         // item.
         if (Operators.CompareString(Task_Select.Text, "", TextCompare: true) == 0 & Task_Select.Items.Count != 0)
         {
-            Task_Select.Text = listView.Items[0].Text;
+            Task_Select.Text = Task_ListView.Items[0].Text;
         }
 
         // The object choices come from the schedule object list of the same kind (system or user).
         Objects.Clear();
-        int num3 = checked(listView2.Items.Count - 1);
-        for (int num4 = 0; num4 <= num3; num4 = checked(num4 + 1))
+        int Last_Object_Index = checked(Schedule_Obj_ListView.Items.Count - 1);
+        for (int Object_Index = 0; Object_Index <= Last_Object_Index; Object_Index = checked(Object_Index + 1))
         {
-            Objects.Add(listView2.Items[num4].Text);
+            Objects.Add(Schedule_Obj_ListView.Items[Object_Index].Text);
         }
 
         Objects.Sort();
@@ -1041,8 +1041,8 @@ public partial class Assign_Class : UserControl
 
     public void Load_Task_Scheduling_Data()
     {
-        bool num = false;
-        bool flag = false;
+        bool Is_Exclude = false;
+        bool Is_Include = false;
         DGV.Rows.Clear();
         // An empty task selection leaves the grid cleared and reads nothing.
         StringCollection Data_Return = new StringCollection();
@@ -1055,13 +1055,13 @@ public partial class Assign_Class : UserControl
         StringEnumerator enumerator = Data_Return.GetEnumerator();
         while (enumerator.MoveNext())
         {
-            string text = enumerator.Current;
+            string The_Key = enumerator.Current;
             // The test is "> 0", not ">= 0", so a key whose marker starts at position 0 has no
             // index prefix and is skipped. Keys holding neither marker are other settings of the
             // task section and are ignored too.
-            num = text.IndexOf("_Exclude_") > 0;
-            flag = text.IndexOf("_Include_") > 0;
-            if (!num && !flag)
+            Is_Exclude = The_Key.IndexOf("_Exclude_") > 0;
+            Is_Include = The_Key.IndexOf("_Include_") > 0;
+            if (!Is_Exclude && !Is_Include)
             {
                 continue;
             }
@@ -1071,19 +1071,19 @@ public partial class Assign_Class : UserControl
             // is the sort index ("300"). Nine characters are then skipped for "_Include_" or
             // "_Exclude_", which are both nine long, so the rest ("PC ComputerName") is the
             // object. This only works if the index itself holds no underscore.
-            string text2 = checked(text.Substring(text.IndexOf("_") + 9, text.Length - text.IndexOf("_") - 9));
-            string text3 = text.Substring(0, text.IndexOf("_"));
-            string value = Module1.Get_Ini(Task_Select.Text, text, "*", The_Ini);
+            string Object_Name = checked(The_Key.Substring(The_Key.IndexOf("_") + 9, The_Key.Length - The_Key.IndexOf("_") - 9));
+            string Index_Text = The_Key.Substring(0, The_Key.IndexOf("_"));
+            string value = Module1.Get_Ini(Task_Select.Text, The_Key, "*", The_Ini);
             // An object stored as "Is Installed - TaskA" is shown as object "Installed Task" with
             // value "TaskA". The INI value is ignored in that case, because the task name lives in
             // the key.
-            if (text2.Contains("Is Installed - "))
+            if (Object_Name.Contains("Is Installed - "))
             {
-                value = text2.Substring(checked(text2.IndexOf("- ") + 2));
-                text2 = "Installed Task";
+                value = Object_Name.Substring(checked(Object_Name.IndexOf("- ") + 2));
+                Object_Name = "Installed Task";
             }
 
-            if (Operators.CompareString(text2, "Domain Group", TextCompare: true) == 0 || Operators.CompareString(text2, "Domain Group", TextCompare: true) == 0)
+            if (Operators.CompareString(Object_Name, "Domain Group", TextCompare: true) == 0 || Operators.CompareString(Object_Name, "Domain Group", TextCompare: true) == 0)
             {
                 try
                 {
@@ -1095,32 +1095,31 @@ public partial class Assign_Class : UserControl
 
                     using DirectorySearcher directorySearcher = new DirectorySearcher(new DirectoryEntry());
                     directorySearcher.Filter = "(cn=" + Escape_Ldap_Filter_Value(value) + ")";
-                    IEnumerator enumerator2 = default(IEnumerator);
+                    IEnumerator Result_Enumerator = default(IEnumerator);
                     try
                     {
-                        enumerator2 = directorySearcher.FindAll().GetEnumerator();
-                        while (enumerator2.MoveNext())
+                        Result_Enumerator = directorySearcher.FindAll().GetEnumerator();
+                        while (Result_Enumerator.MoveNext())
                         {
-                            value = ((SearchResult)enumerator2.Current).GetDirectoryEntry().Path.Remove(0, "LDAP://".Length);
+                            value = ((SearchResult)Result_Enumerator.Current).GetDirectoryEntry().Path.Remove(0, "LDAP://".Length);
                         }
                     }
                     finally
                     {
-                        if (enumerator2 is IDisposable)
+                        if (Result_Enumerator is IDisposable)
                         {
-                            (enumerator2 as IDisposable).Dispose();
+                            (Result_Enumerator as IDisposable).Dispose();
                         }
                     }
                 }
                 catch (Exception ex)
                 {
                     ProjectData.SetProjectError(ex);
-                    Exception ex2 = ex;
                     ProjectData.ClearProjectError();
                 }
             }
 
-            if (num)
+            if (Is_Exclude)
             {
                 DGV[0, checked(DGV.Rows.Count - 1)].Value = "DENY";
                 DGV[0, checked(DGV.Rows.Count - 1)].Style.BackColor = Color.LightPink;
@@ -1131,11 +1130,11 @@ public partial class Assign_Class : UserControl
                 DGV[0, checked(DGV.Rows.Count - 1)].Style.BackColor = Color.LightGreen;
             }
 
-            DGV[1, checked(DGV.Rows.Count - 1)].Value = text2;
+            DGV[1, checked(DGV.Rows.Count - 1)].Value = Object_Name;
             // Loaded rows always show "=". The stored key holds no operator.
             DGV[2, checked(DGV.Rows.Count - 1)].Value = "=";
             DGV[3, checked(DGV.Rows.Count - 1)].Value = value;
-            DGV[4, checked(DGV.Rows.Count - 1)].Value = text3;
+            DGV[4, checked(DGV.Rows.Count - 1)].Value = Index_Text;
         }
 
         // Rows are loaded in INI key order. This sort puts them in index order, which is the order
@@ -1180,26 +1179,26 @@ public partial class Assign_Class : UserControl
             Cursor = Cursors.WaitCursor;
             int index = DGV.SelectedCells[0].OwningRow.Index;
             DataGridViewRow owningRow = DGV.SelectedCells[0].OwningRow;
-            DataGridViewRow dataGridViewRow = DGV.Rows[checked(index - 1)];
+            DataGridViewRow Row_Above = DGV.Rows[checked(index - 1)];
             // Both rows are deleted under their current indexes before the swap. Afterwards both
             // are saved under the exchanged indexes. If either delete runs after the swap, the old
             // INI entries stay.
             Save_Data.Delete_Task_Assignment(System_task, Task_Select.Text, Conversions.ToString(DGV[1, index].Value), Conversions.ToString(DGV[3, index].Value), Operators.ConditionalCompareObjectEqual(DGV[0, index].Value, "ALLOW", TextCompare: true), Conversions.ToInteger(DGV[4, index].Value));
-            Save_Data.Delete_Task_Assignment(System_task, Task_Select.Text, Conversions.ToString(DGV[1, dataGridViewRow.Index].Value), Conversions.ToString(DGV[3, dataGridViewRow.Index].Value), Operators.ConditionalCompareObjectEqual(DGV[0, dataGridViewRow.Index].Value, "ALLOW", TextCompare: true), Conversions.ToInteger(DGV[4, dataGridViewRow.Index].Value));
+            Save_Data.Delete_Task_Assignment(System_task, Task_Select.Text, Conversions.ToString(DGV[1, Row_Above.Index].Value), Conversions.ToString(DGV[3, Row_Above.Index].Value), Operators.ConditionalCompareObjectEqual(DGV[0, Row_Above.Index].Value, "ALLOW", TextCompare: true), Conversions.ToInteger(DGV[4, Row_Above.Index].Value));
             // Only the index values are exchanged. Each row keeps its own ALLOW/DENY, object and
             // value.
-            int num = Conversions.ToInteger(DGV[4, index].Value);
-            DGV[4, index].Value = DGV[4, dataGridViewRow.Index].Value;
-            DGV[4, dataGridViewRow.Index].Value = num;
+            int Selected_Sort_Index = Conversions.ToInteger(DGV[4, index].Value);
+            DGV[4, index].Value = DGV[4, Row_Above.Index].Value;
+            DGV[4, Row_Above.Index].Value = Selected_Sort_Index;
             Save_Data.Save_Task_Assignment(System_task, Task_Select.Text, Conversions.ToString(DGV[1, index].Value), Conversions.ToString(DGV[3, index].Value), Operators.ConditionalCompareObjectEqual(DGV[0, index].Value, "ALLOW", TextCompare: true), Conversions.ToInteger(DGV[4, index].Value));
-            Save_Data.Save_Task_Assignment(System_task, Task_Select.Text, Conversions.ToString(DGV[1, dataGridViewRow.Index].Value), Conversions.ToString(DGV[3, dataGridViewRow.Index].Value), Operators.ConditionalCompareObjectEqual(DGV[0, dataGridViewRow.Index].Value, "ALLOW", TextCompare: true), Conversions.ToInteger(DGV[4, dataGridViewRow.Index].Value));
+            Save_Data.Save_Task_Assignment(System_task, Task_Select.Text, Conversions.ToString(DGV[1, Row_Above.Index].Value), Conversions.ToString(DGV[3, Row_Above.Index].Value), Operators.ConditionalCompareObjectEqual(DGV[0, Row_Above.Index].Value, "ALLOW", TextCompare: true), Conversions.ToInteger(DGV[4, Row_Above.Index].Value));
             // Removing the upper row shifts the selected row up to index-1. Re-inserting at index
             // puts the old upper row just below it, which completes the visual swap.
-            DGV.Rows.Remove(dataGridViewRow);
+            DGV.Rows.Remove(Row_Above);
             // A frozen row cannot be inserted below non-frozen rows; the grid throws. The flag is
             // cleared before re-inserting.
-            dataGridViewRow.Frozen = false;
-            DGV.Rows.Insert(index, dataGridViewRow);
+            Row_Above.Frozen = false;
+            DGV.Rows.Insert(index, Row_Above);
             DGV.ClearSelection();
             DGV.Rows[checked(index - 1)].Selected = true;
             Buttons_Check();
@@ -1217,23 +1216,23 @@ public partial class Assign_Class : UserControl
             // The last row has nothing below it to swap with, so the whole move is skipped there.
             if (index != checked(count - 1))
             {
-                int index2 = DGV.SelectedCells[0].OwningRow.Index;
+                int Selected_Row_Index = DGV.SelectedCells[0].OwningRow.Index;
                 DataGridViewRow owningRow = DGV.SelectedCells[0].OwningRow;
-                DataGridViewRow dataGridViewRow = DGV.Rows[checked(index2 + 1)];
-                Save_Data.Delete_Task_Assignment(System_task, Task_Select.Text, Conversions.ToString(DGV[1, index2].Value), Conversions.ToString(DGV[3, index2].Value), Operators.ConditionalCompareObjectEqual(DGV[0, index2].Value, "ALLOW", TextCompare: true), Conversions.ToInteger(DGV[4, index2].Value));
-                Save_Data.Delete_Task_Assignment(System_task, Task_Select.Text, Conversions.ToString(DGV[1, dataGridViewRow.Index].Value), Conversions.ToString(DGV[3, dataGridViewRow.Index].Value), Operators.ConditionalCompareObjectEqual(DGV[0, dataGridViewRow.Index].Value, "ALLOW", TextCompare: true), Conversions.ToInteger(DGV[4, dataGridViewRow.Index].Value));
-                int num = Conversions.ToInteger(DGV[4, index2].Value);
-                DGV[4, index2].Value = DGV[4, dataGridViewRow.Index].Value;
-                DGV[4, dataGridViewRow.Index].Value = num;
-                Save_Data.Save_Task_Assignment(System_task, Task_Select.Text, Conversions.ToString(DGV[1, index2].Value), Conversions.ToString(DGV[3, index2].Value), Operators.ConditionalCompareObjectEqual(DGV[0, index2].Value, "ALLOW", TextCompare: true), Conversions.ToInteger(DGV[4, index2].Value));
-                Save_Data.Save_Task_Assignment(System_task, Task_Select.Text, Conversions.ToString(DGV[1, dataGridViewRow.Index].Value), Conversions.ToString(DGV[3, dataGridViewRow.Index].Value), Operators.ConditionalCompareObjectEqual(DGV[0, dataGridViewRow.Index].Value, "ALLOW", TextCompare: true), Conversions.ToInteger(DGV[4, dataGridViewRow.Index].Value));
+                DataGridViewRow Row_Below = DGV.Rows[checked(Selected_Row_Index + 1)];
+                Save_Data.Delete_Task_Assignment(System_task, Task_Select.Text, Conversions.ToString(DGV[1, Selected_Row_Index].Value), Conversions.ToString(DGV[3, Selected_Row_Index].Value), Operators.ConditionalCompareObjectEqual(DGV[0, Selected_Row_Index].Value, "ALLOW", TextCompare: true), Conversions.ToInteger(DGV[4, Selected_Row_Index].Value));
+                Save_Data.Delete_Task_Assignment(System_task, Task_Select.Text, Conversions.ToString(DGV[1, Row_Below.Index].Value), Conversions.ToString(DGV[3, Row_Below.Index].Value), Operators.ConditionalCompareObjectEqual(DGV[0, Row_Below.Index].Value, "ALLOW", TextCompare: true), Conversions.ToInteger(DGV[4, Row_Below.Index].Value));
+                int Selected_Sort_Index = Conversions.ToInteger(DGV[4, Selected_Row_Index].Value);
+                DGV[4, Selected_Row_Index].Value = DGV[4, Row_Below.Index].Value;
+                DGV[4, Row_Below.Index].Value = Selected_Sort_Index;
+                Save_Data.Save_Task_Assignment(System_task, Task_Select.Text, Conversions.ToString(DGV[1, Selected_Row_Index].Value), Conversions.ToString(DGV[3, Selected_Row_Index].Value), Operators.ConditionalCompareObjectEqual(DGV[0, Selected_Row_Index].Value, "ALLOW", TextCompare: true), Conversions.ToInteger(DGV[4, Selected_Row_Index].Value));
+                Save_Data.Save_Task_Assignment(System_task, Task_Select.Text, Conversions.ToString(DGV[1, Row_Below.Index].Value), Conversions.ToString(DGV[3, Row_Below.Index].Value), Operators.ConditionalCompareObjectEqual(DGV[0, Row_Below.Index].Value, "ALLOW", TextCompare: true), Conversions.ToInteger(DGV[4, Row_Below.Index].Value));
                 DataGridViewRowCollection rows = DGV.Rows;
                 // This is the same row as the neighbour fetched above. It is taken out and
                 // re-inserted above the selected row.
-                dataGridViewRow = rows[checked(index + 1)];
-                rows.Remove(dataGridViewRow);
-                dataGridViewRow.Frozen = false;
-                rows.Insert(index, dataGridViewRow);
+                Row_Below = rows[checked(index + 1)];
+                rows.Remove(Row_Below);
+                Row_Below.Frozen = false;
+                rows.Insert(index, Row_Below);
                 DGV.ClearSelection();
                 DGV.Rows[checked(index + 1)].Selected = true;
                 Buttons_Check();
@@ -1316,7 +1315,7 @@ public partial class Assign_Class : UserControl
     {
         DataGridViewDataErrorContexts dataErrorContexts = default;
         // Reads the cell's pending edit text rather than its committed value.
-        string text = Conversions.ToString(DGV.CurrentCell.GetEditedFormattedValue(0, dataErrorContexts));
+        string Object_Text = Conversions.ToString(DGV.CurrentCell.GetEditedFormattedValue(0, dataErrorContexts));
         int columnIndex = DGV.CurrentCell.ColumnIndex;
         if (columnIndex != 1)
         {
@@ -1338,8 +1337,8 @@ public partial class Assign_Class : UserControl
 
         Values_ComboBox.DataSource = null;
         Values_ComboBox.Items.Clear();
-        string text2 = text.ToUpper();
-        if (Operators.CompareString(text2, "PC_ComputerName".ToUpper(), TextCompare: true) == 0 || Operators.CompareString(text2, "PC ComputerName".ToUpper(), TextCompare: true) == 0)
+        string Object_Upper = Object_Text.ToUpper();
+        if (Operators.CompareString(Object_Upper, "PC_ComputerName".ToUpper(), TextCompare: true) == 0 || Operators.CompareString(Object_Upper, "PC ComputerName".ToUpper(), TextCompare: true) == 0)
         {
             if (Computers.Count == 0)
             {
@@ -1351,10 +1350,10 @@ public partial class Assign_Class : UserControl
                     enumerator = MyProject.Forms.SOLMEREN_Deploy_Form.AD_Panel.AD_Computer_Cache.Items.GetEnumerator();
                     while (enumerator.MoveNext())
                     {
-                        ListViewItem listViewItem = (ListViewItem)enumerator.Current;
-                        if (Operators.CompareString(listViewItem.Text.Trim(), "", TextCompare: true) != 0)
+                        ListViewItem Computer_Item = (ListViewItem)enumerator.Current;
+                        if (Operators.CompareString(Computer_Item.Text.Trim(), "", TextCompare: true) != 0)
                         {
-                            Computers.Add(listViewItem.Text.Trim().Replace("\"", ""));
+                            Computers.Add(Computer_Item.Text.Trim().Replace("\"", ""));
                         }
                     }
                 }
@@ -1372,28 +1371,28 @@ public partial class Assign_Class : UserControl
             Values_ComboBox.DataSource = Computers;
             Values_ComboBox.Visible = true;
         }
-        else if (Operators.CompareString(text2, "Domain Organizational Unit".ToUpper(), TextCompare: true) == 0)
+        else if (Operators.CompareString(Object_Upper, "Domain Organizational Unit".ToUpper(), TextCompare: true) == 0)
         {
             if (OUs.Count == 0)
             {
-                IEnumerator enumerator2 = default(IEnumerator);
+                IEnumerator OU_Enumerator = default(IEnumerator);
                 try
                 {
-                    enumerator2 = MyProject.Forms.SOLMEREN_Deploy_Form.AD_Panel.AD_OU_Cache.Items.GetEnumerator();
-                    while (enumerator2.MoveNext())
+                    OU_Enumerator = MyProject.Forms.SOLMEREN_Deploy_Form.AD_Panel.AD_OU_Cache.Items.GetEnumerator();
+                    while (OU_Enumerator.MoveNext())
                     {
-                        ListViewItem listViewItem2 = (ListViewItem)enumerator2.Current;
-                        if (Operators.CompareString(listViewItem2.Text.Trim(), "", TextCompare: true) != 0)
+                        ListViewItem OU_Item = (ListViewItem)OU_Enumerator.Current;
+                        if (Operators.CompareString(OU_Item.Text.Trim(), "", TextCompare: true) != 0)
                         {
-                            OUs.Add(listViewItem2.Text.Trim().Replace("\"", ""));
+                            OUs.Add(OU_Item.Text.Trim().Replace("\"", ""));
                         }
                     }
                 }
                 finally
                 {
-                    if (enumerator2 is IDisposable)
+                    if (OU_Enumerator is IDisposable)
                     {
-                        (enumerator2 as IDisposable).Dispose();
+                        (OU_Enumerator as IDisposable).Dispose();
                     }
                 }
 
@@ -1403,28 +1402,28 @@ public partial class Assign_Class : UserControl
             Values_ComboBox.DataSource = OUs;
             Values_ComboBox.Visible = true;
         }
-        else if (Operators.CompareString(text2, "Domain Group".ToUpper(), TextCompare: true) == 0)
+        else if (Operators.CompareString(Object_Upper, "Domain Group".ToUpper(), TextCompare: true) == 0)
         {
             if (Groups.Count == 0)
             {
-                IEnumerator enumerator3 = default(IEnumerator);
+                IEnumerator Group_Enumerator = default(IEnumerator);
                 try
                 {
-                    enumerator3 = MyProject.Forms.SOLMEREN_Deploy_Form.AD_Panel.AD_Group_Cache.Items.GetEnumerator();
-                    while (enumerator3.MoveNext())
+                    Group_Enumerator = MyProject.Forms.SOLMEREN_Deploy_Form.AD_Panel.AD_Group_Cache.Items.GetEnumerator();
+                    while (Group_Enumerator.MoveNext())
                     {
-                        ListViewItem listViewItem3 = (ListViewItem)enumerator3.Current;
-                        if (Operators.CompareString(listViewItem3.Text.Trim(), "", TextCompare: true) != 0)
+                        ListViewItem Group_Item = (ListViewItem)Group_Enumerator.Current;
+                        if (Operators.CompareString(Group_Item.Text.Trim(), "", TextCompare: true) != 0)
                         {
-                            Groups.Add(listViewItem3.Text.Trim().Replace("\"", ""));
+                            Groups.Add(Group_Item.Text.Trim().Replace("\"", ""));
                         }
                     }
                 }
                 finally
                 {
-                    if (enumerator3 is IDisposable)
+                    if (Group_Enumerator is IDisposable)
                     {
-                        (enumerator3 as IDisposable).Dispose();
+                        (Group_Enumerator as IDisposable).Dispose();
                     }
                 }
 
@@ -1434,28 +1433,28 @@ public partial class Assign_Class : UserControl
             Values_ComboBox.DataSource = Groups;
             Values_ComboBox.Visible = true;
         }
-        else if (Operators.CompareString(text2, "Domain SiteName".ToUpper(), TextCompare: true) == 0 || Operators.CompareString(text2, "Domain_SiteName".ToUpper(), TextCompare: true) == 0)
+        else if (Operators.CompareString(Object_Upper, "Domain SiteName".ToUpper(), TextCompare: true) == 0 || Operators.CompareString(Object_Upper, "Domain_SiteName".ToUpper(), TextCompare: true) == 0)
         {
             if (Sites.Count == 0)
             {
-                IEnumerator enumerator4 = default(IEnumerator);
+                IEnumerator Site_Enumerator = default(IEnumerator);
                 try
                 {
-                    enumerator4 = MyProject.Forms.SOLMEREN_Deploy_Form.AD_Panel.AD_Site_Cache.Items.GetEnumerator();
-                    while (enumerator4.MoveNext())
+                    Site_Enumerator = MyProject.Forms.SOLMEREN_Deploy_Form.AD_Panel.AD_Site_Cache.Items.GetEnumerator();
+                    while (Site_Enumerator.MoveNext())
                     {
-                        ListViewItem listViewItem4 = (ListViewItem)enumerator4.Current;
-                        if (Operators.CompareString(listViewItem4.Text.Trim(), "", TextCompare: true) != 0)
+                        ListViewItem Site_Item = (ListViewItem)Site_Enumerator.Current;
+                        if (Operators.CompareString(Site_Item.Text.Trim(), "", TextCompare: true) != 0)
                         {
-                            Sites.Add(listViewItem4.Text.Trim().Replace("\"", ""));
+                            Sites.Add(Site_Item.Text.Trim().Replace("\"", ""));
                         }
                     }
                 }
                 finally
                 {
-                    if (enumerator4 is IDisposable)
+                    if (Site_Enumerator is IDisposable)
                     {
-                        (enumerator4 as IDisposable).Dispose();
+                        (Site_Enumerator as IDisposable).Dispose();
                     }
                 }
 
@@ -1465,28 +1464,28 @@ public partial class Assign_Class : UserControl
             Values_ComboBox.DataSource = Sites;
             Values_ComboBox.Visible = true;
         }
-        else if (Operators.CompareString(text2, "UserName".ToUpper(), TextCompare: true) == 0)
+        else if (Operators.CompareString(Object_Upper, "UserName".ToUpper(), TextCompare: true) == 0)
         {
             if (Users.Count == 0)
             {
-                IEnumerator enumerator5 = default(IEnumerator);
+                IEnumerator User_Enumerator = default(IEnumerator);
                 try
                 {
-                    enumerator5 = MyProject.Forms.SOLMEREN_Deploy_Form.AD_Panel.AD_User_Cache.Items.GetEnumerator();
-                    while (enumerator5.MoveNext())
+                    User_Enumerator = MyProject.Forms.SOLMEREN_Deploy_Form.AD_Panel.AD_User_Cache.Items.GetEnumerator();
+                    while (User_Enumerator.MoveNext())
                     {
-                        ListViewItem listViewItem5 = (ListViewItem)enumerator5.Current;
-                        if (Operators.CompareString(listViewItem5.Text.Trim(), "", TextCompare: true) != 0)
+                        ListViewItem User_Item = (ListViewItem)User_Enumerator.Current;
+                        if (Operators.CompareString(User_Item.Text.Trim(), "", TextCompare: true) != 0)
                         {
-                            Users.Add(listViewItem5.Text.Trim().Replace("\"", ""));
+                            Users.Add(User_Item.Text.Trim().Replace("\"", ""));
                         }
                     }
                 }
                 finally
                 {
-                    if (enumerator5 is IDisposable)
+                    if (User_Enumerator is IDisposable)
                     {
-                        (enumerator5 as IDisposable).Dispose();
+                        (User_Enumerator as IDisposable).Dispose();
                     }
                 }
 
@@ -1498,16 +1497,16 @@ public partial class Assign_Class : UserControl
         }
         else
         {
-            List<string> list = new List<string>();
-            string[] sch_Obj_Available_Values = Module1.Get_Sch_Obj_Available_Values(System_task, text);
+            List<string> Value_List = new List<string>();
+            string[] sch_Obj_Available_Values = Module1.Get_Sch_Obj_Available_Values(System_task, Object_Text);
             foreach (string item in sch_Obj_Available_Values)
             {
-                list.Add(item.Trim());
+                Value_List.Add(item.Trim());
             }
 
-            if (list.Count > 0)
+            if (Value_List.Count > 0)
             {
-                Values_ComboBox.DataSource = list;
+                Values_ComboBox.DataSource = Value_List;
                 Values_ComboBox.Visible = true;
             }
         }
@@ -1617,7 +1616,6 @@ public partial class Assign_Class : UserControl
             catch (Exception ex)
             {
                 ProjectData.SetProjectError(ex);
-                Exception ex2 = ex;
                 ProjectData.ClearProjectError();
             }
         }
@@ -1642,8 +1640,8 @@ public partial class Assign_Class : UserControl
 
         Values_ComboBox.DataSource = null;
         Values_ComboBox.Items.Clear();
-        string text = Objects_ComboBox.Text.ToUpper();
-        if (Operators.CompareString(text, "PC_ComputerName".ToUpper(), TextCompare: true) == 0 || Operators.CompareString(text, "PC ComputerName".ToUpper(), TextCompare: true) == 0)
+        string Object_Upper = Objects_ComboBox.Text.ToUpper();
+        if (Operators.CompareString(Object_Upper, "PC_ComputerName".ToUpper(), TextCompare: true) == 0 || Operators.CompareString(Object_Upper, "PC ComputerName".ToUpper(), TextCompare: true) == 0)
         {
             // The computer list is filled from the directory cache once, on first use, and reused
             // after that. Blank entries are skipped and double quotes are removed.
@@ -1655,10 +1653,10 @@ public partial class Assign_Class : UserControl
                     enumerator = MyProject.Forms.SOLMEREN_Deploy_Form.AD_Panel.AD_Computer_Cache.Items.GetEnumerator();
                     while (enumerator.MoveNext())
                     {
-                        ListViewItem listViewItem = (ListViewItem)enumerator.Current;
-                        if (Operators.CompareString(listViewItem.Text.Trim(), "", TextCompare: true) != 0)
+                        ListViewItem Computer_Item = (ListViewItem)enumerator.Current;
+                        if (Operators.CompareString(Computer_Item.Text.Trim(), "", TextCompare: true) != 0)
                         {
-                            Computers.Add(listViewItem.Text.Trim().Replace("\"", ""));
+                            Computers.Add(Computer_Item.Text.Trim().Replace("\"", ""));
                         }
                     }
                 }
@@ -1676,28 +1674,28 @@ public partial class Assign_Class : UserControl
             Values_ComboBox.DataSource = Computers;
             Values_ComboBox.Visible = true;
         }
-        else if (Operators.CompareString(text, "Domain Organizational Unit".ToUpper(), TextCompare: true) == 0)
+        else if (Operators.CompareString(Object_Upper, "Domain Organizational Unit".ToUpper(), TextCompare: true) == 0)
         {
             if (OUs.Count == 0)
             {
-                IEnumerator enumerator2 = default;
+                IEnumerator OU_Enumerator = default;
                 try
                 {
-                    enumerator2 = MyProject.Forms.SOLMEREN_Deploy_Form.AD_Panel.AD_OU_Cache.Items.GetEnumerator();
-                    while (enumerator2.MoveNext())
+                    OU_Enumerator = MyProject.Forms.SOLMEREN_Deploy_Form.AD_Panel.AD_OU_Cache.Items.GetEnumerator();
+                    while (OU_Enumerator.MoveNext())
                     {
-                        ListViewItem listViewItem2 = (ListViewItem)enumerator2.Current;
-                        if (Operators.CompareString(listViewItem2.Text.Trim(), "", TextCompare: true) != 0)
+                        ListViewItem OU_Item = (ListViewItem)OU_Enumerator.Current;
+                        if (Operators.CompareString(OU_Item.Text.Trim(), "", TextCompare: true) != 0)
                         {
-                            OUs.Add(listViewItem2.Text.Trim().Replace("\"", ""));
+                            OUs.Add(OU_Item.Text.Trim().Replace("\"", ""));
                         }
                     }
                 }
                 finally
                 {
-                    if (enumerator2 is IDisposable)
+                    if (OU_Enumerator is IDisposable)
                     {
-                        (enumerator2 as IDisposable).Dispose();
+                        (OU_Enumerator as IDisposable).Dispose();
                     }
                 }
 
@@ -1707,28 +1705,28 @@ public partial class Assign_Class : UserControl
             Values_ComboBox.DataSource = OUs;
             Values_ComboBox.Visible = true;
         }
-        else if (Operators.CompareString(text, "Domain Group".ToUpper(), TextCompare: true) == 0)
+        else if (Operators.CompareString(Object_Upper, "Domain Group".ToUpper(), TextCompare: true) == 0)
         {
             if (Groups.Count == 0)
             {
-                IEnumerator enumerator3 = default;
+                IEnumerator Group_Enumerator = default;
                 try
                 {
-                    enumerator3 = MyProject.Forms.SOLMEREN_Deploy_Form.AD_Panel.AD_Group_Cache.Items.GetEnumerator();
-                    while (enumerator3.MoveNext())
+                    Group_Enumerator = MyProject.Forms.SOLMEREN_Deploy_Form.AD_Panel.AD_Group_Cache.Items.GetEnumerator();
+                    while (Group_Enumerator.MoveNext())
                     {
-                        ListViewItem listViewItem3 = (ListViewItem)enumerator3.Current;
-                        if (Operators.CompareString(listViewItem3.Text.Trim(), "", TextCompare: true) != 0)
+                        ListViewItem Group_Item = (ListViewItem)Group_Enumerator.Current;
+                        if (Operators.CompareString(Group_Item.Text.Trim(), "", TextCompare: true) != 0)
                         {
-                            Groups.Add(listViewItem3.Text.Trim().Replace("\"", ""));
+                            Groups.Add(Group_Item.Text.Trim().Replace("\"", ""));
                         }
                     }
                 }
                 finally
                 {
-                    if (enumerator3 is IDisposable)
+                    if (Group_Enumerator is IDisposable)
                     {
-                        (enumerator3 as IDisposable).Dispose();
+                        (Group_Enumerator as IDisposable).Dispose();
                     }
                 }
 
@@ -1738,28 +1736,28 @@ public partial class Assign_Class : UserControl
             Values_ComboBox.DataSource = Groups;
             Values_ComboBox.Visible = true;
         }
-        else if (Operators.CompareString(text, "Domain SiteName".ToUpper(), TextCompare: true) == 0 || Operators.CompareString(text, "Domain_SiteName".ToUpper(), TextCompare: true) == 0)
+        else if (Operators.CompareString(Object_Upper, "Domain SiteName".ToUpper(), TextCompare: true) == 0 || Operators.CompareString(Object_Upper, "Domain_SiteName".ToUpper(), TextCompare: true) == 0)
         {
             if (Sites.Count == 0)
             {
-                IEnumerator enumerator4 = default;
+                IEnumerator Site_Enumerator = default;
                 try
                 {
-                    enumerator4 = MyProject.Forms.SOLMEREN_Deploy_Form.AD_Panel.AD_Site_Cache.Items.GetEnumerator();
-                    while (enumerator4.MoveNext())
+                    Site_Enumerator = MyProject.Forms.SOLMEREN_Deploy_Form.AD_Panel.AD_Site_Cache.Items.GetEnumerator();
+                    while (Site_Enumerator.MoveNext())
                     {
-                        ListViewItem listViewItem4 = (ListViewItem)enumerator4.Current;
-                        if (Operators.CompareString(listViewItem4.Text.Trim(), "", TextCompare: true) != 0)
+                        ListViewItem Site_Item = (ListViewItem)Site_Enumerator.Current;
+                        if (Operators.CompareString(Site_Item.Text.Trim(), "", TextCompare: true) != 0)
                         {
-                            Sites.Add(listViewItem4.Text.Trim().Replace("\"", ""));
+                            Sites.Add(Site_Item.Text.Trim().Replace("\"", ""));
                         }
                     }
                 }
                 finally
                 {
-                    if (enumerator4 is IDisposable)
+                    if (Site_Enumerator is IDisposable)
                     {
-                        (enumerator4 as IDisposable).Dispose();
+                        (Site_Enumerator as IDisposable).Dispose();
                     }
                 }
 
@@ -1769,28 +1767,28 @@ public partial class Assign_Class : UserControl
             Values_ComboBox.DataSource = Sites;
             Values_ComboBox.Visible = true;
         }
-        else if (Operators.CompareString(text, "UserName".ToUpper(), TextCompare: true) == 0)
+        else if (Operators.CompareString(Object_Upper, "UserName".ToUpper(), TextCompare: true) == 0)
         {
             if (Users.Count == 0)
             {
-                IEnumerator enumerator5 = default;
+                IEnumerator User_Enumerator = default;
                 try
                 {
-                    enumerator5 = MyProject.Forms.SOLMEREN_Deploy_Form.AD_Panel.AD_User_Cache.Items.GetEnumerator();
-                    while (enumerator5.MoveNext())
+                    User_Enumerator = MyProject.Forms.SOLMEREN_Deploy_Form.AD_Panel.AD_User_Cache.Items.GetEnumerator();
+                    while (User_Enumerator.MoveNext())
                     {
-                        ListViewItem listViewItem5 = (ListViewItem)enumerator5.Current;
-                        if (Operators.CompareString(listViewItem5.Text.Trim(), "", TextCompare: true) != 0)
+                        ListViewItem User_Item = (ListViewItem)User_Enumerator.Current;
+                        if (Operators.CompareString(User_Item.Text.Trim(), "", TextCompare: true) != 0)
                         {
-                            Users.Add(listViewItem5.Text.Trim().Replace("\"", ""));
+                            Users.Add(User_Item.Text.Trim().Replace("\"", ""));
                         }
                     }
                 }
                 finally
                 {
-                    if (enumerator5 is IDisposable)
+                    if (User_Enumerator is IDisposable)
                     {
-                        (enumerator5 as IDisposable).Dispose();
+                        (User_Enumerator as IDisposable).Dispose();
                     }
                 }
 
@@ -1800,30 +1798,30 @@ public partial class Assign_Class : UserControl
             Values_ComboBox.DataSource = Users;
             Values_ComboBox.Visible = true;
         }
-        else if (Operators.CompareString(text, "Installed Task".ToUpper(), TextCompare: true) == 0)
+        else if (Operators.CompareString(Object_Upper, "Installed Task".ToUpper(), TextCompare: true) == 0)
         {
             // The task list is rebuilt on every selection. The other value lists are cached below.
             Tasks.Clear();
 
-            IEnumerator enumerator6 = default;
+            IEnumerator Task_Enumerator = default;
             try
             {
                 // Always filled from the system task list.
-                enumerator6 = MyProject.Forms.SOLMEREN_Deploy_Form.Tasks_System_Panel.Task_ListView.Items.GetEnumerator();
-                while (enumerator6.MoveNext())
+                Task_Enumerator = MyProject.Forms.SOLMEREN_Deploy_Form.Tasks_System_Panel.Task_ListView.Items.GetEnumerator();
+                while (Task_Enumerator.MoveNext())
                 {
-                    ListViewItem listViewItem6 = (ListViewItem)enumerator6.Current;
-                    if (Operators.CompareString(listViewItem6.Text.Trim(), "", TextCompare: true) != 0)
+                    ListViewItem Task_Item = (ListViewItem)Task_Enumerator.Current;
+                    if (Operators.CompareString(Task_Item.Text.Trim(), "", TextCompare: true) != 0)
                     {
-                        Tasks.Add(listViewItem6.Text.Trim().Replace("\"", ""));
+                        Tasks.Add(Task_Item.Text.Trim().Replace("\"", ""));
                     }
                 }
             }
             finally
             {
-                if (enumerator6 is IDisposable)
+                if (Task_Enumerator is IDisposable)
                 {
-                    (enumerator6 as IDisposable).Dispose();
+                    (Task_Enumerator as IDisposable).Dispose();
                 }
             }
 
@@ -1834,25 +1832,25 @@ public partial class Assign_Class : UserControl
         }
         else
         {
-            List<string> list = new List<string>();
+            List<string> Value_List = new List<string>();
             // Objects starting with "Is Installed" take only True or False.
             if (Objects_ComboBox.Text.ToUpper().StartsWith("IS INSTALLED"))
             {
-                list.Add("True");
-                list.Add("False");
+                Value_List.Add("True");
+                Value_List.Add("False");
             }
             else
             {
                 string[] sch_Obj_Available_Values = Module1.Get_Sch_Obj_Available_Values(System_task, Objects_ComboBox.Text);
                 foreach (string item in sch_Obj_Available_Values)
                 {
-                    list.Add(item.Trim());
+                    Value_List.Add(item.Trim());
                 }
             }
 
-            if (list.Count > 0)
+            if (Value_List.Count > 0)
             {
-                Values_ComboBox.DataSource = list;
+                Values_ComboBox.DataSource = Value_List;
                 Values_ComboBox.Visible = true;
             }
         }
@@ -1934,28 +1932,26 @@ public partial class Assign_Class : UserControl
 
         // Stays 0 when there is no current row or its index cell is not numeric. The exception is
         // swallowed on purpose.
-        int num = 0;
+        int Current_Index = 0;
         try
         {
-            num = Conversions.ToInteger(DGV[4, DGV.CurrentRow.Index].Value);
+            Current_Index = Conversions.ToInteger(DGV[4, DGV.CurrentRow.Index].Value);
         }
         catch (Exception ex)
         {
             ProjectData.SetProjectError(ex);
-            Exception ex2 = ex;
             ProjectData.ClearProjectError();
         }
 
-        int num2 = checked(num + 1);
+        int Next_Index = checked(Current_Index + 1);
         try
         {
-            num2 = Conversions.ToInteger(DGV[4, checked(DGV.CurrentRow.Index + 1)].Value);
+            Next_Index = Conversions.ToInteger(DGV[4, checked(DGV.CurrentRow.Index + 1)].Value);
         }
-        catch (Exception ex3)
+        catch (Exception ex)
         {
-            ProjectData.SetProjectError(ex3);
-            Exception ex4 = ex3;
-            num2 = checked(num + 100);
+            ProjectData.SetProjectError(ex);
+            Next_Index = checked(Current_Index + 100);
             ProjectData.ClearProjectError();
         }
 
@@ -1964,7 +1960,7 @@ public partial class Assign_Class : UserControl
         // taken as current+100, so 300 gives 350. With no current row, both lookups fail, giving 0
         // and 100, so the new index is 50. Ensure_Space_Between has already made neighbours at
         // least 2 apart, so the midpoint never equals either neighbour: 100 and 102 give 101.
-        The_New_Index = checked(num + (num2 - num) / 2);
+        The_New_Index = checked(Current_Index + (Next_Index - Current_Index) / 2);
     }
 
     public bool Add_Direct_Assignment(bool Add_Allow, string The_Task, string Schedule_Object, string Query_Value)
@@ -2003,10 +1999,10 @@ public partial class Assign_Class : UserControl
                 Directory.CreateDirectory(Module1.Deploy_ACL_Dir_Gbl + "\\");
                 // The marker file is named after the SID, so one group always maps to the same
                 // file and a new assignment overwrites it (append is false).
-                string text = Module1.Deploy_ACL_Dir_Gbl + "\\" + securityIdentifier.ToString() + ".ACL";
-                error_Text = "Error creating file \"" + text + "\"\r\n\r\nAssignment not created";
+                string ACL_File_Path = Module1.Deploy_ACL_Dir_Gbl + "\\" + securityIdentifier.ToString() + ".ACL";
+                error_Text = "Error creating file \"" + ACL_File_Path + "\"\r\n\r\nAssignment not created";
                 FileSecurity fileSecurity = new FileSecurity();
-                StreamWriter streamWriter = new StreamWriter(text, append: false);
+                StreamWriter streamWriter = new StreamWriter(ACL_File_Path, append: false);
                 try
                 {
                     // The file holds a "[Domain Group]" section and one "SID=value" line that
@@ -2024,61 +2020,60 @@ public partial class Assign_Class : UserControl
                 }
 
                 // The file is written and closed first; only then is the access rule set on it.
-                error_Text = "Error setting ACL on file \"" + text + "\"\r\n\r\nAssignment not created";
+                error_Text = "Error setting ACL on file \"" + ACL_File_Path + "\"\r\n\r\nAssignment not created";
                 // The security object is built fresh and holds only this rule: Read is denied to
                 // the group's SID.
                 fileSecurity.AddAccessRule(new FileSystemAccessRule(securityIdentifier, FileSystemRights.Read, AccessControlType.Deny));
-                File.SetAccessControl(text, fileSecurity);
+                File.SetAccessControl(ACL_File_Path, fileSecurity);
             }
             catch (Exception ex)
             {
                 ProjectData.SetProjectError(ex);
-                Exception ex2 = ex;
                 // On any failure in the group steps the user is told, false is returned, and no
                 // grid row or INI entry is written.
-                Interaction.MsgBox(error_Text + "\r\n\r\n" + ex2.Message, MsgBoxStyle.Critical);
+                Interaction.MsgBox(error_Text + "\r\n\r\n" + ex.Message, MsgBoxStyle.Critical);
                 result = false;
                 ProjectData.ClearProjectError();
                 return result;
             }
         }
 
-        DataGridViewRow dataGridViewRow = new DataGridViewRow();
-        dataGridViewRow.CreateCells(DGV);
+        DataGridViewRow New_Row = new DataGridViewRow();
+        New_Row.CreateCells(DGV);
         if (Add_Allow)
         {
-            dataGridViewRow.Cells[0].Value = "ALLOW";
-            dataGridViewRow.Cells[0].Style.BackColor = Color.LightGreen;
+            New_Row.Cells[0].Value = "ALLOW";
+            New_Row.Cells[0].Style.BackColor = Color.LightGreen;
         }
         else
         {
-            dataGridViewRow.Cells[0].Value = "DENY";
-            dataGridViewRow.Cells[0].Style.BackColor = Color.LightPink;
+            New_Row.Cells[0].Value = "DENY";
+            New_Row.Cells[0].Style.BackColor = Color.LightPink;
         }
 
-        dataGridViewRow.Cells[1].Value = Schedule_Object;
-        dataGridViewRow.Cells[2].Value = "=";
-        dataGridViewRow.Cells[3].Value = Query_Value;
+        New_Row.Cells[1].Value = Schedule_Object;
+        New_Row.Cells[2].Value = "=";
+        New_Row.Cells[3].Value = Query_Value;
         if (DGV.Rows.Count > 0)
         {
             // By default a direct assignment goes ahead of every row, at half the first row's
             // index. A first index of 100 gives 50. An empty grid starts at 100. The loop below
             // may move it.
-            dataGridViewRow.Cells[4].Value = Operators.IntDivideObject(DGV[4, 0].Value, 2);
+            New_Row.Cells[4].Value = Operators.IntDivideObject(DGV[4, 0].Value, 2);
         }
         else
         {
-            dataGridViewRow.Cells[4].Value = 100;
+            New_Row.Cells[4].Value = 100;
         }
 
-        if (securityIdentifier != null && dataGridViewRow.Cells.Count > 5)
+        if (securityIdentifier != null && New_Row.Cells.Count > 5)
         {
-            dataGridViewRow.Cells[5].Value = securityIdentifier;
+            New_Row.Cells[5].Value = securityIdentifier;
         }
 
-        int num = 0;
-        IEnumerator enumerator = default;
-        IEnumerator enumerator2 = default;
+        int Previous_Index = 0;
+        IEnumerator Allow_Enumerator = default;
+        IEnumerator Deny_Enumerator = default;
         // ALLOW rules only scan the leading run of ALLOW rows, stopping at the first DENY. Within
         // that run, a rule is placed among rows of the same object so their values stay in text
         // order.
@@ -2086,56 +2081,55 @@ public partial class Assign_Class : UserControl
         {
             try
             {
-                enumerator = ((IEnumerable)DGV.Rows).GetEnumerator();
-                while (enumerator.MoveNext())
+                Allow_Enumerator = ((IEnumerable)DGV.Rows).GetEnumerator();
+                while (Allow_Enumerator.MoveNext())
                 {
-                    DataGridViewRow dataGridViewRow2 = (DataGridViewRow)enumerator.Current;
-                    if (Operators.ConditionalCompareObjectEqual(dataGridViewRow2.Cells[0].Value, "DENY", TextCompare: true))
+                    DataGridViewRow Existing_Row = (DataGridViewRow)Allow_Enumerator.Current;
+                    if (Operators.ConditionalCompareObjectEqual(Existing_Row.Cells[0].Value, "DENY", TextCompare: true))
                     {
                         break;
                     }
 
                     // Only rows of the same object type affect placement. Rows of other objects
                     // just advance the previous index.
-                    if (Operators.ConditionalCompareObjectEqual(dataGridViewRow2.Cells[1].Value, dataGridViewRow.Cells[1].Value, TextCompare: true))
+                    if (Operators.ConditionalCompareObjectEqual(Existing_Row.Cells[1].Value, New_Row.Cells[1].Value, TextCompare: true))
                     {
-                        if (Operators.ConditionalCompareObjectGreaterEqual(dataGridViewRow2.Cells[3].Value, dataGridViewRow.Cells[3].Value, TextCompare: true))
+                        if (Operators.ConditionalCompareObjectGreaterEqual(Existing_Row.Cells[3].Value, New_Row.Cells[3].Value, TextCompare: true))
                         {
                             // The existing value sorts at or after the new one, so the new row
                             // goes halfway between the previous row and this one. Previous 100 and
                             // this 200 give 200 - (200-100)/2 = 150.
-                            dataGridViewRow.Cells[4].Value = Operators.SubtractObject(dataGridViewRow2.Cells[4].Value, Operators.IntDivideObject(Operators.SubtractObject(dataGridViewRow2.Cells[4].Value, num), 2));
+                            New_Row.Cells[4].Value = Operators.SubtractObject(Existing_Row.Cells[4].Value, Operators.IntDivideObject(Operators.SubtractObject(Existing_Row.Cells[4].Value, Previous_Index), 2));
                             break;
                         }
 
-                        int num2;
+                        int Next_Index;
                         try
                         {
                             // When the matched row is last, the next index is taken as its
                             // index+100, so 200 yields 300 and the new row gets 250.
-                            num2 = Conversions.ToInteger(DGV[4, checked(dataGridViewRow2.Index + 1)].Value);
+                            Next_Index = Conversions.ToInteger(DGV[4, checked(Existing_Row.Index + 1)].Value);
                         }
-                        catch (Exception ex3)
+                        catch (Exception ex)
                         {
-                            ProjectData.SetProjectError(ex3);
-                            Exception ex4 = ex3;
-                            num2 = Conversions.ToInteger(Operators.AddObject(dataGridViewRow2.Cells[4].Value, 100));
+                            ProjectData.SetProjectError(ex);
+                            Next_Index = Conversions.ToInteger(Operators.AddObject(Existing_Row.Cells[4].Value, 100));
                             ProjectData.ClearProjectError();
                         }
 
                         // Tentatively place after the matched row, halfway to the next row. A
                         // later same-object row in the run can still override this.
-                        dataGridViewRow.Cells[4].Value = Operators.AddObject(dataGridViewRow2.Cells[4].Value, Operators.IntDivideObject(Operators.SubtractObject(num2, dataGridViewRow2.Cells[4].Value), 2));
+                        New_Row.Cells[4].Value = Operators.AddObject(Existing_Row.Cells[4].Value, Operators.IntDivideObject(Operators.SubtractObject(Next_Index, Existing_Row.Cells[4].Value), 2));
                     }
 
-                    num = Conversions.ToInteger(dataGridViewRow2.Cells[4].Value);
+                    Previous_Index = Conversions.ToInteger(Existing_Row.Cells[4].Value);
                 }
             }
             finally
             {
-                if (enumerator is IDisposable)
+                if (Allow_Enumerator is IDisposable)
                 {
-                    (enumerator as IDisposable).Dispose();
+                    (Allow_Enumerator as IDisposable).Dispose();
                 }
             }
         }
@@ -2145,55 +2139,54 @@ public partial class Assign_Class : UserControl
             {
                 // DENY rules scan the leading run of DENY rows, stopping at the first ALLOW, and
                 // use the same midpoint placement against same-object rows.
-                enumerator2 = ((IEnumerable)DGV.Rows).GetEnumerator();
-                while (enumerator2.MoveNext())
+                Deny_Enumerator = ((IEnumerable)DGV.Rows).GetEnumerator();
+                while (Deny_Enumerator.MoveNext())
                 {
-                    DataGridViewRow dataGridViewRow3 = (DataGridViewRow)enumerator2.Current;
-                    if (Operators.ConditionalCompareObjectEqual(dataGridViewRow3.Cells[0].Value, "ALLOW", TextCompare: true))
+                    DataGridViewRow Existing_Row = (DataGridViewRow)Deny_Enumerator.Current;
+                    if (Operators.ConditionalCompareObjectEqual(Existing_Row.Cells[0].Value, "ALLOW", TextCompare: true))
                     {
                         break;
                     }
 
-                    if (Operators.ConditionalCompareObjectEqual(dataGridViewRow3.Cells[1].Value, dataGridViewRow.Cells[1].Value, TextCompare: true))
+                    if (Operators.ConditionalCompareObjectEqual(Existing_Row.Cells[1].Value, New_Row.Cells[1].Value, TextCompare: true))
                     {
-                        if (Operators.ConditionalCompareObjectGreaterEqual(dataGridViewRow3.Cells[3].Value, dataGridViewRow.Cells[3].Value, TextCompare: true))
+                        if (Operators.ConditionalCompareObjectGreaterEqual(Existing_Row.Cells[3].Value, New_Row.Cells[3].Value, TextCompare: true))
                         {
-                            dataGridViewRow.Cells[4].Value = Operators.SubtractObject(dataGridViewRow3.Cells[4].Value, Operators.IntDivideObject(Operators.SubtractObject(dataGridViewRow3.Cells[4].Value, num), 2));
+                            New_Row.Cells[4].Value = Operators.SubtractObject(Existing_Row.Cells[4].Value, Operators.IntDivideObject(Operators.SubtractObject(Existing_Row.Cells[4].Value, Previous_Index), 2));
                             break;
                         }
 
-                        int num2;
+                        int Next_Index;
                         try
                         {
-                            num2 = Conversions.ToInteger(DGV[4, checked(dataGridViewRow3.Index + 1)].Value);
+                            Next_Index = Conversions.ToInteger(DGV[4, checked(Existing_Row.Index + 1)].Value);
                         }
-                        catch (Exception ex5)
+                        catch (Exception ex)
                         {
-                            ProjectData.SetProjectError(ex5);
-                            Exception ex6 = ex5;
-                            num2 = Conversions.ToInteger(Operators.AddObject(dataGridViewRow3.Cells[4].Value, 100));
+                            ProjectData.SetProjectError(ex);
+                            Next_Index = Conversions.ToInteger(Operators.AddObject(Existing_Row.Cells[4].Value, 100));
                             ProjectData.ClearProjectError();
                         }
 
-                        dataGridViewRow.Cells[4].Value = Operators.AddObject(dataGridViewRow3.Cells[4].Value, Operators.IntDivideObject(Operators.SubtractObject(num2, dataGridViewRow3.Cells[4].Value), 2));
+                        New_Row.Cells[4].Value = Operators.AddObject(Existing_Row.Cells[4].Value, Operators.IntDivideObject(Operators.SubtractObject(Next_Index, Existing_Row.Cells[4].Value), 2));
                     }
 
-                    num = Conversions.ToInteger(dataGridViewRow3.Cells[4].Value);
+                    Previous_Index = Conversions.ToInteger(Existing_Row.Cells[4].Value);
                 }
             }
             finally
             {
-                if (enumerator2 is IDisposable)
+                if (Deny_Enumerator is IDisposable)
                 {
-                    (enumerator2 as IDisposable).Dispose();
+                    (Deny_Enumerator as IDisposable).Dispose();
                 }
             }
         }
 
         // The row is appended and saved with its computed index. The sort then moves it into
         // place, so its grid position comes only from the index.
-        DGV.Rows.Add(dataGridViewRow);
-        result = Save_Data.Save_Task_Assignment(System_task, The_Task, Conversions.ToString(dataGridViewRow.Cells[1].Value), Conversions.ToString(dataGridViewRow.Cells[3].Value), Operators.ConditionalCompareObjectEqual(dataGridViewRow.Cells[0].Value, "ALLOW", TextCompare: true), Conversions.ToInteger(dataGridViewRow.Cells[4].Value));
+        DGV.Rows.Add(New_Row);
+        result = Save_Data.Save_Task_Assignment(System_task, The_Task, Conversions.ToString(New_Row.Cells[1].Value), Conversions.ToString(New_Row.Cells[3].Value), Operators.ConditionalCompareObjectEqual(New_Row.Cells[0].Value, "ALLOW", TextCompare: true), Conversions.ToInteger(New_Row.Cells[4].Value));
         DGV.Sort(DGV.Columns[4], ListSortDirection.Ascending);
         return result;
     }
