@@ -233,29 +233,29 @@ internal static class Save_Data
 		}
 		if (Operators.CompareString(Obj_Type, "Program Output", true) == 0 || Operators.CompareString(Obj_Type, "Environment Variable", true) == 0 || Operators.CompareString(Obj_Type, "Domain Group", true) == 0 || Operators.CompareString(Obj_Type, "Domain Group", true) == 0 || Operators.CompareString(Obj_Type, "Domain Organizational Unit", true) == 0 || Operators.CompareString(Obj_Type, "Registry Value", true) == 0 || Operators.CompareString(Obj_Type, "Installed Software", true) == 0 || Operators.CompareString(Obj_Type, "Installed Task", true) == 0)
 		{
-			// Despite its name, errors holds success. Each later write runs only if all earlier
-			// ones succeeded, and the method returns true only when every write did.
-			bool errors = Save_Data.Put_Ini("Schedule_Translation", Obj_Name, Obj_Definition, ini);
-			if (errors)
+			// Each later write runs only if all earlier ones succeeded, and the method returns true
+			// only when every write did.
+			bool all_written = Save_Data.Put_Ini("Schedule_Translation", Obj_Name, Obj_Definition, ini);
+			if (all_written)
 			{
-				errors = Save_Data.Put_Ini("Schedule_Translation_Type", Obj_Name, Obj_Type, ini);
+				all_written = Save_Data.Put_Ini("Schedule_Translation_Type", Obj_Name, Obj_Type, ini);
 			}
-			if (errors)
+			if (all_written)
 			{
-				errors = Save_Data.Put_Ini("Schedule_Translation_Description", Obj_Name, Obj_Description, ini);
+				all_written = Save_Data.Put_Ini("Schedule_Translation_Description", Obj_Name, Obj_Description, ini);
 			}
-			if (errors)
+			if (all_written)
 			{
-				errors = Save_Data.Put_Ini("Schedule_Translation", Obj_Name, Obj_Definition, ini);
+				all_written = Save_Data.Put_Ini("Schedule_Translation", Obj_Name, Obj_Definition, ini);
 			}
 			string available = "";
 			// The values are joined with ";", so {"A","B","C"} becomes "A;B;C" and an empty array
 			// becomes "".
-			string[] value = Obj_Available_Values;
+			string[] available_values = Obj_Available_Values;
 			int i = 0;
-			while (i < value.Length)
+			while (i < available_values.Length)
             {
-				string v = value[i];
+				string v = available_values[i];
 				if (Operators.CompareString(available, "", true) == 0)
 				{
 					available = v;
@@ -266,11 +266,11 @@ internal static class Save_Data
 				}
 				i = checked(i + 1);
 			}
-			if (errors)
+			if (all_written)
 			{
-				errors = Save_Data.Put_Ini("Schedule_Translation_Available_Values", Obj_Name, available, ini);
+				all_written = Save_Data.Put_Ini("Schedule_Translation_Available_Values", Obj_Name, available, ini);
 			}
-			if (!errors)
+			if (!all_written)
 			{
 				return Save_Sch_Obj;
 			}
@@ -313,10 +313,10 @@ internal static class Save_Data
         {
 			string taskname = enumerator.Current;
 			Module1.Get_Ini_Keys(taskname, ref assignmentlist, "", ini);
-			System.Collections.Specialized.StringEnumerator enumerator2 = assignmentlist.GetEnumerator();
-			while (enumerator2.MoveNext())
+			System.Collections.Specialized.StringEnumerator assignment_enumerator = assignmentlist.GetEnumerator();
+			while (assignment_enumerator.MoveNext())
 			{
-				string assignment = enumerator2.Current;
+				string assignment = assignment_enumerator.Current;
 				// Assignment keys carry an index before "_Include_" or "_Exclude_", which is why
 				// the match must be past position 0.
 				if (assignment.IndexOf("_Exclude_" + Obj_Name) > 0 || assignment.IndexOf("_Include_" + Obj_Name) > 0)
@@ -388,10 +388,10 @@ internal static class Save_Data
 				textlines = File.ReadAllLines(path2);
 				newlines = (string[])Utils.CopyArray(newlines, new string[textlines.Length + 1]);
 				int i = 0;
-				string[] array = textlines;
-				for (int j = 0; j < array.Length; j++)
+				string[] userlines = textlines;
+				for (int j = 0; j < userlines.Length; j++)
 				{
-					string s = array[j];
+					string s = userlines[j];
 					if (s.ToUpper().IndexOf(include + The_Client.ToUpper()) == -1 && s.ToUpper().IndexOf(exclude + The_Client.ToUpper()) == -1)
 					{
                         newlines[i] = s;
@@ -508,8 +508,7 @@ internal static class Save_Data
 			catch (Exception ex)
 			{
 				ProjectData.SetProjectError(ex);
-				Exception ex2 = ex;
-				Interaction.MsgBox(errorstring + "\r\n\r\n" + ex2.Message, MsgBoxStyle.Critical, null);
+				Interaction.MsgBox(errorstring + "\r\n\r\n" + ex.Message, MsgBoxStyle.Critical, null);
 				Save_Task_Assignment_ = false;
 				ProjectData.ClearProjectError();
 				return Save_Task_Assignment_;
@@ -675,7 +674,6 @@ internal static class Save_Data
 				catch (Exception ex)
 				{
 					ProjectData.SetProjectError(ex);
-					Exception ex2 = ex;
 					ProjectData.ClearProjectError();
 				}
 			}
@@ -720,429 +718,420 @@ internal static class Save_Data
 			// Each entry has the form "column,visible,displayIndex". Example: "0,1,2;1,0,0;" shows
 			// column 0 at position 2 and hides column 1 at position 0. The empty entry after the
 			// trailing ";" fails to parse and is skipped.
-			string[] strings = Strings.Split(User_Settings.Columns_SystemsDatagridview, ";", -1, CompareMethod.Text);
-			int j1 = 0;
-			int j2 = strings.Length - 1;
-			for (int j = j1; j <= j2; j++)
+			string[] column_entries = Strings.Split(User_Settings.Columns_SystemsDatagridview, ";", -1, CompareMethod.Text);
+			int first_entry = 0;
+			int last_entry = column_entries.Length - 1;
+			for (int entry_index = first_entry; entry_index <= last_entry; entry_index++)
 			{
-				string s = strings[j];
-				int a = 0;
-				int db = 0;
-				int num = 0;
+				string column_entry = column_entries[entry_index];
+				int column_number = 0;
+				int visible_flag = 0;
+				int display_index = 0;
 				bool enabled = true;
 				bool argsuccess = false;
-				string[] strings2 = Strings.Split(s, ",", -1, CompareMethod.Text);
-				int j3 = 0;
-				int j4 = strings2.Length - 1;
-				for (int k = j3; k <= j4; k++)
+				string[] entry_fields = Strings.Split(column_entry, ",", -1, CompareMethod.Text);
+				int first_field = 0;
+				int last_field = entry_fields.Length - 1;
+				for (int field_index = first_field; field_index <= last_field; field_index++)
 				{
-					string s2 = strings2[k];
-					switch (k)
+					string field_text = entry_fields[field_index];
+					switch (field_index)
 					{
 					case 0:
 						// argsuccess keeps only the result of the last field parsed. An entry such
 						// as "2,1" is applied with display index 0.
-						argsuccess = int.TryParse(s2, out a);
+						argsuccess = int.TryParse(field_text, out column_number);
 						break;
 					case 1:
-						argsuccess = int.TryParse(s2, out db);
-						enabled = (db != 0);
+						argsuccess = int.TryParse(field_text, out visible_flag);
+						enabled = (visible_flag != 0);
 						break;
 					case 2:
-						argsuccess = int.TryParse(s2, out num);
+						argsuccess = int.TryParse(field_text, out display_index);
 						break;
 					}
 				}
 				// A column number past the grid's last column is skipped. A negative one throws,
 				// and the catch then drops the rest of this grid's entries while the other grids
 				// still load.
-				if (argsuccess && a <= dg.ColumnCount - 1)
+				if (argsuccess && column_number <= dg.ColumnCount - 1)
 				{
-					dg.Columns[a].DisplayIndex = num;
-					dg.Columns[a].Visible = enabled;
+					dg.Columns[column_number].DisplayIndex = display_index;
+					dg.Columns[column_number].Visible = enabled;
 				}
 			}
 		}
 		catch (Exception ex)
 		{
 			ProjectData.SetProjectError(ex);
-			Exception ex2 = ex;
 			ProjectData.ClearProjectError();
 		}
 		try
 		{
-			DataGridView dg2 = My.MyProject.Forms.SOLMEREN_Deploy_Form.inventory_Systems_Software_Panel.The_DataGridView;
-			string[] strings3 = Strings.Split(User_Settings.Columns_SW_Installations_1DataGridView, ";", -1, CompareMethod.Text);
-			int j5 = 0;
-			int j6 = strings3.Length - 1;
-			for (int l = j5; l <= j6; l++)
+			DataGridView dg = My.MyProject.Forms.SOLMEREN_Deploy_Form.inventory_Systems_Software_Panel.The_DataGridView;
+			string[] column_entries = Strings.Split(User_Settings.Columns_SW_Installations_1DataGridView, ";", -1, CompareMethod.Text);
+			int first_entry = 0;
+			int last_entry = column_entries.Length - 1;
+			for (int entry_index = first_entry; entry_index <= last_entry; entry_index++)
 			{
-				string s3 = strings3[l];
-				int a2 = 0;
-				int db2 = 0;
-				int num2 = 0;
-				bool enabled2 = true;
-				bool argsuccess2 = false;
-				string[] strings4 = Strings.Split(s3, ",", -1, CompareMethod.Text);
-				int j7 = 0;
-				int j8 = strings4.Length - 1;
-				for (int m = j7; m <= j8; m++)
+				string column_entry = column_entries[entry_index];
+				int column_number = 0;
+				int visible_flag = 0;
+				int display_index = 0;
+				bool enabled = true;
+				bool argsuccess = false;
+				string[] entry_fields = Strings.Split(column_entry, ",", -1, CompareMethod.Text);
+				int first_field = 0;
+				int last_field = entry_fields.Length - 1;
+				for (int field_index = first_field; field_index <= last_field; field_index++)
 				{
-					string s4 = strings4[m];
-					switch (m)
+					string field_text = entry_fields[field_index];
+					switch (field_index)
 					{
 					case 0:
-						argsuccess2 = int.TryParse(s4, out a2);
+						argsuccess = int.TryParse(field_text, out column_number);
 						break;
 					case 1:
-						argsuccess2 = int.TryParse(s4, out db2);
-						enabled2 = (db2 != 0);
+						argsuccess = int.TryParse(field_text, out visible_flag);
+						enabled = (visible_flag != 0);
 						break;
 					case 2:
-						argsuccess2 = int.TryParse(s4, out num2);
+						argsuccess = int.TryParse(field_text, out display_index);
 						break;
 					}
 				}
-				if (argsuccess2 && a2 <= dg2.ColumnCount - 1)
+				if (argsuccess && column_number <= dg.ColumnCount - 1)
 				{
-					dg2.Columns[a2].DisplayIndex = num2;
-					dg2.Columns[a2].Visible = enabled2;
+					dg.Columns[column_number].DisplayIndex = display_index;
+					dg.Columns[column_number].Visible = enabled;
 				}
 			}
 		}
 		catch (Exception ex)
 		{
 			ProjectData.SetProjectError(ex);
-			Exception ex2 = ex;
 			ProjectData.ClearProjectError();
 		}
 		try
 		{
-			DataGridView dg3 = My.MyProject.Forms.SOLMEREN_Deploy_Form.Inventory_Software_Systems_Panel.The_DataGridView;
-			string[] strings5 = Strings.Split(User_Settings.Columns_SW_Installations_1DataGridView1, ";", -1, CompareMethod.Text);
-			int j9 = 0;
-			int j10 = strings5.Length - 1;
-			for (int n = j9; n <= j10; n++)
+			DataGridView dg = My.MyProject.Forms.SOLMEREN_Deploy_Form.Inventory_Software_Systems_Panel.The_DataGridView;
+			string[] column_entries = Strings.Split(User_Settings.Columns_SW_Installations_1DataGridView1, ";", -1, CompareMethod.Text);
+			int first_entry = 0;
+			int last_entry = column_entries.Length - 1;
+			for (int entry_index = first_entry; entry_index <= last_entry; entry_index++)
 			{
-				string s5 = strings5[n];
-				int a3 = 0;
-				int db3 = 0;
-				int num3 = 0;
-				bool enabled3 = true;
-				bool argsuccess3 = false;
-				string[] strings6 = Strings.Split(s5, ",", -1, CompareMethod.Text);
-				int j11 = 0;
-				int j12 = strings6.Length - 1;
-				for (int num4 = j11; num4 <= j12; num4++)
+				string column_entry = column_entries[entry_index];
+				int column_number = 0;
+				int visible_flag = 0;
+				int display_index = 0;
+				bool enabled = true;
+				bool argsuccess = false;
+				string[] entry_fields = Strings.Split(column_entry, ",", -1, CompareMethod.Text);
+				int first_field = 0;
+				int last_field = entry_fields.Length - 1;
+				for (int field_index = first_field; field_index <= last_field; field_index++)
 				{
-					string s6 = strings6[num4];
-					switch (num4)
+					string field_text = entry_fields[field_index];
+					switch (field_index)
 					{
 					case 0:
-						argsuccess3 = int.TryParse(s6, out a3);
+						argsuccess = int.TryParse(field_text, out column_number);
 						break;
 					case 1:
-						argsuccess3 = int.TryParse(s6, out db3);
-						enabled3 = (db3 != 0);
+						argsuccess = int.TryParse(field_text, out visible_flag);
+						enabled = (visible_flag != 0);
 						break;
 					case 2:
-						argsuccess3 = int.TryParse(s6, out num3);
+						argsuccess = int.TryParse(field_text, out display_index);
 						break;
 					}
 				}
-				if (argsuccess3 && a3 <= dg3.ColumnCount - 1)
+				if (argsuccess && column_number <= dg.ColumnCount - 1)
 				{
-					dg3.Columns[a3].DisplayIndex = num3;
-					dg3.Columns[a3].Visible = enabled3;
+					dg.Columns[column_number].DisplayIndex = display_index;
+					dg.Columns[column_number].Visible = enabled;
 				}
 			}
 		}
 		catch (Exception ex)
 		{
 			ProjectData.SetProjectError(ex);
-			Exception ex2 = ex;
 			ProjectData.ClearProjectError();
 		}
 		try
 		{
-			DataGridView dg4 = My.MyProject.Forms.SOLMEREN_Deploy_Form.Inventory_Vendors_Panel.The_DataGridView;
-			string[] strings7 = Strings.Split(User_Settings.Columns_VendorsDataGridView, ";", -1, CompareMethod.Text);
-			int j13 = 0;
-			int j14 = strings7.Length - 1;
-			for (int num5 = j13; num5 <= j14; num5++)
+			DataGridView dg = My.MyProject.Forms.SOLMEREN_Deploy_Form.Inventory_Vendors_Panel.The_DataGridView;
+			string[] column_entries = Strings.Split(User_Settings.Columns_VendorsDataGridView, ";", -1, CompareMethod.Text);
+			int first_entry = 0;
+			int last_entry = column_entries.Length - 1;
+			for (int entry_index = first_entry; entry_index <= last_entry; entry_index++)
 			{
-				string s7 = strings7[num5];
-				int a4 = 0;
-				int db4 = 0;
-				int num6 = 0;
-				bool enabled4 = true;
-				bool argsuccess4 = false;
-				string[] strings8 = Strings.Split(s7, ",", -1, CompareMethod.Text);
-				int j15 = 0;
-				int j16 = strings8.Length - 1;
-				for (int num7 = j15; num7 <= j16; num7++)
+				string column_entry = column_entries[entry_index];
+				int column_number = 0;
+				int visible_flag = 0;
+				int display_index = 0;
+				bool enabled = true;
+				bool argsuccess = false;
+				string[] entry_fields = Strings.Split(column_entry, ",", -1, CompareMethod.Text);
+				int first_field = 0;
+				int last_field = entry_fields.Length - 1;
+				for (int field_index = first_field; field_index <= last_field; field_index++)
 				{
-					string s8 = strings8[num7];
-					switch (num7)
+					string field_text = entry_fields[field_index];
+					switch (field_index)
 					{
 					case 0:
-						argsuccess4 = int.TryParse(s8, out a4);
+						argsuccess = int.TryParse(field_text, out column_number);
 						break;
 					case 1:
-						argsuccess4 = int.TryParse(s8, out db4);
-						enabled4 = (db4 != 0);
+						argsuccess = int.TryParse(field_text, out visible_flag);
+						enabled = (visible_flag != 0);
 						break;
 					case 2:
-						argsuccess4 = int.TryParse(s8, out num6);
+						argsuccess = int.TryParse(field_text, out display_index);
 						break;
 					}
 				}
-				if (argsuccess4 && a4 <= dg4.ColumnCount - 1)
+				if (argsuccess && column_number <= dg.ColumnCount - 1)
 				{
-					dg4.Columns[a4].DisplayIndex = num6;
-					dg4.Columns[a4].Visible = enabled4;
+					dg.Columns[column_number].DisplayIndex = display_index;
+					dg.Columns[column_number].Visible = enabled;
 				}
 			}
 		}
 		catch (Exception ex)
 		{
 			ProjectData.SetProjectError(ex);
-			Exception ex2 = ex;
 			ProjectData.ClearProjectError();
 		}
 		try
 		{
-			DataGridView dg5 = My.MyProject.Forms.SOLMEREN_Deploy_Form.Inventory_Manufacturers_Panel.The_DataGridView;
-			string[] strings9 = Strings.Split(User_Settings.Columns_ManufacturersDataGridView, ";", -1, CompareMethod.Text);
-			int j17 = 0;
-			int j18 = strings9.Length - 1;
-			for (int num8 = j17; num8 <= j18; num8++)
+			DataGridView dg = My.MyProject.Forms.SOLMEREN_Deploy_Form.Inventory_Manufacturers_Panel.The_DataGridView;
+			string[] column_entries = Strings.Split(User_Settings.Columns_ManufacturersDataGridView, ";", -1, CompareMethod.Text);
+			int first_entry = 0;
+			int last_entry = column_entries.Length - 1;
+			for (int entry_index = first_entry; entry_index <= last_entry; entry_index++)
 			{
-				string s9 = strings9[num8];
-				int a5 = 0;
-				int db5 = 0;
-				int num9 = 0;
-				bool enabled5 = true;
-				bool argsuccess5 = false;
-				string[] strings10 = Strings.Split(s9, ",", -1, CompareMethod.Text);
-				int j19 = 0;
-				int j20 = strings10.Length - 1;
-				for (int num10 = j19; num10 <= j20; num10++)
+				string column_entry = column_entries[entry_index];
+				int column_number = 0;
+				int visible_flag = 0;
+				int display_index = 0;
+				bool enabled = true;
+				bool argsuccess = false;
+				string[] entry_fields = Strings.Split(column_entry, ",", -1, CompareMethod.Text);
+				int first_field = 0;
+				int last_field = entry_fields.Length - 1;
+				for (int field_index = first_field; field_index <= last_field; field_index++)
 				{
-					string s10 = strings10[num10];
-					switch (num10)
+					string field_text = entry_fields[field_index];
+					switch (field_index)
 					{
 					case 0:
-						argsuccess5 = int.TryParse(s10, out a5);
+						argsuccess = int.TryParse(field_text, out column_number);
 						break;
 					case 1:
-						argsuccess5 = int.TryParse(s10, out db5);
-						enabled5 = (db5 != 0);
+						argsuccess = int.TryParse(field_text, out visible_flag);
+						enabled = (visible_flag != 0);
 						break;
 					case 2:
-						argsuccess5 = int.TryParse(s10, out num9);
+						argsuccess = int.TryParse(field_text, out display_index);
 						break;
 					}
 				}
-				if (argsuccess5 && a5 <= dg5.ColumnCount - 1)
+				if (argsuccess && column_number <= dg.ColumnCount - 1)
 				{
-					dg5.Columns[a5].DisplayIndex = num9;
-					dg5.Columns[a5].Visible = enabled5;
+					dg.Columns[column_number].DisplayIndex = display_index;
+					dg.Columns[column_number].Visible = enabled;
 				}
 			}
 		}
 		catch (Exception ex)
 		{
 			ProjectData.SetProjectError(ex);
-			Exception ex2 = ex;
 			ProjectData.ClearProjectError();
 		}
 		try
 		{
-			DataGridView dg6 = My.MyProject.Forms.SOLMEREN_Deploy_Form.inventory_HWPurchases_Panel.The_DataGridView;
-			string[] strings11 = Strings.Split(User_Settings.Columns_PurchasesDataGridView, ";", -1, CompareMethod.Text);
-			int j21 = 0;
-			int j22 = strings11.Length - 1;
-			for (int num11 = j21; num11 <= j22; num11++)
+			DataGridView dg = My.MyProject.Forms.SOLMEREN_Deploy_Form.inventory_HWPurchases_Panel.The_DataGridView;
+			string[] column_entries = Strings.Split(User_Settings.Columns_PurchasesDataGridView, ";", -1, CompareMethod.Text);
+			int first_entry = 0;
+			int last_entry = column_entries.Length - 1;
+			for (int entry_index = first_entry; entry_index <= last_entry; entry_index++)
 			{
-				string s11 = strings11[num11];
-				int a6 = 0;
-				int db6 = 0;
-				int num12 = 0;
-				bool enabled6 = true;
-				bool argsuccess6 = false;
-				string[] strings12 = Strings.Split(s11, ",", -1, CompareMethod.Text);
-				int j23 = 0;
-				int j24 = strings12.Length - 1;
-				for (int num13 = j23; num13 <= j24; num13++)
+				string column_entry = column_entries[entry_index];
+				int column_number = 0;
+				int visible_flag = 0;
+				int display_index = 0;
+				bool enabled = true;
+				bool argsuccess = false;
+				string[] entry_fields = Strings.Split(column_entry, ",", -1, CompareMethod.Text);
+				int first_field = 0;
+				int last_field = entry_fields.Length - 1;
+				for (int field_index = first_field; field_index <= last_field; field_index++)
 				{
-					string s12 = strings12[num13];
-					switch (num13)
+					string field_text = entry_fields[field_index];
+					switch (field_index)
 					{
 					case 0:
-						argsuccess6 = int.TryParse(s12, out a6);
+						argsuccess = int.TryParse(field_text, out column_number);
 						break;
 					case 1:
-						argsuccess6 = int.TryParse(s12, out db6);
-						enabled6 = (db6 != 0);
+						argsuccess = int.TryParse(field_text, out visible_flag);
+						enabled = (visible_flag != 0);
 						break;
 					case 2:
-						argsuccess6 = int.TryParse(s12, out num12);
+						argsuccess = int.TryParse(field_text, out display_index);
 						break;
 					}
 				}
-				if (argsuccess6 && a6 <= dg6.ColumnCount - 1)
+				if (argsuccess && column_number <= dg.ColumnCount - 1)
 				{
-					dg6.Columns[a6].DisplayIndex = num12;
-					dg6.Columns[a6].Visible = enabled6;
+					dg.Columns[column_number].DisplayIndex = display_index;
+					dg.Columns[column_number].Visible = enabled;
 				}
 			}
 		}
 		catch (Exception ex)
 		{
 			ProjectData.SetProjectError(ex);
-			Exception ex2 = ex;
 			ProjectData.ClearProjectError();
 		}
 		try
 		{
-			DataGridView dg7 = My.MyProject.Forms.SOLMEREN_Deploy_Form.Inventory_CostCenters_Panel.The_DataGridView;
-			string[] strings13 = Strings.Split(User_Settings.Columns_CostCentersDataGridView, ";", -1, CompareMethod.Text);
-			int j25 = 0;
-			int j26 = strings13.Length - 1;
-			for (int num14 = j25; num14 <= j26; num14++)
+			DataGridView dg = My.MyProject.Forms.SOLMEREN_Deploy_Form.Inventory_CostCenters_Panel.The_DataGridView;
+			string[] column_entries = Strings.Split(User_Settings.Columns_CostCentersDataGridView, ";", -1, CompareMethod.Text);
+			int first_entry = 0;
+			int last_entry = column_entries.Length - 1;
+			for (int entry_index = first_entry; entry_index <= last_entry; entry_index++)
 			{
-				string s13 = strings13[num14];
-				int a7 = 0;
-				int db7 = 0;
-				int num15 = 0;
-				bool enabled7 = true;
-				bool argsuccess7 = false;
-				string[] strings14 = Strings.Split(s13, ",", -1, CompareMethod.Text);
-				int j27 = 0;
-				int j28 = strings14.Length - 1;
-				for (int num16 = j27; num16 <= j28; num16++)
+				string column_entry = column_entries[entry_index];
+				int column_number = 0;
+				int visible_flag = 0;
+				int display_index = 0;
+				bool enabled = true;
+				bool argsuccess = false;
+				string[] entry_fields = Strings.Split(column_entry, ",", -1, CompareMethod.Text);
+				int first_field = 0;
+				int last_field = entry_fields.Length - 1;
+				for (int field_index = first_field; field_index <= last_field; field_index++)
 				{
-					string s14 = strings14[num16];
-					switch (num16)
+					string field_text = entry_fields[field_index];
+					switch (field_index)
 					{
 					case 0:
-						argsuccess7 = int.TryParse(s14, out a7);
+						argsuccess = int.TryParse(field_text, out column_number);
 						break;
 					case 1:
-						argsuccess7 = int.TryParse(s14, out db7);
-						enabled7 = (db7 != 0);
+						argsuccess = int.TryParse(field_text, out visible_flag);
+						enabled = (visible_flag != 0);
 						break;
 					case 2:
-						argsuccess7 = int.TryParse(s14, out num15);
+						argsuccess = int.TryParse(field_text, out display_index);
 						break;
 					}
 				}
-				if (argsuccess7 && a7 <= dg7.ColumnCount - 1)
+				if (argsuccess && column_number <= dg.ColumnCount - 1)
 				{
-					dg7.Columns[a7].DisplayIndex = num15;
-					dg7.Columns[a7].Visible = enabled7;
+					dg.Columns[column_number].DisplayIndex = display_index;
+					dg.Columns[column_number].Visible = enabled;
 				}
 			}
 		}
 		catch (Exception ex)
 		{
 			ProjectData.SetProjectError(ex);
-			Exception ex2 = ex;
 			ProjectData.ClearProjectError();
 		}
 		try
 		{
-			DataGridView dg8 = My.MyProject.Forms.SOLMEREN_Deploy_Form.Inventory_Systems_Tasks_Panel.The_DataGridView;
-			string[] strings15 = Strings.Split(User_Settings.Columns_Systems_TaskActions_DataGridView, ";", -1, CompareMethod.Text);
-			int j29 = 0;
-			int j30 = strings15.Length - 1;
-			for (int num17 = j29; num17 <= j30; num17++)
+			DataGridView dg = My.MyProject.Forms.SOLMEREN_Deploy_Form.Inventory_Systems_Tasks_Panel.The_DataGridView;
+			string[] column_entries = Strings.Split(User_Settings.Columns_Systems_TaskActions_DataGridView, ";", -1, CompareMethod.Text);
+			int first_entry = 0;
+			int last_entry = column_entries.Length - 1;
+			for (int entry_index = first_entry; entry_index <= last_entry; entry_index++)
 			{
-				string s2 = strings15[num17];
-				int a9 = 0;
-				int db9 = 0;
-				int num18 = 0;
-				bool enabled9 = true;
-				bool argsuccess8 = false;
-				string[] strings16 = Strings.Split(s2, ",", -1, CompareMethod.Text);
-				int j31 = 0;
-				int j32 = strings16.Length - 1;
-				for (int num19 = j31; num19 <= j32; num19++)
+				string column_entry = column_entries[entry_index];
+				int column_number = 0;
+				int visible_flag = 0;
+				int display_index = 0;
+				bool enabled = true;
+				bool argsuccess = false;
+				string[] entry_fields = Strings.Split(column_entry, ",", -1, CompareMethod.Text);
+				int first_field = 0;
+				int last_field = entry_fields.Length - 1;
+				for (int field_index = first_field; field_index <= last_field; field_index++)
 				{
-					string s15 = strings16[num19];
-					switch (num19)
+					string field_text = entry_fields[field_index];
+					switch (field_index)
 					{
 					case 0:
-						argsuccess8 = int.TryParse(s15, out a9);
+						argsuccess = int.TryParse(field_text, out column_number);
 						break;
 					case 1:
-						argsuccess8 = int.TryParse(s15, out db9);
-						enabled9 = (db9 != 0);
+						argsuccess = int.TryParse(field_text, out visible_flag);
+						enabled = (visible_flag != 0);
 						break;
 					case 2:
-						argsuccess8 = int.TryParse(s15, out num18);
+						argsuccess = int.TryParse(field_text, out display_index);
 						break;
 					}
 				}
-				if (argsuccess8 && a9 <= dg8.ColumnCount - 1)
+				if (argsuccess && column_number <= dg.ColumnCount - 1)
 				{
-					dg8.Columns[a9].DisplayIndex = num18;
-					dg8.Columns[a9].Visible = enabled9;
+					dg.Columns[column_number].DisplayIndex = display_index;
+					dg.Columns[column_number].Visible = enabled;
 				}
 			}
 		}
 		catch (Exception ex)
 		{
 			ProjectData.SetProjectError(ex);
-			Exception ex2 = ex;
 			ProjectData.ClearProjectError();
 		}
 		try
 		{
-			DataGridView dg9 = My.MyProject.Forms.SOLMEREN_Deploy_Form.Inventory_Tasks_Systems_Panel.The_DataGridView;
-			string[] strings17 = Strings.Split(User_Settings.Columns_TaskActions_Systems_DataGridView, ";", -1, CompareMethod.Text);
-			int j33 = 0;
-			int j34 = strings17.Length - 1;
-			for (int num20 = j33; num20 <= j34; num20++)
+			DataGridView dg = My.MyProject.Forms.SOLMEREN_Deploy_Form.Inventory_Tasks_Systems_Panel.The_DataGridView;
+			string[] column_entries = Strings.Split(User_Settings.Columns_TaskActions_Systems_DataGridView, ";", -1, CompareMethod.Text);
+			int first_entry = 0;
+			int last_entry = column_entries.Length - 1;
+			for (int entry_index = first_entry; entry_index <= last_entry; entry_index++)
 			{
-				string s16 = strings17[num20];
-				int a10 = 0;
-				int db10 = 0;
-				int num21 = 0;
-				bool enabled10 = true;
-				bool argsuccess9 = false;
-				string[] strings18 = Strings.Split(s16, ",", -1, CompareMethod.Text);
-				int j35 = 0;
-				int j36 = strings18.Length - 1;
-				for (int num22 = j35; num22 <= j36; num22++)
+				string column_entry = column_entries[entry_index];
+				int column_number = 0;
+				int visible_flag = 0;
+				int display_index = 0;
+				bool enabled = true;
+				bool argsuccess = false;
+				string[] entry_fields = Strings.Split(column_entry, ",", -1, CompareMethod.Text);
+				int first_field = 0;
+				int last_field = entry_fields.Length - 1;
+				for (int field_index = first_field; field_index <= last_field; field_index++)
 				{
-					string s17 = strings18[num22];
-					switch (num22)
+					string field_text = entry_fields[field_index];
+					switch (field_index)
 					{
 					case 0:
-						argsuccess9 = int.TryParse(s17, out a10);
+						argsuccess = int.TryParse(field_text, out column_number);
 						break;
 					case 1:
-						argsuccess9 = int.TryParse(s17, out db10);
-						enabled10 = (db10 != 0);
+						argsuccess = int.TryParse(field_text, out visible_flag);
+						enabled = (visible_flag != 0);
 						break;
 					case 2:
-						argsuccess9 = int.TryParse(s17, out num21);
+						argsuccess = int.TryParse(field_text, out display_index);
 						break;
 					}
 				}
-				if (argsuccess9 && a10 <= dg9.ColumnCount - 1)
+				if (argsuccess && column_number <= dg.ColumnCount - 1)
 				{
-					dg9.Columns[a10].DisplayIndex = num21;
-					dg9.Columns[a10].Visible = enabled10;
+					dg.Columns[column_number].DisplayIndex = display_index;
+					dg.Columns[column_number].Visible = enabled;
 				}
 			}
 		}
 		catch (Exception ex)
 		{
 			ProjectData.SetProjectError(ex);
-			Exception ex2 = ex;
 			ProjectData.ClearProjectError();
 		}
 	}
@@ -1298,8 +1287,7 @@ internal static class Save_Data
 			catch (Exception ex)
 			{
 				ProjectData.SetProjectError(ex);
-				Exception ex2 = ex;
-				Interaction.MsgBox(" Error setting blacklist in DB " + ex2.Message, MsgBoxStyle.OkOnly, null);
+				Interaction.MsgBox(" Error setting blacklist in DB " + ex.Message, MsgBoxStyle.OkOnly, null);
 				Module1.cn.Close();
 				ProjectData.ClearProjectError();
 			}
@@ -1334,8 +1322,7 @@ internal static class Save_Data
 			catch (Exception ex)
 			{
 				ProjectData.SetProjectError(ex);
-				Exception ex2 = ex;
-				Interaction.MsgBox(" Error setting blacklist in DB " + ex2.Message, MsgBoxStyle.OkOnly, null);
+				Interaction.MsgBox(" Error setting blacklist in DB " + ex.Message, MsgBoxStyle.OkOnly, null);
 				Module1.cn.Close();
 				ProjectData.ClearProjectError();
 			}
@@ -1390,8 +1377,7 @@ internal static class Save_Data
 			catch (Exception ex)
 			{
 				ProjectData.SetProjectError(ex);
-				Exception ex2 = ex;
-				Interaction.MsgBox(ex2.Message, MsgBoxStyle.OkOnly, null);
+				Interaction.MsgBox(ex.Message, MsgBoxStyle.OkOnly, null);
 				Module1.cn.Close();
 				ProjectData.ClearProjectError();
 			}
@@ -1399,28 +1385,28 @@ internal static class Save_Data
 	}
 	/// <summary>
 	/// Builds the string that Set_UserPreferences reads. Example: three columns, the second hidden,
-	/// give "0,1,0;1,0,1;2,1,2;". x1 is the position in the Columns collection.
+	/// give "0,1,0;1,0,1;2,1,2;". column_index is the position in the Columns collection.
 	/// </summary>
 	public static void Get_DatagridView_Status(DataGridView DG, ref string User_Setting)
 	{
 		checked
 		{
 			string data = "";
-			int x1 = 0;
+			int column_index = 0;
 			IEnumerator enumerator = DG.Columns.GetEnumerator();
             try
 			{
 				while (enumerator.MoveNext())
                 {
-					if (DG.Columns[x1].Visible)
+					if (DG.Columns[column_index].Visible)
 					{
-						data = string.Concat(new string[]{data, Conversions.ToString(x1), ",1,", Conversions.ToString(DG.Columns[x1].DisplayIndex), ";"});
+						data = string.Concat(new string[]{data, Conversions.ToString(column_index), ",1,", Conversions.ToString(DG.Columns[column_index].DisplayIndex), ";"});
 					}
 					else
 					{
-						data = string.Concat(new string[]{data, Conversions.ToString(x1), ",0,", Conversions.ToString(DG.Columns[x1].DisplayIndex), ";"});
+						data = string.Concat(new string[]{data, Conversions.ToString(column_index), ",0,", Conversions.ToString(DG.Columns[column_index].DisplayIndex), ";"});
 					}
-					x1++;
+					column_index++;
 				}
 			}
 			finally
@@ -1481,7 +1467,6 @@ internal static class Save_Data
 		catch (Exception ex)
 		{
 			ProjectData.SetProjectError(ex);
-			Exception ex2 = ex;
 			ProjectData.ClearProjectError();
 		}
 		checked
@@ -1497,13 +1482,12 @@ internal static class Save_Data
 				catch (Exception ex)
 				{
 					ProjectData.SetProjectError(ex);
-					Exception ex2 = ex;
 					ProjectData.ClearProjectError();
 				}
-				string[] array2 = Usr_Names;
-				for (int j = 0; j < array2.Length; j++)
+				string[] Usr_Files = Usr_Names;
+				for (int j = 0; j < Usr_Files.Length; j++)
 				{
-					string Usr_Name = array2[j];
+					string Usr_Name = Usr_Files[j];
 					// Cuts the name out of "<dir>\User_<name>.Ini". Example: dir "C:\S\PC1" (8
 					// chars) and file "C:\S\PC1\User_bob.Ini" (21 chars) give start 8+5+1=14 and
 					// length 21-8-5-4-1=3, which is "bob". The +1 is the backslash.
@@ -1523,7 +1507,6 @@ internal static class Save_Data
 							catch (Exception ex)
 							{
 								ProjectData.SetProjectError(ex);
-								Exception ex3 = ex;
 								ProjectData.ClearProjectError();
 							}
 							try
@@ -1533,15 +1516,13 @@ internal static class Save_Data
 							catch (Exception ex)
 							{
 								ProjectData.SetProjectError(ex);
-								Exception ex4 = ex;
 								ProjectData.ClearProjectError();
 							}
 						}
 						catch (Exception ex)
 						{
 							ProjectData.SetProjectError(ex);
-							Exception ex6 = ex;
-							Interaction.MsgBox("User not removed from SOLMEREN-Deploy\r\nFile: " + Usr_Name + "File delete error: " + ex6.Message, MsgBoxStyle.OkOnly, null);
+							Interaction.MsgBox("User not removed from SOLMEREN-Deploy\r\nFile: " + Usr_Name + "File delete error: " + ex.Message, MsgBoxStyle.OkOnly, null);
 							My.MyProject.Forms.SOLMEREN_Deploy_Form.Cursor = Cursors.Default;
 							bool result = false;
 							ProjectData.ClearProjectError();
@@ -1570,7 +1551,6 @@ internal static class Save_Data
 				catch (Exception ex)
 				{
 					ProjectData.SetProjectError(ex);
-					Exception ex7 = ex;
 					Module1.cn.Close();
 					ProjectData.ClearProjectError();
 				}
@@ -1582,15 +1562,14 @@ internal static class Save_Data
 			catch (Exception ex)
 			{
 				ProjectData.SetProjectError(ex);
-				Exception ex8 = ex;
 				ProjectData.ClearProjectError();
 			}
 			try
 			{
-				TreeNode[] array3 = My.MyProject.Forms.SOLMEREN_Deploy_Form.Users_Panel.Clients_TreeView.Nodes.Find(The_UserName, true);
-				for (int i = 0; i < array3.Length; i++)
+				TreeNode[] Users_Panel_Nodes = My.MyProject.Forms.SOLMEREN_Deploy_Form.Users_Panel.Clients_TreeView.Nodes.Find(The_UserName, true);
+				for (int i = 0; i < Users_Panel_Nodes.Length; i++)
 				{
-					TreeNode node = array3[i];
+					TreeNode node = Users_Panel_Nodes[i];
 					// Only nodes with image index 3 are removed, so a node with the same text but
 					// another image index stays. Delete_System uses index 2.
 					if (node.ImageIndex == 3)
@@ -1602,15 +1581,14 @@ internal static class Save_Data
 			catch (Exception ex)
 			{
 				ProjectData.SetProjectError(ex);
-				Exception ex9 = ex;
 				ProjectData.ClearProjectError();
 			}
 			try
 			{
-				TreeNode[] array4 = My.MyProject.Forms.SOLMEREN_Deploy_Form.Systems_Panel.Clients_TreeView.Nodes.Find(The_UserName, true);
-				for (int i = 0; i < array4.Length; i++)
+				TreeNode[] Systems_Panel_Nodes = My.MyProject.Forms.SOLMEREN_Deploy_Form.Systems_Panel.Clients_TreeView.Nodes.Find(The_UserName, true);
+				for (int i = 0; i < Systems_Panel_Nodes.Length; i++)
 				{
-					TreeNode node2 = array4[i];
+					TreeNode node2 = Systems_Panel_Nodes[i];
 					if (node2.ImageIndex == 3)
 					{
 						node2.Remove();
@@ -1620,15 +1598,14 @@ internal static class Save_Data
 			catch (Exception ex)
 			{
 				ProjectData.SetProjectError(ex);
-				Exception ex10 = ex;
 				ProjectData.ClearProjectError();
 			}
 			try
 			{
-				TreeNode[] array5 = My.MyProject.Forms.SOLMEREN_Deploy_Form.AD_Panel.Clients_TreeView.Nodes.Find(The_UserName, true);
-				for (int i = 0; i < array5.Length; i++)
+				TreeNode[] AD_Panel_Nodes = My.MyProject.Forms.SOLMEREN_Deploy_Form.AD_Panel.Clients_TreeView.Nodes.Find(The_UserName, true);
+				for (int i = 0; i < AD_Panel_Nodes.Length; i++)
 				{
-					TreeNode node3 = array5[i];
+					TreeNode node3 = AD_Panel_Nodes[i];
 					if (node3.ImageIndex == 3)
 					{
 						node3.Remove();
@@ -1644,7 +1621,6 @@ internal static class Save_Data
 			catch (Exception ex)
 			{
 				ProjectData.SetProjectError(ex);
-				Exception ex11 = ex;
 				ProjectData.ClearProjectError();
 			}
 			My.MyProject.Forms.SOLMEREN_Deploy_Form.Cursor = Cursors.Default;
@@ -1686,7 +1662,6 @@ internal static class Save_Data
 					catch (Exception ex)
 					{
 						ProjectData.SetProjectError(ex);
-						Exception ex2 = ex;
 						Module1.cn.Close();
 						ProjectData.ClearProjectError();
 					}
@@ -1700,15 +1675,14 @@ internal static class Save_Data
 				catch (Exception ex)
 				{
 					ProjectData.SetProjectError(ex);
-					Exception ex3 = ex;
 					ProjectData.ClearProjectError();
 				}
 				try
 				{
-					TreeNode[] array = My.MyProject.Forms.SOLMEREN_Deploy_Form.Users_Panel.Clients_TreeView.Nodes.Find(The_SystemName, true);
-					for (int i = 0; i < array.Length; i++)
+					TreeNode[] Users_Panel_Nodes = My.MyProject.Forms.SOLMEREN_Deploy_Form.Users_Panel.Clients_TreeView.Nodes.Find(The_SystemName, true);
+					for (int i = 0; i < Users_Panel_Nodes.Length; i++)
 					{
-						TreeNode Node = array[i];
+						TreeNode Node = Users_Panel_Nodes[i];
 						if (Node.ImageIndex == 2)
 						{
 							Node.Remove();
@@ -1718,15 +1692,14 @@ internal static class Save_Data
 				catch (Exception ex)
 				{
 					ProjectData.SetProjectError(ex);
-					Exception ex4 = ex;
 					ProjectData.ClearProjectError();
 				}
 				try
 				{
-					TreeNode[] array2 = My.MyProject.Forms.SOLMEREN_Deploy_Form.Systems_Panel.Clients_TreeView.Nodes.Find(The_SystemName, true);
-					for (int i = 0; i < array2.Length; i++)
+					TreeNode[] Systems_Panel_Nodes = My.MyProject.Forms.SOLMEREN_Deploy_Form.Systems_Panel.Clients_TreeView.Nodes.Find(The_SystemName, true);
+					for (int i = 0; i < Systems_Panel_Nodes.Length; i++)
 					{
-						TreeNode Node2 = array2[i];
+						TreeNode Node2 = Systems_Panel_Nodes[i];
 						if (Node2.ImageIndex == 2)
 						{
 							Node2.Remove();
@@ -1736,15 +1709,14 @@ internal static class Save_Data
 				catch (Exception ex)
 				{
 					ProjectData.SetProjectError(ex);
-					Exception ex5 = ex;
 					ProjectData.ClearProjectError();
 				}
 				try
 				{
-					TreeNode[] array3 = My.MyProject.Forms.SOLMEREN_Deploy_Form.AD_Panel.Clients_TreeView.Nodes.Find(The_SystemName, true);
-					for (int i = 0; i < array3.Length; i++)
+					TreeNode[] AD_Panel_Nodes = My.MyProject.Forms.SOLMEREN_Deploy_Form.AD_Panel.Clients_TreeView.Nodes.Find(The_SystemName, true);
+					for (int i = 0; i < AD_Panel_Nodes.Length; i++)
 					{
-						TreeNode Node3 = array3[i];
+						TreeNode Node3 = AD_Panel_Nodes[i];
 						if (Node3.ImageIndex == 2)
 						{
 							Node3.Remove();
@@ -1758,7 +1730,6 @@ internal static class Save_Data
 				catch (Exception ex)
 				{
 					ProjectData.SetProjectError(ex);
-					Exception ex6 = ex;
 					ProjectData.ClearProjectError();
 				}
 				My.MyProject.Forms.SOLMEREN_Deploy_Form.Cursor = Cursors.Default;
