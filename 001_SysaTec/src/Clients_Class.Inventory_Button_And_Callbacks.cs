@@ -16,22 +16,22 @@ namespace SysaTec
         {
             var arg_Action = default(Clients.Client_Actions);
             arg_Action = Clients.Client_Actions.Inventory;
-            Label obj = null;
+            Label Panel_Status_Label = null;
             string cFlag_Client_Type = Module1.Flag_Client_Type;
             // The third argument true makes every flag match case-insensitive. A null flag
             // compares unequal to each literal, so nothing runs.
-            int num = string.Compare(cFlag_Client_Type, "Client_Type_System", true);
-            if (num != 0)
+            int Compare_Result = string.Compare(cFlag_Client_Type, "Client_Type_System", true);
+            if (Compare_Result != 0)
             {
-                num = string.Compare(cFlag_Client_Type, "Client_Type_User", true);
-                if (num != 0)
+                Compare_Result = string.Compare(cFlag_Client_Type, "Client_Type_User", true);
+                if (Compare_Result != 0)
                 {
-                    num = string.Compare(cFlag_Client_Type, "Client_Type_AD", true);
+                    Compare_Result = string.Compare(cFlag_Client_Type, "Client_Type_AD", true);
                 }
             }
-            // num is 0 here only if one of the three tree-view flags matched. The chain stops at
+            // Compare_Result is 0 here only if one of the three tree-view flags matched. The chain stops at
             // the first match, so a System or User flag never reaches the AD compare.
-            if (num == 0)
+            if (Compare_Result == 0)
             {
                 // The system, user and AD views act on the machines checked in Clients_TreeView
                 // rather than on a single chosen system.
@@ -41,8 +41,8 @@ namespace SysaTec
             {
                 // Each report view below gets its own flag. Exactly one branch can run, and a flag
                 // matching none of them leaves the click with no effect and no message.
-                num = string.Compare(cFlag_Client_Type, "Client_Type_Inventory_Systems", true);
-                if (num == 0)
+                Compare_Result = string.Compare(cFlag_Client_Type, "Client_Type_Inventory_Systems", true);
+                if (Compare_Result == 0)
                 {
                     // Every report branch passes true here, unlike the tree-view path, which goes
                     // through Client_Do_Treeview instead.
@@ -53,20 +53,20 @@ namespace SysaTec
                     var argAction = arg_Action;
                     var inventory_Systems_Panel = My.MyProject.Forms.SOLMEREN_Deploy_Form.Inventory_Systems_Panel;
                     Inventory_Systems_Class argstatus_Label_1 = inventory_Systems_Panel;
-                    // obj is shared by all branches. That is sound only because at most one branch
+                    // Panel_Status_Label is shared by all branches. That is sound only because at most one branch
                     // assigns it in a click.
-                    obj = inventory_Systems_Panel.Status_Label;
+                    Panel_Status_Label = inventory_Systems_Panel.Status_Label;
                     // The status label goes in by ref so Initiate_Action can report progress
                     // through it.
-                    Clients.Initiate_Action(argService_Request, argSystem, argAction, ref obj);
-                    // The label left in obj after the call is stored back on the panel. Dropping
+                    Clients.Initiate_Action(argService_Request, argSystem, argAction, ref Panel_Status_Label);
+                    // The label left in Panel_Status_Label after the call is stored back on the panel. Dropping
                     // this write-back would lose any replacement Initiate_Action made.
-                    argstatus_Label_1.Status_Label = obj;
+                    argstatus_Label_1.Status_Label = Panel_Status_Label;
                 }
                 else
                 {
-                    num = string.Compare(cFlag_Client_Type, "Client_Type_Inventory_Systems_SW", true);
-                    if (num == 0)
+                    Compare_Result = string.Compare(cFlag_Client_Type, "Client_Type_Inventory_Systems_SW", true);
+                    if (Compare_Result == 0)
                     {
                         bool argService_Request1 = true;
                         string argSystem1 = Module1.SystemName_Gbl;
@@ -75,84 +75,84 @@ namespace SysaTec
                         // form panel and its class differ.
                         var inventory_Systems_Software_Panel = My.MyProject.Forms.SOLMEREN_Deploy_Form.inventory_Systems_Software_Panel;
                         Inventory_Systems_Software_Class argstatus_Label_2 = inventory_Systems_Software_Panel;
-                        obj = inventory_Systems_Software_Panel.Status_Label;
-                        Clients.Initiate_Action(argService_Request1, argSystem1, argAction1, ref obj);
-                        argstatus_Label_2.Status_Label = obj;
+                        Panel_Status_Label = inventory_Systems_Software_Panel.Status_Label;
+                        Clients.Initiate_Action(argService_Request1, argSystem1, argAction1, ref Panel_Status_Label);
+                        argstatus_Label_2.Status_Label = Panel_Status_Label;
                     }
                     else
                     {
-                        num = string.Compare(cFlag_Client_Type, "Client_Type_Inventory_SW_Systems", true);
-                        if (num == 0)
+                        Compare_Result = string.Compare(cFlag_Client_Type, "Client_Type_Inventory_SW_Systems", true);
+                        if (Compare_Result == 0)
                         {
                             bool argService_Request2 = true;
                             string argSystem2 = Module1.SystemName_Gbl;
                             var argAction2 = arg_Action;
                             var inventory_Software_Systems_Panel = My.MyProject.Forms.SOLMEREN_Deploy_Form.Inventory_Software_Systems_Panel;
                             Inventory_Software_Systems_Class argstatus_Label_3 = inventory_Software_Systems_Panel;
-                            obj = inventory_Software_Systems_Panel.Status_Label;
-                            Clients.Initiate_Action(argService_Request2, argSystem2, argAction2, ref obj);
-                            argstatus_Label_3.Status_Label = obj;
+                            Panel_Status_Label = inventory_Software_Systems_Panel.Status_Label;
+                            Clients.Initiate_Action(argService_Request2, argSystem2, argAction2, ref Panel_Status_Label);
+                            argstatus_Label_3.Status_Label = Panel_Status_Label;
                         }
                         else
                         {
-                            num = string.Compare(cFlag_Client_Type, "Client_Type_Inventory_UpdSys", true);
-                            if (num == 0)
+                            Compare_Result = string.Compare(cFlag_Client_Type, "Client_Type_Inventory_UpdSys", true);
+                            if (Compare_Result == 0)
                             {
                                 bool argService_Request3 = true;
                                 string argSystem3 = Module1.SystemName_Gbl;
                                 var argAction3 = arg_Action;
                                 var inventory_Updates_Title_Panel = My.MyProject.Forms.SOLMEREN_Deploy_Form.Inventory_Updates_Title_Panel;
                                 Inventory_Updates_Title_Class argstatus_Label_4 = inventory_Updates_Title_Panel;
-                                obj = inventory_Updates_Title_Panel.Status_Label;
-                                Clients.Initiate_Action(argService_Request3, argSystem3, argAction3, ref obj);
-                                argstatus_Label_4.Status_Label = obj;
+                                Panel_Status_Label = inventory_Updates_Title_Panel.Status_Label;
+                                Clients.Initiate_Action(argService_Request3, argSystem3, argAction3, ref Panel_Status_Label);
+                                argstatus_Label_4.Status_Label = Panel_Status_Label;
                             }
                             else
                             {
-                                num = string.Compare(cFlag_Client_Type, "Client_Type_Inventory_UpdKB", true);
-                                if (num == 0)
+                                Compare_Result = string.Compare(cFlag_Client_Type, "Client_Type_Inventory_UpdKB", true);
+                                if (Compare_Result == 0)
                                 {
                                     bool argService_Request4 = true;
                                     string argSystem4 = Module1.SystemName_Gbl;
                                     var argAction4 = arg_Action;
                                     var inventory_Updates_KB_Panel = My.MyProject.Forms.SOLMEREN_Deploy_Form.Inventory_Updates_KB_Panel;
                                     Inventory_Updates_KB_Class argstatus_Label_5 = inventory_Updates_KB_Panel;
-                                    obj = inventory_Updates_KB_Panel.Status_Label;
-                                    Clients.Initiate_Action(argService_Request4, argSystem4, argAction4, ref obj);
-                                    argstatus_Label_5.Status_Label = obj;
+                                    Panel_Status_Label = inventory_Updates_KB_Panel.Status_Label;
+                                    Clients.Initiate_Action(argService_Request4, argSystem4, argAction4, ref Panel_Status_Label);
+                                    argstatus_Label_5.Status_Label = Panel_Status_Label;
                                 }
                                 else
                                 {
-                                    num = string.Compare(cFlag_Client_Type, "Client_Type_Inventory_SysTasks", true);
-                                    if (num == 0)
+                                    Compare_Result = string.Compare(cFlag_Client_Type, "Client_Type_Inventory_SysTasks", true);
+                                    if (Compare_Result == 0)
                                     {
                                         bool argService_Request5 = true;
                                         string argSystem5 = Module1.SystemName_Gbl;
                                         var argAction5 = arg_Action;
                                         var inventory_Systems_Tasks_Panel = My.MyProject.Forms.SOLMEREN_Deploy_Form.Inventory_Systems_Tasks_Panel;
                                         Inventory_Systems_Tasks_Class argstatus_Label_6 = inventory_Systems_Tasks_Panel;
-                                        obj = inventory_Systems_Tasks_Panel.Status_Label;
-                                        Clients.Initiate_Action(argService_Request5, argSystem5, argAction5, ref obj);
-                                        argstatus_Label_6.Status_Label = obj;
+                                        Panel_Status_Label = inventory_Systems_Tasks_Panel.Status_Label;
+                                        Clients.Initiate_Action(argService_Request5, argSystem5, argAction5, ref Panel_Status_Label);
+                                        argstatus_Label_6.Status_Label = Panel_Status_Label;
                                     }
                                     else
                                     {
-                                        num = string.Compare(cFlag_Client_Type, "Client_Type_Inventory_TasksSys", true);
-                                        if (num == 0)
+                                        Compare_Result = string.Compare(cFlag_Client_Type, "Client_Type_Inventory_TasksSys", true);
+                                        if (Compare_Result == 0)
                                         {
                                             bool argService_Request6 = true;
                                             string argSystem6 = Module1.SystemName_Gbl;
                                             var argAction6 = arg_Action;
                                             var inventory_Tasks_Systems_Panel = My.MyProject.Forms.SOLMEREN_Deploy_Form.Inventory_Tasks_Systems_Panel;
                                             Inventory_Tasks_Systems_Class argstatus_Label_7 = inventory_Tasks_Systems_Panel;
-                                            obj = inventory_Tasks_Systems_Panel.Status_Label;
-                                            Clients.Initiate_Action(argService_Request6, argSystem6, argAction6, ref obj);
-                                            argstatus_Label_7.Status_Label = obj;
+                                            Panel_Status_Label = inventory_Tasks_Systems_Panel.Status_Label;
+                                            Clients.Initiate_Action(argService_Request6, argSystem6, argAction6, ref Panel_Status_Label);
+                                            argstatus_Label_7.Status_Label = Panel_Status_Label;
                                         }
                                         else
                                         {
-                                            num = string.Compare(cFlag_Client_Type, "Client_Type_Inventory_UpdMIS", true);
-                                            if (num == 0)
+                                            Compare_Result = string.Compare(cFlag_Client_Type, "Client_Type_Inventory_UpdMIS", true);
+                                            if (Compare_Result == 0)
                                             {
                                                 bool argService_Request7 = true;
                                                 string argSystem7 = Module1.SystemName_Gbl;
@@ -162,26 +162,26 @@ namespace SysaTec
                                                 // Status_Label for the same round trip.
                                                 Updates_Missing panel = My.MyProject.Forms.SOLMEREN_Deploy_Form.Inventory_Updates_Missing_Panel;
                                                 Updates_Missing argstatus_Label_8 = panel;
-                                                obj = panel.Status_Label;
-                                                Clients.Initiate_Action(argService_Request7, argSystem7, argAction7, ref obj);
-                                                argstatus_Label_8.Status_Label = obj;
+                                                Panel_Status_Label = panel.Status_Label;
+                                                Clients.Initiate_Action(argService_Request7, argSystem7, argAction7, ref Panel_Status_Label);
+                                                argstatus_Label_8.Status_Label = Panel_Status_Label;
                                             }
                                             else
                                             {
                                                 // The flag text here is "Windows_Versions", while
                                                 // the panel it drives is
                                                 // Inventory_Windows_10_Build_Versions_Panel.
-                                                num = string.Compare(cFlag_Client_Type, "Client_Type_Inventory_Windows_Versions", true);
-                                                if (num == 0)
+                                                Compare_Result = string.Compare(cFlag_Client_Type, "Client_Type_Inventory_Windows_Versions", true);
+                                                if (Compare_Result == 0)
                                                 {
                                                     bool argService_Request8 = true;
                                                     string argSystem8 = Module1.SystemName_Gbl;
                                                     var argAction8 = arg_Action;
                                                     var inventory_Windows_10_Build_Versions_Panel = My.MyProject.Forms.SOLMEREN_Deploy_Form.Inventory_Windows_10_Build_Versions_Panel;
                                                     Inventory_Windows_10_Build_Versions_Class argstatus_Label_9 = inventory_Windows_10_Build_Versions_Panel;
-                                                    obj = inventory_Windows_10_Build_Versions_Panel.Status_Label;
-                                                    Clients.Initiate_Action(argService_Request8, argSystem8, argAction8, ref obj);
-                                                    argstatus_Label_9.Status_Label = obj;
+                                                    Panel_Status_Label = inventory_Windows_10_Build_Versions_Panel.Status_Label;
+                                                    Clients.Initiate_Action(argService_Request8, argSystem8, argAction8, ref Panel_Status_Label);
+                                                    argstatus_Label_9.Status_Label = Panel_Status_Label;
                                                 }
                                             }
                                         }

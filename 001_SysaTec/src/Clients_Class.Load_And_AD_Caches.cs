@@ -752,9 +752,9 @@ namespace SysaTec
                 using (var mySearcher = new DirectorySearcher(new DirectoryEntry()))
                 {
                     The_Result = "";
-                    var de = new DirectoryEntry();
-                    de.Path = "LDAP://" + Module1.LDAP_Computers;
-                    mySearcher.SearchRoot = de;
+                    var The_Search_Root = new DirectoryEntry();
+                    The_Search_Root.Path = "LDAP://" + Module1.LDAP_Computers;
+                    mySearcher.SearchRoot = The_Search_Root;
                     mySearcher.PropertiesToLoad.Add("primaryGroupID");
                     mySearcher.PropertiesToLoad.Add("Memberof");
                     mySearcher.Filter = "(objectClass=computer)";
@@ -779,10 +779,10 @@ namespace SysaTec
                         // are then added directly from this worker thread.
                         if (Clients_TreeView.InvokeRequired)
                         {
-                            var d = new SetTextCallback_P2(AD_Computer_Cache_CallBack);
+                            var The_Callback = new SetTextCallback_P2(AD_Computer_Cache_CallBack);
                             // Invoke is synchronous, so the worker waits for the UI thread on
                             // every computer found.
-                            Invoke(d, new object[] { The_Computer, The_Result });
+                            Invoke(The_Callback, new object[] { The_Computer, The_Result });
                         }
                         else
                         {

@@ -47,16 +47,16 @@ namespace SysaTec
                         // in Module1.SystemName_Gbl, and progress is reported on the Status_Label
                         // of the panel that matches the flag. The panel is reached through the
                         // form's default instance in My.MyProject.Forms.
-                        var tempLoc = My.MyProject.Forms.SOLMEREN_Deploy_Form.Inventory_Systems_Panel;
-                        var argStatus_Label = tempLoc.Status_Label;
+                        var Inventory_Panel = My.MyProject.Forms.SOLMEREN_Deploy_Form.Inventory_Systems_Panel;
+                        var Panel_Status_Label = Inventory_Panel.Status_Label;
                         // Initiate_Action takes the status label by ref, and C# cannot pass a
                         // property by ref, so the panel's label is first copied into a local.
-                        Clients.Initiate_Action(true, Module1.SystemName_Gbl, Action_Cmd, ref argStatus_Label);
+                        Clients.Initiate_Action(true, Module1.SystemName_Gbl, Action_Cmd, ref Panel_Status_Label);
                         // Writes back whatever label the local holds after the call. If
                         // Initiate_Action puts a different label object into the ref argument, the
                         // panel picks it up here; without this line the panel would keep the old
                         // one.
-                        tempLoc.Status_Label = argStatus_Label;
+                        Inventory_Panel.Status_Label = Panel_Status_Label;
                         break;
                     }
 
@@ -64,64 +64,64 @@ namespace SysaTec
                     {
                         // This panel field starts with a lowercase i, unlike the other inventory
                         // panels, and must be referenced with that exact casing.
-                        var tempLoc1 = My.MyProject.Forms.SOLMEREN_Deploy_Form.inventory_Systems_Software_Panel;
-                        var argStatus_Label1 = tempLoc1.Status_Label;
-                        Clients.Initiate_Action(true, Module1.SystemName_Gbl, Action_Cmd, ref argStatus_Label1);
-                        tempLoc1.Status_Label = argStatus_Label1;
+                        var Inventory_Panel = My.MyProject.Forms.SOLMEREN_Deploy_Form.inventory_Systems_Software_Panel;
+                        var Panel_Status_Label = Inventory_Panel.Status_Label;
+                        Clients.Initiate_Action(true, Module1.SystemName_Gbl, Action_Cmd, ref Panel_Status_Label);
+                        Inventory_Panel.Status_Label = Panel_Status_Label;
                         break;
                     }
 
                 case var softwareSystemsType when Operators.CompareString(softwareSystemsType, "Client_Type_Inventory_SW_Systems", true) == 0:
                     {
-                        var tempLoc2 = My.MyProject.Forms.SOLMEREN_Deploy_Form.Inventory_Software_Systems_Panel;
-                        var argStatus_Label2 = tempLoc2.Status_Label;
-                        Clients.Initiate_Action(true, Module1.SystemName_Gbl, Action_Cmd, ref argStatus_Label2);
-                        tempLoc2.Status_Label = argStatus_Label2;
+                        var Inventory_Panel = My.MyProject.Forms.SOLMEREN_Deploy_Form.Inventory_Software_Systems_Panel;
+                        var Panel_Status_Label = Inventory_Panel.Status_Label;
+                        Clients.Initiate_Action(true, Module1.SystemName_Gbl, Action_Cmd, ref Panel_Status_Label);
+                        Inventory_Panel.Status_Label = Panel_Status_Label;
                         break;
                     }
 
                 case var updatesTitleType when Operators.CompareString(updatesTitleType, "Client_Type_Inventory_UpdSys", true) == 0:
                     {
-                        var tempLoc3 = My.MyProject.Forms.SOLMEREN_Deploy_Form.Inventory_Updates_Title_Panel;
-                        var argStatus_Label3 = tempLoc3.Status_Label;
-                        Clients.Initiate_Action(true, Module1.SystemName_Gbl, Action_Cmd, ref argStatus_Label3);
-                        tempLoc3.Status_Label = argStatus_Label3;
+                        var Inventory_Panel = My.MyProject.Forms.SOLMEREN_Deploy_Form.Inventory_Updates_Title_Panel;
+                        var Panel_Status_Label = Inventory_Panel.Status_Label;
+                        Clients.Initiate_Action(true, Module1.SystemName_Gbl, Action_Cmd, ref Panel_Status_Label);
+                        Inventory_Panel.Status_Label = Panel_Status_Label;
                         break;
                     }
 
                 case var updatesKbType when Operators.CompareString(updatesKbType, "Client_Type_Inventory_UpdKB", true) == 0:
                     {
-                        var tempLoc4 = My.MyProject.Forms.SOLMEREN_Deploy_Form.Inventory_Updates_KB_Panel;
-                        var argStatus_Label4 = tempLoc4.Status_Label;
-                        Clients.Initiate_Action(true, Module1.SystemName_Gbl, Action_Cmd, ref argStatus_Label4);
-                        tempLoc4.Status_Label = argStatus_Label4;
+                        var Inventory_Panel = My.MyProject.Forms.SOLMEREN_Deploy_Form.Inventory_Updates_KB_Panel;
+                        var Panel_Status_Label = Inventory_Panel.Status_Label;
+                        Clients.Initiate_Action(true, Module1.SystemName_Gbl, Action_Cmd, ref Panel_Status_Label);
+                        Inventory_Panel.Status_Label = Panel_Status_Label;
                         break;
                     }
 
                 case var systemsTasksType when Operators.CompareString(systemsTasksType, "Client_Type_Inventory_SysTasks", true) == 0:
                     {
-                        var tempLoc5 = My.MyProject.Forms.SOLMEREN_Deploy_Form.Inventory_Systems_Tasks_Panel;
-                        var argStatus_Label5 = tempLoc5.Status_Label;
-                        Clients.Initiate_Action(true, Module1.SystemName_Gbl, Action_Cmd, ref argStatus_Label5);
-                        tempLoc5.Status_Label = argStatus_Label5;
+                        var Inventory_Panel = My.MyProject.Forms.SOLMEREN_Deploy_Form.Inventory_Systems_Tasks_Panel;
+                        var Panel_Status_Label = Inventory_Panel.Status_Label;
+                        Clients.Initiate_Action(true, Module1.SystemName_Gbl, Action_Cmd, ref Panel_Status_Label);
+                        Inventory_Panel.Status_Label = Panel_Status_Label;
                         break;
                     }
 
                 case var tasksSystemsType when Operators.CompareString(tasksSystemsType, "Client_Type_Inventory_TasksSys", true) == 0:
                     {
-                        var tempLoc6 = My.MyProject.Forms.SOLMEREN_Deploy_Form.Inventory_Tasks_Systems_Panel;
-                        var argStatus_Label6 = tempLoc6.Status_Label;
-                        Clients.Initiate_Action(true, Module1.SystemName_Gbl, Action_Cmd, ref argStatus_Label6);
-                        tempLoc6.Status_Label = argStatus_Label6;
+                        var Inventory_Panel = My.MyProject.Forms.SOLMEREN_Deploy_Form.Inventory_Tasks_Systems_Panel;
+                        var Panel_Status_Label = Inventory_Panel.Status_Label;
+                        Clients.Initiate_Action(true, Module1.SystemName_Gbl, Action_Cmd, ref Panel_Status_Label);
+                        Inventory_Panel.Status_Label = Panel_Status_Label;
                         break;
                     }
 
                 case var updatesMissingType when Operators.CompareString(updatesMissingType, "Client_Type_Inventory_UpdMIS", true) == 0:
                     {
-                        var tempLoc7 = My.MyProject.Forms.SOLMEREN_Deploy_Form.Inventory_Updates_Missing_Panel;
-                        var argStatus_Label7 = tempLoc7.Status_Label;
-                        Clients.Initiate_Action(true, Module1.SystemName_Gbl, Action_Cmd, ref argStatus_Label7);
-                        tempLoc7.Status_Label = argStatus_Label7;
+                        var Inventory_Panel = My.MyProject.Forms.SOLMEREN_Deploy_Form.Inventory_Updates_Missing_Panel;
+                        var Panel_Status_Label = Inventory_Panel.Status_Label;
+                        Clients.Initiate_Action(true, Module1.SystemName_Gbl, Action_Cmd, ref Panel_Status_Label);
+                        Inventory_Panel.Status_Label = Panel_Status_Label;
                         break;
                     }
 
@@ -130,10 +130,10 @@ namespace SysaTec
                         // The flag value and the panel name differ here:
                         // Client_Type_Inventory_Windows_Versions is served by
                         // Inventory_Windows_10_Build_Versions_Panel.
-                        var tempLoc8 = My.MyProject.Forms.SOLMEREN_Deploy_Form.Inventory_Windows_10_Build_Versions_Panel;
-                        var argStatus_Label8 = tempLoc8.Status_Label;
-                        Clients.Initiate_Action(true, Module1.SystemName_Gbl, Action_Cmd, ref argStatus_Label8);
-                        tempLoc8.Status_Label = argStatus_Label8;
+                        var Inventory_Panel = My.MyProject.Forms.SOLMEREN_Deploy_Form.Inventory_Windows_10_Build_Versions_Panel;
+                        var Panel_Status_Label = Inventory_Panel.Status_Label;
+                        Clients.Initiate_Action(true, Module1.SystemName_Gbl, Action_Cmd, ref Panel_Status_Label);
+                        Inventory_Panel.Status_Label = Panel_Status_Label;
                         break;
                     }
             }
@@ -169,82 +169,82 @@ namespace SysaTec
 
                 case var inventorySystemsType when Operators.CompareString(inventorySystemsType, "Client_Type_Inventory_Systems", true) == 0:
                     {
-                        var tempLoc = My.MyProject.Forms.SOLMEREN_Deploy_Form.Inventory_Systems_Panel;
-                        var argStatus_Label = tempLoc.Status_Label;
-                        Clients.Initiate_Action(true, Module1.SystemName_Gbl, Action_Cmd, ref argStatus_Label);
-                        tempLoc.Status_Label = argStatus_Label;
+                        var Inventory_Panel = My.MyProject.Forms.SOLMEREN_Deploy_Form.Inventory_Systems_Panel;
+                        var Panel_Status_Label = Inventory_Panel.Status_Label;
+                        Clients.Initiate_Action(true, Module1.SystemName_Gbl, Action_Cmd, ref Panel_Status_Label);
+                        Inventory_Panel.Status_Label = Panel_Status_Label;
                         break;
                     }
 
                 case var systemsSoftwareType when Operators.CompareString(systemsSoftwareType, "Client_Type_Inventory_Systems_SW", true) == 0:
                     {
-                        var tempLoc1 = My.MyProject.Forms.SOLMEREN_Deploy_Form.inventory_Systems_Software_Panel;
-                        var argStatus_Label1 = tempLoc1.Status_Label;
-                        Clients.Initiate_Action(true, Module1.SystemName_Gbl, Action_Cmd, ref argStatus_Label1);
-                        tempLoc1.Status_Label = argStatus_Label1;
+                        var Inventory_Panel = My.MyProject.Forms.SOLMEREN_Deploy_Form.inventory_Systems_Software_Panel;
+                        var Panel_Status_Label = Inventory_Panel.Status_Label;
+                        Clients.Initiate_Action(true, Module1.SystemName_Gbl, Action_Cmd, ref Panel_Status_Label);
+                        Inventory_Panel.Status_Label = Panel_Status_Label;
                         break;
                     }
 
                 case var softwareSystemsType when Operators.CompareString(softwareSystemsType, "Client_Type_Inventory_SW_Systems", true) == 0:
                     {
-                        var tempLoc2 = My.MyProject.Forms.SOLMEREN_Deploy_Form.Inventory_Software_Systems_Panel;
-                        var argStatus_Label2 = tempLoc2.Status_Label;
-                        Clients.Initiate_Action(true, Module1.SystemName_Gbl, Action_Cmd, ref argStatus_Label2);
-                        tempLoc2.Status_Label = argStatus_Label2;
+                        var Inventory_Panel = My.MyProject.Forms.SOLMEREN_Deploy_Form.Inventory_Software_Systems_Panel;
+                        var Panel_Status_Label = Inventory_Panel.Status_Label;
+                        Clients.Initiate_Action(true, Module1.SystemName_Gbl, Action_Cmd, ref Panel_Status_Label);
+                        Inventory_Panel.Status_Label = Panel_Status_Label;
                         break;
                     }
 
                 case var updatesTitleType when Operators.CompareString(updatesTitleType, "Client_Type_Inventory_UpdSys", true) == 0:
                     {
-                        var tempLoc3 = My.MyProject.Forms.SOLMEREN_Deploy_Form.Inventory_Updates_Title_Panel;
-                        var argStatus_Label3 = tempLoc3.Status_Label;
-                        Clients.Initiate_Action(true, Module1.SystemName_Gbl, Action_Cmd, ref argStatus_Label3);
-                        tempLoc3.Status_Label = argStatus_Label3;
+                        var Inventory_Panel = My.MyProject.Forms.SOLMEREN_Deploy_Form.Inventory_Updates_Title_Panel;
+                        var Panel_Status_Label = Inventory_Panel.Status_Label;
+                        Clients.Initiate_Action(true, Module1.SystemName_Gbl, Action_Cmd, ref Panel_Status_Label);
+                        Inventory_Panel.Status_Label = Panel_Status_Label;
                         break;
                     }
 
                 case var updatesKbType when Operators.CompareString(updatesKbType, "Client_Type_Inventory_UpdKB", true) == 0:
                     {
-                        var tempLoc4 = My.MyProject.Forms.SOLMEREN_Deploy_Form.Inventory_Updates_KB_Panel;
-                        var argStatus_Label4 = tempLoc4.Status_Label;
-                        Clients.Initiate_Action(true, Module1.SystemName_Gbl, Action_Cmd, ref argStatus_Label4);
-                        tempLoc4.Status_Label = argStatus_Label4;
+                        var Inventory_Panel = My.MyProject.Forms.SOLMEREN_Deploy_Form.Inventory_Updates_KB_Panel;
+                        var Panel_Status_Label = Inventory_Panel.Status_Label;
+                        Clients.Initiate_Action(true, Module1.SystemName_Gbl, Action_Cmd, ref Panel_Status_Label);
+                        Inventory_Panel.Status_Label = Panel_Status_Label;
                         break;
                     }
 
                 case var systemsTasksType when Operators.CompareString(systemsTasksType, "Client_Type_Inventory_SysTasks", true) == 0:
                     {
-                        var tempLoc5 = My.MyProject.Forms.SOLMEREN_Deploy_Form.Inventory_Systems_Tasks_Panel;
-                        var argStatus_Label5 = tempLoc5.Status_Label;
-                        Clients.Initiate_Action(true, Module1.SystemName_Gbl, Action_Cmd, ref argStatus_Label5);
-                        tempLoc5.Status_Label = argStatus_Label5;
+                        var Inventory_Panel = My.MyProject.Forms.SOLMEREN_Deploy_Form.Inventory_Systems_Tasks_Panel;
+                        var Panel_Status_Label = Inventory_Panel.Status_Label;
+                        Clients.Initiate_Action(true, Module1.SystemName_Gbl, Action_Cmd, ref Panel_Status_Label);
+                        Inventory_Panel.Status_Label = Panel_Status_Label;
                         break;
                     }
 
                 case var tasksSystemsType when Operators.CompareString(tasksSystemsType, "Client_Type_Inventory_TasksSys", true) == 0:
                     {
-                        var tempLoc6 = My.MyProject.Forms.SOLMEREN_Deploy_Form.Inventory_Tasks_Systems_Panel;
-                        var argStatus_Label6 = tempLoc6.Status_Label;
-                        Clients.Initiate_Action(true, Module1.SystemName_Gbl, Action_Cmd, ref argStatus_Label6);
-                        tempLoc6.Status_Label = argStatus_Label6;
+                        var Inventory_Panel = My.MyProject.Forms.SOLMEREN_Deploy_Form.Inventory_Tasks_Systems_Panel;
+                        var Panel_Status_Label = Inventory_Panel.Status_Label;
+                        Clients.Initiate_Action(true, Module1.SystemName_Gbl, Action_Cmd, ref Panel_Status_Label);
+                        Inventory_Panel.Status_Label = Panel_Status_Label;
                         break;
                     }
 
                 case var updatesMissingType when Operators.CompareString(updatesMissingType, "Client_Type_Inventory_UpdMIS", true) == 0:
                     {
-                        var tempLoc7 = My.MyProject.Forms.SOLMEREN_Deploy_Form.Inventory_Updates_Missing_Panel;
-                        var argStatus_Label7 = tempLoc7.Status_Label;
-                        Clients.Initiate_Action(true, Module1.SystemName_Gbl, Action_Cmd, ref argStatus_Label7);
-                        tempLoc7.Status_Label = argStatus_Label7;
+                        var Inventory_Panel = My.MyProject.Forms.SOLMEREN_Deploy_Form.Inventory_Updates_Missing_Panel;
+                        var Panel_Status_Label = Inventory_Panel.Status_Label;
+                        Clients.Initiate_Action(true, Module1.SystemName_Gbl, Action_Cmd, ref Panel_Status_Label);
+                        Inventory_Panel.Status_Label = Panel_Status_Label;
                         break;
                     }
 
                 case var windowsVersionsType when Operators.CompareString(windowsVersionsType, "Client_Type_Inventory_Windows_Versions", true) == 0:
                     {
-                        var tempLoc8 = My.MyProject.Forms.SOLMEREN_Deploy_Form.Inventory_Windows_10_Build_Versions_Panel;
-                        var argStatus_Label8 = tempLoc8.Status_Label;
-                        Clients.Initiate_Action(true, Module1.SystemName_Gbl, Action_Cmd, ref argStatus_Label8);
-                        tempLoc8.Status_Label = argStatus_Label8;
+                        var Inventory_Panel = My.MyProject.Forms.SOLMEREN_Deploy_Form.Inventory_Windows_10_Build_Versions_Panel;
+                        var Panel_Status_Label = Inventory_Panel.Status_Label;
+                        Clients.Initiate_Action(true, Module1.SystemName_Gbl, Action_Cmd, ref Panel_Status_Label);
+                        Inventory_Panel.Status_Label = Panel_Status_Label;
                         break;
                     }
             }
@@ -280,82 +280,82 @@ namespace SysaTec
 
                 case var inventorySystemsType when Operators.CompareString(inventorySystemsType, "Client_Type_Inventory_Systems", true) == 0:
                     {
-                        var tempLoc = My.MyProject.Forms.SOLMEREN_Deploy_Form.Inventory_Systems_Panel;
-                        var argStatus_Label = tempLoc.Status_Label;
-                        Clients.Initiate_Action(true, Module1.SystemName_Gbl, Action_Cmd, ref argStatus_Label);
-                        tempLoc.Status_Label = argStatus_Label;
+                        var Inventory_Panel = My.MyProject.Forms.SOLMEREN_Deploy_Form.Inventory_Systems_Panel;
+                        var Panel_Status_Label = Inventory_Panel.Status_Label;
+                        Clients.Initiate_Action(true, Module1.SystemName_Gbl, Action_Cmd, ref Panel_Status_Label);
+                        Inventory_Panel.Status_Label = Panel_Status_Label;
                         break;
                     }
 
                 case var systemsSoftwareType when Operators.CompareString(systemsSoftwareType, "Client_Type_Inventory_Systems_SW", true) == 0:
                     {
-                        var tempLoc1 = My.MyProject.Forms.SOLMEREN_Deploy_Form.inventory_Systems_Software_Panel;
-                        var argStatus_Label1 = tempLoc1.Status_Label;
-                        Clients.Initiate_Action(true, Module1.SystemName_Gbl, Action_Cmd, ref argStatus_Label1);
-                        tempLoc1.Status_Label = argStatus_Label1;
+                        var Inventory_Panel = My.MyProject.Forms.SOLMEREN_Deploy_Form.inventory_Systems_Software_Panel;
+                        var Panel_Status_Label = Inventory_Panel.Status_Label;
+                        Clients.Initiate_Action(true, Module1.SystemName_Gbl, Action_Cmd, ref Panel_Status_Label);
+                        Inventory_Panel.Status_Label = Panel_Status_Label;
                         break;
                     }
 
                 case var softwareSystemsType when Operators.CompareString(softwareSystemsType, "Client_Type_Inventory_SW_Systems", true) == 0:
                     {
-                        var tempLoc2 = My.MyProject.Forms.SOLMEREN_Deploy_Form.Inventory_Software_Systems_Panel;
-                        var argStatus_Label2 = tempLoc2.Status_Label;
-                        Clients.Initiate_Action(true, Module1.SystemName_Gbl, Action_Cmd, ref argStatus_Label2);
-                        tempLoc2.Status_Label = argStatus_Label2;
+                        var Inventory_Panel = My.MyProject.Forms.SOLMEREN_Deploy_Form.Inventory_Software_Systems_Panel;
+                        var Panel_Status_Label = Inventory_Panel.Status_Label;
+                        Clients.Initiate_Action(true, Module1.SystemName_Gbl, Action_Cmd, ref Panel_Status_Label);
+                        Inventory_Panel.Status_Label = Panel_Status_Label;
                         break;
                     }
 
                 case var updatesTitleType when Operators.CompareString(updatesTitleType, "Client_Type_Inventory_UpdSys", true) == 0:
                     {
-                        var tempLoc3 = My.MyProject.Forms.SOLMEREN_Deploy_Form.Inventory_Updates_Title_Panel;
-                        var argStatus_Label3 = tempLoc3.Status_Label;
-                        Clients.Initiate_Action(true, Module1.SystemName_Gbl, Action_Cmd, ref argStatus_Label3);
-                        tempLoc3.Status_Label = argStatus_Label3;
+                        var Inventory_Panel = My.MyProject.Forms.SOLMEREN_Deploy_Form.Inventory_Updates_Title_Panel;
+                        var Panel_Status_Label = Inventory_Panel.Status_Label;
+                        Clients.Initiate_Action(true, Module1.SystemName_Gbl, Action_Cmd, ref Panel_Status_Label);
+                        Inventory_Panel.Status_Label = Panel_Status_Label;
                         break;
                     }
 
                 case var updatesKbType when Operators.CompareString(updatesKbType, "Client_Type_Inventory_UpdKB", true) == 0:
                     {
-                        var tempLoc4 = My.MyProject.Forms.SOLMEREN_Deploy_Form.Inventory_Updates_KB_Panel;
-                        var argStatus_Label4 = tempLoc4.Status_Label;
-                        Clients.Initiate_Action(true, Module1.SystemName_Gbl, Action_Cmd, ref argStatus_Label4);
-                        tempLoc4.Status_Label = argStatus_Label4;
+                        var Inventory_Panel = My.MyProject.Forms.SOLMEREN_Deploy_Form.Inventory_Updates_KB_Panel;
+                        var Panel_Status_Label = Inventory_Panel.Status_Label;
+                        Clients.Initiate_Action(true, Module1.SystemName_Gbl, Action_Cmd, ref Panel_Status_Label);
+                        Inventory_Panel.Status_Label = Panel_Status_Label;
                         break;
                     }
 
                 case var systemsTasksType when Operators.CompareString(systemsTasksType, "Client_Type_Inventory_SysTasks", true) == 0:
                     {
-                        var tempLoc5 = My.MyProject.Forms.SOLMEREN_Deploy_Form.Inventory_Systems_Tasks_Panel;
-                        var argStatus_Label5 = tempLoc5.Status_Label;
-                        Clients.Initiate_Action(true, Module1.SystemName_Gbl, Action_Cmd, ref argStatus_Label5);
-                        tempLoc5.Status_Label = argStatus_Label5;
+                        var Inventory_Panel = My.MyProject.Forms.SOLMEREN_Deploy_Form.Inventory_Systems_Tasks_Panel;
+                        var Panel_Status_Label = Inventory_Panel.Status_Label;
+                        Clients.Initiate_Action(true, Module1.SystemName_Gbl, Action_Cmd, ref Panel_Status_Label);
+                        Inventory_Panel.Status_Label = Panel_Status_Label;
                         break;
                     }
 
                 case var tasksSystemsType when Operators.CompareString(tasksSystemsType, "Client_Type_Inventory_TasksSys", true) == 0:
                     {
-                        var tempLoc6 = My.MyProject.Forms.SOLMEREN_Deploy_Form.Inventory_Tasks_Systems_Panel;
-                        var argStatus_Label6 = tempLoc6.Status_Label;
-                        Clients.Initiate_Action(true, Module1.SystemName_Gbl, Action_Cmd, ref argStatus_Label6);
-                        tempLoc6.Status_Label = argStatus_Label6;
+                        var Inventory_Panel = My.MyProject.Forms.SOLMEREN_Deploy_Form.Inventory_Tasks_Systems_Panel;
+                        var Panel_Status_Label = Inventory_Panel.Status_Label;
+                        Clients.Initiate_Action(true, Module1.SystemName_Gbl, Action_Cmd, ref Panel_Status_Label);
+                        Inventory_Panel.Status_Label = Panel_Status_Label;
                         break;
                     }
 
                 case var updatesMissingType when Operators.CompareString(updatesMissingType, "Client_Type_Inventory_UpdMIS", true) == 0:
                     {
-                        var tempLoc7 = My.MyProject.Forms.SOLMEREN_Deploy_Form.Inventory_Updates_Missing_Panel;
-                        var argStatus_Label7 = tempLoc7.Status_Label;
-                        Clients.Initiate_Action(true, Module1.SystemName_Gbl, Action_Cmd, ref argStatus_Label7);
-                        tempLoc7.Status_Label = argStatus_Label7;
+                        var Inventory_Panel = My.MyProject.Forms.SOLMEREN_Deploy_Form.Inventory_Updates_Missing_Panel;
+                        var Panel_Status_Label = Inventory_Panel.Status_Label;
+                        Clients.Initiate_Action(true, Module1.SystemName_Gbl, Action_Cmd, ref Panel_Status_Label);
+                        Inventory_Panel.Status_Label = Panel_Status_Label;
                         break;
                     }
 
                 case var windowsVersionsType when Operators.CompareString(windowsVersionsType, "Client_Type_Inventory_Windows_Versions", true) == 0:
                     {
-                        var tempLoc8 = My.MyProject.Forms.SOLMEREN_Deploy_Form.Inventory_Windows_10_Build_Versions_Panel;
-                        var argStatus_Label8 = tempLoc8.Status_Label;
-                        Clients.Initiate_Action(true, Module1.SystemName_Gbl, Action_Cmd, ref argStatus_Label8);
-                        tempLoc8.Status_Label = argStatus_Label8;
+                        var Inventory_Panel = My.MyProject.Forms.SOLMEREN_Deploy_Form.Inventory_Windows_10_Build_Versions_Panel;
+                        var Panel_Status_Label = Inventory_Panel.Status_Label;
+                        Clients.Initiate_Action(true, Module1.SystemName_Gbl, Action_Cmd, ref Panel_Status_Label);
+                        Inventory_Panel.Status_Label = Panel_Status_Label;
                         break;
                     }
             }
@@ -391,82 +391,82 @@ namespace SysaTec
 
                 case var inventorySystemsType when Operators.CompareString(inventorySystemsType, "Client_Type_Inventory_Systems", true) == 0:
                     {
-                        var tempLoc = My.MyProject.Forms.SOLMEREN_Deploy_Form.Inventory_Systems_Panel;
-                        var argStatus_Label = tempLoc.Status_Label;
-                        Clients.Initiate_Action(true, Module1.SystemName_Gbl, Action_Cmd, ref argStatus_Label);
-                        tempLoc.Status_Label = argStatus_Label;
+                        var Inventory_Panel = My.MyProject.Forms.SOLMEREN_Deploy_Form.Inventory_Systems_Panel;
+                        var Panel_Status_Label = Inventory_Panel.Status_Label;
+                        Clients.Initiate_Action(true, Module1.SystemName_Gbl, Action_Cmd, ref Panel_Status_Label);
+                        Inventory_Panel.Status_Label = Panel_Status_Label;
                         break;
                     }
 
                 case var systemsSoftwareType when Operators.CompareString(systemsSoftwareType, "Client_Type_Inventory_Systems_SW", true) == 0:
                     {
-                        var tempLoc1 = My.MyProject.Forms.SOLMEREN_Deploy_Form.inventory_Systems_Software_Panel;
-                        var argStatus_Label1 = tempLoc1.Status_Label;
-                        Clients.Initiate_Action(true, Module1.SystemName_Gbl, Action_Cmd, ref argStatus_Label1);
-                        tempLoc1.Status_Label = argStatus_Label1;
+                        var Inventory_Panel = My.MyProject.Forms.SOLMEREN_Deploy_Form.inventory_Systems_Software_Panel;
+                        var Panel_Status_Label = Inventory_Panel.Status_Label;
+                        Clients.Initiate_Action(true, Module1.SystemName_Gbl, Action_Cmd, ref Panel_Status_Label);
+                        Inventory_Panel.Status_Label = Panel_Status_Label;
                         break;
                     }
 
                 case var softwareSystemsType when Operators.CompareString(softwareSystemsType, "Client_Type_Inventory_SW_Systems", true) == 0:
                     {
-                        var tempLoc2 = My.MyProject.Forms.SOLMEREN_Deploy_Form.Inventory_Software_Systems_Panel;
-                        var argStatus_Label2 = tempLoc2.Status_Label;
-                        Clients.Initiate_Action(true, Module1.SystemName_Gbl, Action_Cmd, ref argStatus_Label2);
-                        tempLoc2.Status_Label = argStatus_Label2;
+                        var Inventory_Panel = My.MyProject.Forms.SOLMEREN_Deploy_Form.Inventory_Software_Systems_Panel;
+                        var Panel_Status_Label = Inventory_Panel.Status_Label;
+                        Clients.Initiate_Action(true, Module1.SystemName_Gbl, Action_Cmd, ref Panel_Status_Label);
+                        Inventory_Panel.Status_Label = Panel_Status_Label;
                         break;
                     }
 
                 case var updatesTitleType when Operators.CompareString(updatesTitleType, "Client_Type_Inventory_UpdSys", true) == 0:
                     {
-                        var tempLoc3 = My.MyProject.Forms.SOLMEREN_Deploy_Form.Inventory_Updates_Title_Panel;
-                        var argStatus_Label3 = tempLoc3.Status_Label;
-                        Clients.Initiate_Action(true, Module1.SystemName_Gbl, Action_Cmd, ref argStatus_Label3);
-                        tempLoc3.Status_Label = argStatus_Label3;
+                        var Inventory_Panel = My.MyProject.Forms.SOLMEREN_Deploy_Form.Inventory_Updates_Title_Panel;
+                        var Panel_Status_Label = Inventory_Panel.Status_Label;
+                        Clients.Initiate_Action(true, Module1.SystemName_Gbl, Action_Cmd, ref Panel_Status_Label);
+                        Inventory_Panel.Status_Label = Panel_Status_Label;
                         break;
                     }
 
                 case var updatesKbType when Operators.CompareString(updatesKbType, "Client_Type_Inventory_UpdKB", true) == 0:
                     {
-                        var tempLoc4 = My.MyProject.Forms.SOLMEREN_Deploy_Form.Inventory_Updates_KB_Panel;
-                        var argStatus_Label4 = tempLoc4.Status_Label;
-                        Clients.Initiate_Action(true, Module1.SystemName_Gbl, Action_Cmd, ref argStatus_Label4);
-                        tempLoc4.Status_Label = argStatus_Label4;
+                        var Inventory_Panel = My.MyProject.Forms.SOLMEREN_Deploy_Form.Inventory_Updates_KB_Panel;
+                        var Panel_Status_Label = Inventory_Panel.Status_Label;
+                        Clients.Initiate_Action(true, Module1.SystemName_Gbl, Action_Cmd, ref Panel_Status_Label);
+                        Inventory_Panel.Status_Label = Panel_Status_Label;
                         break;
                     }
 
                 case var systemsTasksType when Operators.CompareString(systemsTasksType, "Client_Type_Inventory_SysTasks", true) == 0:
                     {
-                        var tempLoc5 = My.MyProject.Forms.SOLMEREN_Deploy_Form.Inventory_Systems_Tasks_Panel;
-                        var argStatus_Label5 = tempLoc5.Status_Label;
-                        Clients.Initiate_Action(true, Module1.SystemName_Gbl, Action_Cmd, ref argStatus_Label5);
-                        tempLoc5.Status_Label = argStatus_Label5;
+                        var Inventory_Panel = My.MyProject.Forms.SOLMEREN_Deploy_Form.Inventory_Systems_Tasks_Panel;
+                        var Panel_Status_Label = Inventory_Panel.Status_Label;
+                        Clients.Initiate_Action(true, Module1.SystemName_Gbl, Action_Cmd, ref Panel_Status_Label);
+                        Inventory_Panel.Status_Label = Panel_Status_Label;
                         break;
                     }
 
                 case var tasksSystemsType when Operators.CompareString(tasksSystemsType, "Client_Type_Inventory_TasksSys", true) == 0:
                     {
-                        var tempLoc6 = My.MyProject.Forms.SOLMEREN_Deploy_Form.Inventory_Tasks_Systems_Panel;
-                        var argStatus_Label6 = tempLoc6.Status_Label;
-                        Clients.Initiate_Action(true, Module1.SystemName_Gbl, Action_Cmd, ref argStatus_Label6);
-                        tempLoc6.Status_Label = argStatus_Label6;
+                        var Inventory_Panel = My.MyProject.Forms.SOLMEREN_Deploy_Form.Inventory_Tasks_Systems_Panel;
+                        var Panel_Status_Label = Inventory_Panel.Status_Label;
+                        Clients.Initiate_Action(true, Module1.SystemName_Gbl, Action_Cmd, ref Panel_Status_Label);
+                        Inventory_Panel.Status_Label = Panel_Status_Label;
                         break;
                     }
 
                 case var updatesMissingType when Operators.CompareString(updatesMissingType, "Client_Type_Inventory_UpdMIS", true) == 0:
                     {
-                        var tempLoc7 = My.MyProject.Forms.SOLMEREN_Deploy_Form.Inventory_Updates_Missing_Panel;
-                        var argStatus_Label7 = tempLoc7.Status_Label;
-                        Clients.Initiate_Action(true, Module1.SystemName_Gbl, Action_Cmd, ref argStatus_Label7);
-                        tempLoc7.Status_Label = argStatus_Label7;
+                        var Inventory_Panel = My.MyProject.Forms.SOLMEREN_Deploy_Form.Inventory_Updates_Missing_Panel;
+                        var Panel_Status_Label = Inventory_Panel.Status_Label;
+                        Clients.Initiate_Action(true, Module1.SystemName_Gbl, Action_Cmd, ref Panel_Status_Label);
+                        Inventory_Panel.Status_Label = Panel_Status_Label;
                         break;
                     }
 
                 case var windowsVersionsType when Operators.CompareString(windowsVersionsType, "Client_Type_Inventory_Windows_Versions", true) == 0:
                     {
-                        var tempLoc8 = My.MyProject.Forms.SOLMEREN_Deploy_Form.Inventory_Windows_10_Build_Versions_Panel;
-                        var argStatus_Label8 = tempLoc8.Status_Label;
-                        Clients.Initiate_Action(true, Module1.SystemName_Gbl, Action_Cmd, ref argStatus_Label8);
-                        tempLoc8.Status_Label = argStatus_Label8;
+                        var Inventory_Panel = My.MyProject.Forms.SOLMEREN_Deploy_Form.Inventory_Windows_10_Build_Versions_Panel;
+                        var Panel_Status_Label = Inventory_Panel.Status_Label;
+                        Clients.Initiate_Action(true, Module1.SystemName_Gbl, Action_Cmd, ref Panel_Status_Label);
+                        Inventory_Panel.Status_Label = Panel_Status_Label;
                         break;
                     }
             }
@@ -503,82 +503,82 @@ namespace SysaTec
 
                 case var inventorySystemsType when Operators.CompareString(inventorySystemsType, "Client_Type_Inventory_Systems", true) == 0:
                     {
-                        var tempLoc = My.MyProject.Forms.SOLMEREN_Deploy_Form.Inventory_Systems_Panel;
-                        var argStatus_Label = tempLoc.Status_Label;
-                        Clients.Initiate_Action(true, Module1.SystemName_Gbl, Action_Cmd, ref argStatus_Label);
-                        tempLoc.Status_Label = argStatus_Label;
+                        var Inventory_Panel = My.MyProject.Forms.SOLMEREN_Deploy_Form.Inventory_Systems_Panel;
+                        var Panel_Status_Label = Inventory_Panel.Status_Label;
+                        Clients.Initiate_Action(true, Module1.SystemName_Gbl, Action_Cmd, ref Panel_Status_Label);
+                        Inventory_Panel.Status_Label = Panel_Status_Label;
                         break;
                     }
 
                 case var systemsSoftwareType when Operators.CompareString(systemsSoftwareType, "Client_Type_Inventory_Systems_SW", true) == 0:
                     {
-                        var tempLoc1 = My.MyProject.Forms.SOLMEREN_Deploy_Form.inventory_Systems_Software_Panel;
-                        var argStatus_Label1 = tempLoc1.Status_Label;
-                        Clients.Initiate_Action(true, Module1.SystemName_Gbl, Action_Cmd, ref argStatus_Label1);
-                        tempLoc1.Status_Label = argStatus_Label1;
+                        var Inventory_Panel = My.MyProject.Forms.SOLMEREN_Deploy_Form.inventory_Systems_Software_Panel;
+                        var Panel_Status_Label = Inventory_Panel.Status_Label;
+                        Clients.Initiate_Action(true, Module1.SystemName_Gbl, Action_Cmd, ref Panel_Status_Label);
+                        Inventory_Panel.Status_Label = Panel_Status_Label;
                         break;
                     }
 
                 case var softwareSystemsType when Operators.CompareString(softwareSystemsType, "Client_Type_Inventory_SW_Systems", true) == 0:
                     {
-                        var tempLoc2 = My.MyProject.Forms.SOLMEREN_Deploy_Form.Inventory_Software_Systems_Panel;
-                        var argStatus_Label2 = tempLoc2.Status_Label;
-                        Clients.Initiate_Action(true, Module1.SystemName_Gbl, Action_Cmd, ref argStatus_Label2);
-                        tempLoc2.Status_Label = argStatus_Label2;
+                        var Inventory_Panel = My.MyProject.Forms.SOLMEREN_Deploy_Form.Inventory_Software_Systems_Panel;
+                        var Panel_Status_Label = Inventory_Panel.Status_Label;
+                        Clients.Initiate_Action(true, Module1.SystemName_Gbl, Action_Cmd, ref Panel_Status_Label);
+                        Inventory_Panel.Status_Label = Panel_Status_Label;
                         break;
                     }
 
                 case var updatesTitleType when Operators.CompareString(updatesTitleType, "Client_Type_Inventory_UpdSys", true) == 0:
                     {
-                        var tempLoc3 = My.MyProject.Forms.SOLMEREN_Deploy_Form.Inventory_Updates_Title_Panel;
-                        var argStatus_Label3 = tempLoc3.Status_Label;
-                        Clients.Initiate_Action(true, Module1.SystemName_Gbl, Action_Cmd, ref argStatus_Label3);
-                        tempLoc3.Status_Label = argStatus_Label3;
+                        var Inventory_Panel = My.MyProject.Forms.SOLMEREN_Deploy_Form.Inventory_Updates_Title_Panel;
+                        var Panel_Status_Label = Inventory_Panel.Status_Label;
+                        Clients.Initiate_Action(true, Module1.SystemName_Gbl, Action_Cmd, ref Panel_Status_Label);
+                        Inventory_Panel.Status_Label = Panel_Status_Label;
                         break;
                     }
 
                 case var updatesKbType when Operators.CompareString(updatesKbType, "Client_Type_Inventory_UpdKB", true) == 0:
                     {
-                        var tempLoc4 = My.MyProject.Forms.SOLMEREN_Deploy_Form.Inventory_Updates_KB_Panel;
-                        var argStatus_Label4 = tempLoc4.Status_Label;
-                        Clients.Initiate_Action(true, Module1.SystemName_Gbl, Action_Cmd, ref argStatus_Label4);
-                        tempLoc4.Status_Label = argStatus_Label4;
+                        var Inventory_Panel = My.MyProject.Forms.SOLMEREN_Deploy_Form.Inventory_Updates_KB_Panel;
+                        var Panel_Status_Label = Inventory_Panel.Status_Label;
+                        Clients.Initiate_Action(true, Module1.SystemName_Gbl, Action_Cmd, ref Panel_Status_Label);
+                        Inventory_Panel.Status_Label = Panel_Status_Label;
                         break;
                     }
 
                 case var systemsTasksType when Operators.CompareString(systemsTasksType, "Client_Type_Inventory_SysTasks", true) == 0:
                     {
-                        var tempLoc5 = My.MyProject.Forms.SOLMEREN_Deploy_Form.Inventory_Systems_Tasks_Panel;
-                        var argStatus_Label5 = tempLoc5.Status_Label;
-                        Clients.Initiate_Action(true, Module1.SystemName_Gbl, Action_Cmd, ref argStatus_Label5);
-                        tempLoc5.Status_Label = argStatus_Label5;
+                        var Inventory_Panel = My.MyProject.Forms.SOLMEREN_Deploy_Form.Inventory_Systems_Tasks_Panel;
+                        var Panel_Status_Label = Inventory_Panel.Status_Label;
+                        Clients.Initiate_Action(true, Module1.SystemName_Gbl, Action_Cmd, ref Panel_Status_Label);
+                        Inventory_Panel.Status_Label = Panel_Status_Label;
                         break;
                     }
 
                 case var tasksSystemsType when Operators.CompareString(tasksSystemsType, "Client_Type_Inventory_TasksSys", true) == 0:
                     {
-                        var tempLoc6 = My.MyProject.Forms.SOLMEREN_Deploy_Form.Inventory_Tasks_Systems_Panel;
-                        var argStatus_Label6 = tempLoc6.Status_Label;
-                        Clients.Initiate_Action(true, Module1.SystemName_Gbl, Action_Cmd, ref argStatus_Label6);
-                        tempLoc6.Status_Label = argStatus_Label6;
+                        var Inventory_Panel = My.MyProject.Forms.SOLMEREN_Deploy_Form.Inventory_Tasks_Systems_Panel;
+                        var Panel_Status_Label = Inventory_Panel.Status_Label;
+                        Clients.Initiate_Action(true, Module1.SystemName_Gbl, Action_Cmd, ref Panel_Status_Label);
+                        Inventory_Panel.Status_Label = Panel_Status_Label;
                         break;
                     }
 
                 case var updatesMissingType when Operators.CompareString(updatesMissingType, "Client_Type_Inventory_UpdMIS", true) == 0:
                     {
-                        var tempLoc7 = My.MyProject.Forms.SOLMEREN_Deploy_Form.Inventory_Updates_Missing_Panel;
-                        var argStatus_Label7 = tempLoc7.Status_Label;
-                        Clients.Initiate_Action(true, Module1.SystemName_Gbl, Action_Cmd, ref argStatus_Label7);
-                        tempLoc7.Status_Label = argStatus_Label7;
+                        var Inventory_Panel = My.MyProject.Forms.SOLMEREN_Deploy_Form.Inventory_Updates_Missing_Panel;
+                        var Panel_Status_Label = Inventory_Panel.Status_Label;
+                        Clients.Initiate_Action(true, Module1.SystemName_Gbl, Action_Cmd, ref Panel_Status_Label);
+                        Inventory_Panel.Status_Label = Panel_Status_Label;
                         break;
                     }
 
                 case var windowsVersionsType when Operators.CompareString(windowsVersionsType, "Client_Type_Inventory_Windows_Versions", true) == 0:
                     {
-                        var tempLoc8 = My.MyProject.Forms.SOLMEREN_Deploy_Form.Inventory_Windows_10_Build_Versions_Panel;
-                        var argStatus_Label8 = tempLoc8.Status_Label;
-                        Clients.Initiate_Action(true, Module1.SystemName_Gbl, Action_Cmd, ref argStatus_Label8);
-                        tempLoc8.Status_Label = argStatus_Label8;
+                        var Inventory_Panel = My.MyProject.Forms.SOLMEREN_Deploy_Form.Inventory_Windows_10_Build_Versions_Panel;
+                        var Panel_Status_Label = Inventory_Panel.Status_Label;
+                        Clients.Initiate_Action(true, Module1.SystemName_Gbl, Action_Cmd, ref Panel_Status_Label);
+                        Inventory_Panel.Status_Label = Panel_Status_Label;
                         break;
                     }
             }

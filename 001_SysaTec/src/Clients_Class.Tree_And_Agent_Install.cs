@@ -20,8 +20,8 @@ namespace SysaTec
         /// </summary>
         private void Get_Group_Members(TreeNode Node, bool recurse)
         {
-            int j = 8;
-            int k = 8;
+            int Widest_Pad = 8;
+            int Pad_Width = 8;
 
             if (Node.Text.IndexOf("-->") != -1)
             {
@@ -37,11 +37,11 @@ namespace SysaTec
             searcher.SearchRoot = entry;
             searcher.Filter = "(ObjectClass=Group)";
 
-            // Clearing before the clone means node2 starts with no children and only gathers this
+            // Clearing before the clone means Gathered_Node starts with no children and only gathers this
             // rebuild's members. Node stays empty if the directory search below fails.
             Node.Nodes.Clear();
-            var node2 = new TreeNode();
-            node2 = (TreeNode)Node.Clone();
+            var Gathered_Node = new TreeNode();
+            Gathered_Node = (TreeNode)Node.Clone();
             try
             {
                 SecurityIdentifier groupsid = null;
@@ -50,7 +50,7 @@ namespace SysaTec
                 {
                     groupsid = (SecurityIdentifier ) sam.Translate(typeof(SecurityIdentifier));
                 }
-                catch (Exception ex1)
+                catch (Exception Translate_Ex)
                 {
                     // One retry of the same translation. If both attempts fail, groupsid stays
                     // null and the outer catch skips both cache scans.
@@ -58,7 +58,7 @@ namespace SysaTec
                     {
                         groupsid = (SecurityIdentifier ) sam.Translate(typeof(SecurityIdentifier));
                     }
-                    catch (Exception ex2)
+                    catch (Exception Retry_Ex)
                     {
                     }
                 }
@@ -77,7 +77,7 @@ namespace SysaTec
                         anode.Name = item.Text;
                         anode.ImageIndex = 2;
                         anode.SelectedImageIndex = 2;
-                        node2.Nodes.Add(anode);
+                        Gathered_Node.Nodes.Add(anode);
                     }
                 }
 
@@ -93,7 +93,7 @@ namespace SysaTec
                         anode.Name = item.Text;
                         anode.ImageIndex = 3;
                         anode.SelectedImageIndex = 3;
-                        node2.Nodes.Add(anode);
+                        Gathered_Node.Nodes.Add(anode);
                     }
                 }
             }
@@ -111,14 +111,14 @@ namespace SysaTec
                     var usub = new DirectoryEntry(member);
                     string sam = "";
                     sam = GetSamAccountName(usub);
-                    // k restarts from j, the widest width so far, so after this loop k is the
+                    // Pad_Width restarts from Widest_Pad, the widest width so far, so after this loop Pad_Width is the
                     // padding for the longest account name: it starts at 8 and grows in steps of
-                    // 2. Example: names of length 5, 11 and 9 give k = 12.
-                    k = j;
-                    while (sam != null && k < sam.Length)
+                    // 2. Example: names of length 5, 11 and 9 give Pad_Width = 12.
+                    Pad_Width = Widest_Pad;
+                    while (sam != null && Pad_Width < sam.Length)
                     {
-                        k += 2;
-                        j = k;
+                        Pad_Width += 2;
+                        Widest_Pad = Pad_Width;
                     }
                 }
                 foreach (var member in (IEnumerable)Members)
@@ -139,22 +139,22 @@ namespace SysaTec
                             // This drops the final character of the account name. For a name read
                             // from SamAccountName, that is the trailing $ of a computer account.
                             sub.Text = sub.Text.Remove(sub.Text.Length - 1);
-                            node2.Nodes.Add(sub);
+                            Gathered_Node.Nodes.Add(sub);
                         }
 
                         if (Operators.CompareString(usub.SchemaClassName.ToLower(), "user", true) == 0)
                         {
                             sub.ImageIndex = 3;
                             sub.SelectedImageIndex = 3;
-                            sub.Text = sam.PadRight(k, ' ') + " --> " + usub.Name.Remove(0, 3);
-                            node2.Nodes.Add(sub);
+                            sub.Text = sam.PadRight(Pad_Width, ' ') + " --> " + usub.Name.Remove(0, 3);
+                            Gathered_Node.Nodes.Add(sub);
                         }
 
                         if (Operators.CompareString(usub.SchemaClassName.ToLower(), "group", true) == 0)
                         {
                             sub.ImageIndex = 4;
                             sub.SelectedImageIndex = 4;
-                            node2.Nodes.Add(sub);
+                            Gathered_Node.Nodes.Add(sub);
                             if (recurse == true)
                             {
                                 // Subgroups are filled one level deep only. Their own members load
@@ -181,16 +181,16 @@ namespace SysaTec
                 // This throwaway TreeView exists only to sort the collected nodes by text. The
                 // nodes are then copied back as clones, grouped as groups (4), computers (2) and
                 // users (3), each group sorted.
-                var node3 = new TreeView();
-                var en = node2.Nodes.GetEnumerator();
+                var Sort_TreeView = new TreeView();
+                var en = Gathered_Node.Nodes.GetEnumerator();
                 while (en.MoveNext())
                 {
                     var anode = (TreeNode)en.Current;
-                    node3.Nodes.Add(anode);
+                    Sort_TreeView.Nodes.Add(anode);
                 }
 
-                node3.Sort();
-                var en1 = node3.Nodes.GetEnumerator();
+                Sort_TreeView.Sort();
+                var en1 = Sort_TreeView.Nodes.GetEnumerator();
                 while (en1.MoveNext())
                 {
                     var anode = (TreeNode)en1.Current;
@@ -200,7 +200,7 @@ namespace SysaTec
                     }
                 }
 
-                var en2 = node3.Nodes.GetEnumerator();
+                var en2 = Sort_TreeView.Nodes.GetEnumerator();
                 while (en2.MoveNext())
                 {
                     var anode = (TreeNode)en2.Current;
@@ -210,7 +210,7 @@ namespace SysaTec
                     }
                 }
 
-                var en3 = node3.Nodes.GetEnumerator();
+                var en3 = Sort_TreeView.Nodes.GetEnumerator();
                 while (en3.MoveNext())
                 {
                     var anode = (TreeNode)en3.Current;
@@ -237,7 +237,7 @@ namespace SysaTec
         /// </summary>
         private string GetSamAccountName(DirectoryEntry Client)
         {
-            var s = "";
+            var Account_Name = "";
             var en = AD_User_Cache.Items.GetEnumerator();
             while (en.MoveNext())
             {
@@ -250,17 +250,17 @@ namespace SysaTec
 
                 if (Operators.ConditionalCompareObjectEqual(matchExp, pMatchExp, true))
                 {
-                    s = item.Text;
+                    Account_Name = item.Text;
                     break;
                 }
             }
 
-            if (Operators.CompareString(s, "", true) == 0)
+            if (Operators.CompareString(Account_Name, "", true) == 0)
             {
-                s = Conversions.ToString(Client.Properties["SamAccountName"].Value);
+                Account_Name = Conversions.ToString(Client.Properties["SamAccountName"].Value);
             }
 
-            return s;
+            return Account_Name;
         }
 
         /// <summary>
@@ -314,16 +314,16 @@ namespace SysaTec
                 name = Clients_TreeView.SelectedNode.Text;
             }
 
-            string flag = The_Client_Type;
-            if (Operators.CompareString(flag, "Client_Type_System", true) == 0)
+            string Client_Type = The_Client_Type;
+            if (Operators.CompareString(Client_Type, "Client_Type_System", true) == 0)
             {
                 Module1.User_Settings.Last_System = name;
             }
-            else if (Operators.CompareString(flag, "Client_Type_User", true) == 0)
+            else if (Operators.CompareString(Client_Type, "Client_Type_User", true) == 0)
             {
                 Module1.User_Settings.Last_User = name;
             }
-            else if (Operators.CompareString(flag, "Client_Type_AD", true) == 0)
+            else if (Operators.CompareString(Client_Type, "Client_Type_AD", true) == 0)
             {
                 // In AD mode the node's path is remembered, not its display name.
                 Module1.User_Settings.Last_AD_Object = Conversions.ToString(Clients_TreeView.SelectedNode.Tag);
@@ -431,9 +431,9 @@ namespace SysaTec
                     }
             }
 
-            int i = Buttons_Check.Treeview_Get_Checked_Type_Count(Clients_TreeView, -1);
-            Clear_Button.Text = "Clear selected (" + i + ")";
-            Clear_Button.Visible = i > 0;
+            int Checked_Count = Buttons_Check.Treeview_Get_Checked_Type_Count(Clients_TreeView, -1);
+            Clear_Button.Text = "Clear selected (" + Checked_Count + ")";
+            Clear_Button.Visible = Checked_Count > 0;
             ResumeLayout(true);
         }
 
@@ -470,9 +470,9 @@ namespace SysaTec
 
             // Keeps the clear button's count current. The button is hidden when nothing is
             // checked.
-            int i = Buttons_Check.Treeview_Get_Checked_Type_Count(Clients_TreeView, -1);
-            Clear_Button.Text = "Clear selected (" + i + ")";
-            Clear_Button.Visible = i > 0;
+            int Checked_Count = Buttons_Check.Treeview_Get_Checked_Type_Count(Clients_TreeView, -1);
+            Clear_Button.Text = "Clear selected (" + Checked_Count + ")";
+            Clear_Button.Visible = Checked_Count > 0;
         }
 
         private void System_TreeView_VisibleChanged(object sender, EventArgs e)
@@ -513,12 +513,12 @@ namespace SysaTec
         private void ClientsContent_Agent_Install_Button_Click(object sender, EventArgs e)
         {
             Clients.Client_Actions Client_Action = Clients.Client_Actions.Agent_Install;
-            string flag = Module1.Flag_Client_Type;
-            if (Operators.CompareString(flag, "Client_Type_System", true) == 0 || Operators.CompareString(flag, "Client_Type_User", true) == 0 || Operators.CompareString(flag, "Client_Type_AD", true) == 0)
+            string Client_Type = Module1.Flag_Client_Type;
+            if (Operators.CompareString(Client_Type, "Client_Type_System", true) == 0 || Operators.CompareString(Client_Type, "Client_Type_User", true) == 0 || Operators.CompareString(Client_Type, "Client_Type_AD", true) == 0)
             {
                 Clients.Client_Do_Treeview(Clients_TreeView, Client_Action);
             }
-            else if (Operators.CompareString(flag, "Client_Type_Inventory_Systems", true) == 0)
+            else if (Operators.CompareString(Client_Type, "Client_Type_Inventory_Systems", true) == 0)
             {
                 bool Confirm = true;
                 string System = Module1.SystemName_Gbl;
@@ -530,7 +530,7 @@ namespace SysaTec
                 Clients.Initiate_Action(Confirm, System, Action, ref Status_Label);
                 oClass.Status_Label = Status_Label;
             }
-            else if (Operators.CompareString(flag, "Client_Type_Inventory_Systems_SW", true) == 0)
+            else if (Operators.CompareString(Client_Type, "Client_Type_Inventory_Systems_SW", true) == 0)
             {
                 bool Confirm = true;
                 string System = Module1.SystemName_Gbl;
@@ -540,7 +540,7 @@ namespace SysaTec
                 Clients.Initiate_Action(Confirm, System, Action, ref Status_Label);
                 oClass.Status_Label = Status_Label;
             }
-            else if (Operators.CompareString(flag, "Client_Type_Inventory_SW_Systems", true) == 0)
+            else if (Operators.CompareString(Client_Type, "Client_Type_Inventory_SW_Systems", true) == 0)
             {
                 bool Confirm = true;
                 string System = Module1.SystemName_Gbl;
@@ -550,7 +550,7 @@ namespace SysaTec
                 Clients.Initiate_Action(Confirm, System, Action, ref Status_Label);
                 oClass.Status_Label = Status_Label;
             }
-            else if (Operators.CompareString(flag, "Client_Type_Inventory_UpdKB", true) == 0)
+            else if (Operators.CompareString(Client_Type, "Client_Type_Inventory_UpdKB", true) == 0)
             {
                 bool Confirm = true;
                 string System = Module1.SystemName_Gbl;
@@ -560,7 +560,7 @@ namespace SysaTec
                 Clients.Initiate_Action(Confirm, System, Action, ref Status_Label);
                 oClass.Status_Label = Status_Label;
             }
-            else if (Operators.CompareString(flag, "Client_Type_Inventory_UpdSys", true) == 0)
+            else if (Operators.CompareString(Client_Type, "Client_Type_Inventory_UpdSys", true) == 0)
             {
                 bool Confirm = true;
                 string System = Module1.SystemName_Gbl;
@@ -570,7 +570,7 @@ namespace SysaTec
                 Clients.Initiate_Action(Confirm, System, Action, ref Status_Label);
                 oClass.Status_Label = Status_Label;
             }
-            else if (Operators.CompareString(flag, "Client_Type_Inventory_SysTasks", true) == 0)
+            else if (Operators.CompareString(Client_Type, "Client_Type_Inventory_SysTasks", true) == 0)
             {
                 bool Confirm = true;
                 string System = Module1.SystemName_Gbl;
@@ -580,7 +580,7 @@ namespace SysaTec
                 Clients.Initiate_Action(Confirm, System, Action, ref Status_Label);
                 oClass.Status_Label = Status_Label;
             }
-            else if (Operators.CompareString(flag, "Client_Type_Inventory_TasksSys", true) == 0)
+            else if (Operators.CompareString(Client_Type, "Client_Type_Inventory_TasksSys", true) == 0)
             {
                 bool Confirm = true;
                 string System = Module1.SystemName_Gbl;
@@ -590,7 +590,7 @@ namespace SysaTec
                 Clients.Initiate_Action(Confirm, System, Action, ref Status_Label);
                 oClass.Status_Label = Status_Label;
             }
-            else if (Operators.CompareString(flag, "Client_Type_Inventory_UpdMIS", true) == 0)
+            else if (Operators.CompareString(Client_Type, "Client_Type_Inventory_UpdMIS", true) == 0)
             {
                 bool Confirm = true;
                 string System = Module1.SystemName_Gbl;
@@ -600,7 +600,7 @@ namespace SysaTec
                 Clients.Initiate_Action(Confirm, System, Action, ref Status_Label);
                 oClass.Status_Label = Status_Label;
             }
-            else if (Operators.CompareString(flag, "Client_Type_Inventory_Windows_Versions", true) == 0)
+            else if (Operators.CompareString(Client_Type, "Client_Type_Inventory_Windows_Versions", true) == 0)
             {
                 bool Confirm = true;
                 string System = Module1.SystemName_Gbl;
