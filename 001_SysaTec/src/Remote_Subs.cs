@@ -108,8 +108,7 @@ namespace SysaTec
             catch (Exception ex)
             {
                 ProjectData.SetProjectError(ex);
-                var ex11 = ex;
-                Results = "Ping Failed: " + ex11.Message;
+                Results = "Ping Failed: " + ex.Message;
                 Module1.Log(Conversions.ToString(Params.The_Target), Results);
                 ProjectData.ClearProjectError();
                 return;
@@ -130,8 +129,7 @@ namespace SysaTec
             catch (Exception ex)
             {
                 ProjectData.SetProjectError(ex);
-                var ex12 = ex;
-                Results = "Directory Create Error " + '\r' + '\n' + Windows_Deploy_Temp_Folder + '\r' + '\n' + ex12.Message;
+                Results = "Directory Create Error " + '\r' + '\n' + Windows_Deploy_Temp_Folder + '\r' + '\n' + ex.Message;
                 Module1.Log(Conversions.ToString(Params.The_Target), Results);
                 ProjectData.ClearProjectError();
                 return;
@@ -150,8 +148,7 @@ namespace SysaTec
             catch (Exception ex)
             {
                 ProjectData.SetProjectError(ex);
-                var ex13 = ex;
-                Results = "Error creating directory: " + Windows_Deploy_Library_Folder + '\r' + '\n' + ex13.Message;
+                Results = "Error creating directory: " + Windows_Deploy_Library_Folder + '\r' + '\n' + ex.Message;
                 Module1.Log(Conversions.ToString(Params.The_Target), Results);
                 ProjectData.ClearProjectError();
                 return;
@@ -180,8 +177,7 @@ namespace SysaTec
                         catch (Exception ex)
                         {
                             ProjectData.SetProjectError(ex);
-                            var ex14 = ex;
-                            Module1.Log(Conversions.ToString(Params.The_Target), Tmp + '\r' + '\n' + ex14.Message);
+                            Module1.Log(Conversions.ToString(Params.The_Target), Tmp + '\r' + '\n' + ex.Message);
                             ProjectData.ClearProjectError();
                             return;
                         }
@@ -205,8 +201,7 @@ namespace SysaTec
                         catch (Exception ex)
                         {
                             ProjectData.SetProjectError(ex);
-                            var ex15 = ex;
-                            Module1.Log(Conversions.ToString(Params.The_Target), Tmp + '\r' + '\n' + ex15.Message);
+                            Module1.Log(Conversions.ToString(Params.The_Target), Tmp + '\r' + '\n' + ex.Message);
                             ProjectData.ClearProjectError();
                             return;
                         }
@@ -227,8 +222,7 @@ namespace SysaTec
                         catch (Exception ex)
                         {
                             ProjectData.SetProjectError(ex);
-                            var ex16 = ex;
-                            Module1.Log(Conversions.ToString(Params.The_Target), Tmp + '\r' + '\n' + ex16.Message);
+                            Module1.Log(Conversions.ToString(Params.The_Target), Tmp + '\r' + '\n' + ex.Message);
                             ProjectData.ClearProjectError();
                             return;
                         }
@@ -266,8 +260,7 @@ namespace SysaTec
                         catch (Exception ex)
                         {
                             ProjectData.SetProjectError(ex);
-                            var ex17 = ex;
-                            Module1.Log(Conversions.ToString(Params.The_Target), Tmp + '\r' + '\n' + ex17.Message);
+                            Module1.Log(Conversions.ToString(Params.The_Target), Tmp + '\r' + '\n' + ex.Message);
                             ProjectData.ClearProjectError();
                             return;
                         }
@@ -289,8 +282,7 @@ namespace SysaTec
                         catch (Exception ex)
                         {
                             ProjectData.SetProjectError(ex);
-                            var ex18 = ex;
-                            Module1.Log(Conversions.ToString(Params.The_Target), Tmp + '\r' + '\n' + ex18.Message);
+                            Module1.Log(Conversions.ToString(Params.The_Target), Tmp + '\r' + '\n' + ex.Message);
                             ProjectData.ClearProjectError();
                             return;
                         }
@@ -312,8 +304,7 @@ namespace SysaTec
                         catch (Exception ex)
                         {
                             ProjectData.SetProjectError(ex);
-                            var ex19 = ex;
-                            Module1.Log(Conversions.ToString(Params.The_Target), Tmp + '\r' + '\n' + ex19.Message);
+                            Module1.Log(Conversions.ToString(Params.The_Target), Tmp + '\r' + '\n' + ex.Message);
                             ProjectData.ClearProjectError();
                             return;
                         }
@@ -343,7 +334,6 @@ namespace SysaTec
                 catch (Exception ex)
                 {
                     ProjectData.SetProjectError(ex);
-                    var ex21 = ex;
                     ProjectData.ClearProjectError();
                 }
 
@@ -359,8 +349,7 @@ namespace SysaTec
             catch (Exception ex)
             {
                 ProjectData.SetProjectError(ex);
-                var ex20 = ex;
-                Results = "Error copy SOLMERENWorker.exe to: " + Windows_Deploy_Library_Folder + " " + "Message: " + ex20.Message;
+                Results = "Error copy SOLMERENWorker.exe to: " + Windows_Deploy_Library_Folder + " " + "Message: " + ex.Message;
                 Module1.Log(Conversions.ToString(Params.The_Target), Results);
                 ProjectData.ClearProjectError();
                 return;
@@ -375,7 +364,6 @@ namespace SysaTec
                 catch (Exception ex)
                 {
                     ProjectData.SetProjectError(ex);
-                    var ex23 = ex;
                     ProjectData.ClearProjectError();
                 }
 
@@ -391,8 +379,7 @@ namespace SysaTec
             catch (Exception ex)
             {
                 ProjectData.SetProjectError(ex);
-                var ex22 = ex;
-                Results = "Error copy SOLMERENWorker.exe.config to: " + Windows_Deploy_Library_Folder + " " + "Message: " + ex22.Message;
+                Results = "Error copy SOLMERENWorker.exe.config to: " + Windows_Deploy_Library_Folder + " " + "Message: " + ex.Message;
                 Module1.Log(Conversions.ToString(Params.The_Target), Results);
                 ProjectData.ClearProjectError();
                 return;
@@ -424,8 +411,7 @@ namespace SysaTec
             catch (Exception ex)
             {
                 ProjectData.SetProjectError(ex);
-                var ex24 = ex;
-                Results = "Start Error " + ex24.Message;
+                Results = "Start Error " + ex.Message;
                 Module1.Log(Conversions.ToString(Params.The_Target), Results);
                 ProjectData.ClearProjectError();
                 return;
@@ -480,8 +466,7 @@ namespace SysaTec
             catch (Exception ex)
             {
                 ProjectData.SetProjectError(ex);
-                var ex11 = ex;
-                Status_Txt = ex11.Message;
+                Status_Txt = ex.Message;
                 ProjectData.ClearProjectError();
                 return false;
             }
@@ -512,8 +497,7 @@ namespace SysaTec
             catch (Exception ex)
             {
                 ProjectData.SetProjectError(ex);
-                var ex12 = ex;
-                Status_Txt = ex12.Message;
+                Status_Txt = ex.Message;
                 ProjectData.ClearProjectError();
                 return false;
             }
@@ -556,8 +540,7 @@ namespace SysaTec
             catch (Exception ex)
             {
                 ProjectData.SetProjectError(ex);
-                var ex11 = ex;
-                Status_Txt = ex11.Message;
+                Status_Txt = ex.Message;
                 ProjectData.ClearProjectError();
                 return false;
             }
@@ -572,8 +555,7 @@ namespace SysaTec
             catch (Exception ex)
             {
                 ProjectData.SetProjectError(ex);
-                var ex12 = ex;
-                Status_Txt = ex12.Message;
+                Status_Txt = ex.Message;
                 ProjectData.ClearProjectError();
                 return false;
             }
@@ -626,8 +608,7 @@ namespace SysaTec
             catch (Exception ex)
             {
                 ProjectData.SetProjectError(ex);
-                var ex11 = ex;
-                Status_Txt = ex11.Message;
+                Status_Txt = ex.Message;
                 ProjectData.ClearProjectError();
                 return false;
             }
@@ -660,10 +641,9 @@ namespace SysaTec
             catch (Exception ex)
             {
                 ProjectData.SetProjectError(ex);
-                var ex12 = ex;
                 // The message is appended to whatever status the service step left. For example,
                 // "Remote Registry Service OK on PC1" is followed directly by the error text.
-                Status_Txt = Status_Txt + ex12.Message;
+                Status_Txt = Status_Txt + ex.Message;
                 ProjectData.ClearProjectError();
                 return false;
             }
@@ -700,8 +680,7 @@ namespace SysaTec
             catch (Exception ex)
             {
                 ProjectData.SetProjectError(ex);
-                var ex11 = ex;
-                Status_Txt = ex11.Message;
+                Status_Txt = ex.Message;
                 ProjectData.ClearProjectError();
                 return false;
             }
@@ -729,8 +708,7 @@ namespace SysaTec
             catch (Exception ex)
             {
                 ProjectData.SetProjectError(ex);
-                var ex12 = ex;
-                Status_Txt = Status_Txt + ex12.Message;
+                Status_Txt = Status_Txt + ex.Message;
                 ProjectData.ClearProjectError();
                 return false;
             }
