@@ -407,17 +407,17 @@ namespace SysaTec
 				// Replacing the control moves the CheckedChanged handler off the old instance and
 				// onto the new one, so the handler is never attached twice. The other
 				// event-bearing properties below follow the same pattern.
-				EventHandler obj = this.SystemComponents_RadioButton_CheckedChanged;
+				EventHandler value_CheckedChanged = this.SystemComponents_RadioButton_CheckedChanged;
 				RadioButton temp = _Software_SystemComponents_RadioButton;
 				if (temp != null)
 				{
-					temp.CheckedChanged -= obj;
+					temp.CheckedChanged -= value_CheckedChanged;
 				}
 				_Software_SystemComponents_RadioButton = value;
 				temp = _Software_SystemComponents_RadioButton;
 				if (temp != null)
 				{
-					temp.CheckedChanged += obj;
+					temp.CheckedChanged += value_CheckedChanged;
 				}
 			}
 		}
@@ -432,17 +432,17 @@ namespace SysaTec
 				// The handler named for Products is the one attached to the Updates button. It
 				// tests Software_Updates_RadioButton.Checked, so it reloads only when Updates
 				// becomes selected.
-				EventHandler obj = this.Software_Products_RadioButton_CheckedChanged;
+				EventHandler value_CheckedChanged = this.Software_Products_RadioButton_CheckedChanged;
 				RadioButton temp = _Software_Updates_RadioButton;
 				if (temp != null)
 				{
-					temp.CheckedChanged -= obj;
+					temp.CheckedChanged -= value_CheckedChanged;
 				}
 				_Software_Updates_RadioButton = value;
 				temp = _Software_Updates_RadioButton;
 				if (temp != null)
 				{
-					temp.CheckedChanged += obj;
+					temp.CheckedChanged += value_CheckedChanged;
 				}
 			}
 		}
@@ -457,17 +457,17 @@ namespace SysaTec
 				// The handler named for Updates is the one attached to the Products button. It
 				// tests Software_Products_RadioButton.Checked, so it reloads only when Products
 				// becomes selected.
-				EventHandler obj = this.Software_Updates_RadioButton_CheckedChanged;
+				EventHandler value_CheckedChanged = this.Software_Updates_RadioButton_CheckedChanged;
 				RadioButton temp = _Software_Products_RadioButton;
 				if (temp != null)
 				{
-					temp.CheckedChanged -= obj;
+					temp.CheckedChanged -= value_CheckedChanged;
 				}
 				_Software_Products_RadioButton = value;
 				temp = _Software_Products_RadioButton;
 				if (temp != null)
 				{
-					temp.CheckedChanged += obj;
+					temp.CheckedChanged += value_CheckedChanged;
 				}
 			}
 		}
@@ -490,20 +490,20 @@ namespace SysaTec
 			}
 			[MethodImpl(MethodImplOptions.Synchronized)]
 			set {
-				EventHandler obj = this.Inventory_Select_System_ComboBox_VisibilityChanged;
-				EventHandler obj2 = this.Inventory_Select_System_ComboBox_SelectedIndexChanged;
+				EventHandler value_VisibleChanged = this.Inventory_Select_System_ComboBox_VisibilityChanged;
+				EventHandler value_SelectedIndexChanged = this.Inventory_Select_System_ComboBox_SelectedIndexChanged;
 				ComboBox temp = _Inventory_Select_System_ComboBox;
 				if (temp != null)
 				{
-					temp.VisibleChanged -= obj;
-					temp.SelectedIndexChanged -= obj2;
+					temp.VisibleChanged -= value_VisibleChanged;
+					temp.SelectedIndexChanged -= value_SelectedIndexChanged;
 				}
 				_Inventory_Select_System_ComboBox = value;
 				temp = _Inventory_Select_System_ComboBox;
 				if (temp != null)
 				{
-					temp.VisibleChanged += obj;
-					temp.SelectedIndexChanged += obj2;
+					temp.VisibleChanged += value_VisibleChanged;
+					temp.SelectedIndexChanged += value_SelectedIndexChanged;
 				}
 			}
 		}
@@ -515,23 +515,23 @@ namespace SysaTec
 			}
 			[MethodImpl(MethodImplOptions.Synchronized)]
 			set {
-				DataGridViewColumnEventHandler obj = this.SW_Installations_1DataGridView_ColumnDisplayIndexChanged;
-				DataGridViewCellMouseEventHandler obj2 = this.the_DataGridView_CellContentClick;
-				PaintEventHandler obj3 = this.The_DataGridView_Paint;
+				DataGridViewColumnEventHandler value_ColumnDisplayIndexChanged = this.SW_Installations_1DataGridView_ColumnDisplayIndexChanged;
+				DataGridViewCellMouseEventHandler value_CellMouseDown = this.the_DataGridView_CellContentClick;
+				PaintEventHandler value_Paint = this.The_DataGridView_Paint;
 				DataGridView temp = _The_DataGridView;
 				if (temp != null)
 				{
-					temp.ColumnDisplayIndexChanged -= obj;
-					temp.CellMouseDown -= obj2;
-					temp.Paint -= obj3;
+					temp.ColumnDisplayIndexChanged -= value_ColumnDisplayIndexChanged;
+					temp.CellMouseDown -= value_CellMouseDown;
+					temp.Paint -= value_Paint;
 				}
 				_The_DataGridView = value;
 				temp = _The_DataGridView;
 				if (temp != null)
 				{
-					temp.ColumnDisplayIndexChanged += obj;
-					temp.CellMouseDown += obj2;
-					temp.Paint += obj3;
+					temp.ColumnDisplayIndexChanged += value_ColumnDisplayIndexChanged;
+					temp.CellMouseDown += value_CellMouseDown;
+					temp.Paint += value_Paint;
 				}
 			}
 		}
@@ -653,17 +653,17 @@ namespace SysaTec
 			}
 			[MethodImpl(MethodImplOptions.Synchronized)]
 			set {
-				EventHandler obj = this.Refresh_Button_Click;
+				EventHandler value_Click = this.Refresh_Button_Click;
 				Button temp = _Refresh_Button;
 				if (temp != null)
 				{
-					temp.Click -= obj;
+					temp.Click -= value_Click;
 				}
 				_Refresh_Button = value;
 				temp = _Refresh_Button;
 				if (temp != null)
 				{
-					temp.Click += obj;
+					temp.Click += value_Click;
 				}
 			}
 		}
@@ -697,17 +697,17 @@ namespace SysaTec
 			}
 			[MethodImpl(MethodImplOptions.Synchronized)]
 			set {
-				EventHandler obj = this.Delete_Button_Click;
+				EventHandler value_Click = this.Delete_Button_Click;
 				Button temp = _Delete_Button;
 				if (temp != null)
 				{
-					temp.Click -= obj;
+					temp.Click -= value_Click;
 				}
 				_Delete_Button = value;
 				temp = _Delete_Button;
 				if (temp != null)
 				{
-					temp.Click += obj;
+					temp.Click += value_Click;
 				}
 			}
 		}
@@ -829,17 +829,17 @@ namespace SysaTec
 			}
 			[MethodImpl(MethodImplOptions.Synchronized)]
 			set {
-				EventHandler obj = this.Excel_Button_Click;
+				EventHandler value_Click = this.Excel_Button_Click;
 				Button temp = _Excel_Button;
 				if (temp != null)
 				{
-					temp.Click -= obj;
+					temp.Click -= value_Click;
 				}
 				_Excel_Button = value;
 				temp = _Excel_Button;
 				if (temp != null)
 				{
-					temp.Click += obj;
+					temp.Click += value_Click;
 				}
 			}
 		}

@@ -109,12 +109,12 @@ namespace SysaTec
             [MethodImpl(MethodImplOptions.Synchronized)]
             set
             {
-                EventHandler value1 = Cancel_Button_Click;
+                EventHandler value_Click = Cancel_Button_Click;
                 {
                     var withBlock = _Cancel_Button;
                     if (withBlock is object)
                     {
-                        withBlock.Click -= value1;
+                        withBlock.Click -= value_Click;
                     }
                 }
 
@@ -123,7 +123,7 @@ namespace SysaTec
                     var withBlock = _Cancel_Button;
                     if (withBlock is object)
                     {
-                        withBlock.Click += value1;
+                        withBlock.Click += value_Click;
                     }
                 }
             }
@@ -157,12 +157,12 @@ namespace SysaTec
             [MethodImpl(MethodImplOptions.Synchronized)]
             set
             {
-                EventHandler value1 = Whole_Task_Button_Click;
+                EventHandler value_Click = Whole_Task_Button_Click;
                 {
                     var withBlock = _Whole_Task_Button;
                     if (withBlock is object)
                     {
-                        withBlock.Click -= value1;
+                        withBlock.Click -= value_Click;
                     }
                 }
 
@@ -171,7 +171,7 @@ namespace SysaTec
                     var withBlock = _Whole_Task_Button;
                     if (withBlock is object)
                     {
-                        withBlock.Click += value1;
+                        withBlock.Click += value_Click;
                     }
                 }
             }

@@ -417,27 +417,27 @@ namespace SysaTec
                 // one. An event is never handled twice, and no handler is left on a replaced
                 // control. The other setters that wire Click or CheckedChanged follow the same
                 // pattern.
-                EventHandler val1 = Task_ListView_VisibleChanged;
-                EventHandler val2 = Task_ListView_Resize;
-                EventHandler val3 = Task_ListView_SelectedIndexChanged;
-                EventHandler val4 = Task_ListView_DoubleClick;
+                EventHandler value_VisibleChanged = Task_ListView_VisibleChanged;
+                EventHandler value_Resize = Task_ListView_Resize;
+                EventHandler value_SelectedIndexChanged = Task_ListView_SelectedIndexChanged;
+                EventHandler value_DoubleClick = Task_ListView_DoubleClick;
                 ListView listView = _Task_ListView;
                 if (listView != null)
                 {
-                    listView.VisibleChanged -= val1;
-                    listView.Resize -= val2;
-                    listView.SelectedIndexChanged -= val3;
-                    listView.DoubleClick -= val4;
+                    listView.VisibleChanged -= value_VisibleChanged;
+                    listView.Resize -= value_Resize;
+                    listView.SelectedIndexChanged -= value_SelectedIndexChanged;
+                    listView.DoubleClick -= value_DoubleClick;
                 }
 
                 _Task_ListView = value;
                 listView = _Task_ListView;
                 if (listView != null)
                 {
-                    listView.VisibleChanged += val1;
-                    listView.Resize += val2;
-                    listView.SelectedIndexChanged += val3;
-                    listView.DoubleClick += val4;
+                    listView.VisibleChanged += value_VisibleChanged;
+                    listView.Resize += value_Resize;
+                    listView.SelectedIndexChanged += value_SelectedIndexChanged;
+                    listView.DoubleClick += value_DoubleClick;
                 }
             }
         }
@@ -528,18 +528,18 @@ namespace SysaTec
             [MethodImpl(MethodImplOptions.Synchronized)]
             set
             {
-                EventHandler val1 = Task_Context_Add_Click;
+                EventHandler value_Click = Task_Context_Add_Click;
                 ToolStripMenuItem item = _Task_Context_Add;
                 if (item != null)
                 {
-                    item.Click -= val1;
+                    item.Click -= value_Click;
                 }
 
                 _Task_Context_Add = value;
                 item = _Task_Context_Add;
                 if (item != null)
                 {
-                    item.Click += val1;
+                    item.Click += value_Click;
                 }
             }
         }
@@ -555,18 +555,18 @@ namespace SysaTec
             [MethodImpl(MethodImplOptions.Synchronized)]
             set
             {
-                EventHandler val1 = Task_Context_Edit_Click;
+                EventHandler value_Click = Task_Context_Edit_Click;
                 ToolStripMenuItem item = _Task_Context_Edit;
                 if (item != null)
                 {
-                    item.Click -= val1;
+                    item.Click -= value_Click;
                 }
 
                 _Task_Context_Edit = value;
                 item = _Task_Context_Edit;
                 if (item != null)
                 {
-                    item.Click += val1;
+                    item.Click += value_Click;
                 }
             }
         }
@@ -582,18 +582,18 @@ namespace SysaTec
             [MethodImpl(MethodImplOptions.Synchronized)]
             set
             {
-                EventHandler val1 = Task_Context_Explore_Click;
+                EventHandler value_Click = Task_Context_Explore_Click;
                 ToolStripMenuItem item = _Task_Context_Explore;
                 if (item != null)
                 {
-                    item.Click -= val1;
+                    item.Click -= value_Click;
                 }
 
                 _Task_Context_Explore = value;
                 item = _Task_Context_Explore;
                 if (item != null)
                 {
-                    item.Click += val1;
+                    item.Click += value_Click;
                 }
             }
         }
@@ -609,18 +609,18 @@ namespace SysaTec
             [MethodImpl(MethodImplOptions.Synchronized)]
             set
             {
-                EventHandler val1 = Task_Context_Delete_Click;
+                EventHandler value_Click = Task_Context_Delete_Click;
                 ToolStripMenuItem item = _Task_Context_Delete;
                 if (item != null)
                 {
-                    item.Click -= val1;
+                    item.Click -= value_Click;
                 }
 
                 _Task_Context_Delete = value;
                 item = _Task_Context_Delete;
                 if (item != null)
                 {
-                    item.Click += val1;
+                    item.Click += value_Click;
                 }
             }
         }
@@ -636,18 +636,18 @@ namespace SysaTec
             [MethodImpl(MethodImplOptions.Synchronized)]
             set
             {
-                EventHandler val1 = Task_Context_Import_Click;
+                EventHandler value_Click = Task_Context_Import_Click;
                 ToolStripMenuItem item = _Task_Context_Import;
                 if (item != null)
                 {
-                    item.Click -= val1;
+                    item.Click -= value_Click;
                 }
 
                 _Task_Context_Import = value;
                 item = _Task_Context_Import;
                 if (item != null)
                 {
-                    item.Click += val1;
+                    item.Click += value_Click;
                 }
             }
         }
@@ -663,18 +663,18 @@ namespace SysaTec
             [MethodImpl(MethodImplOptions.Synchronized)]
             set
             {
-                EventHandler val1 = Task_Assignments_Click;
+                EventHandler value_Click = Task_Assignments_Click;
                 ToolStripMenuItem item = _Task_Assignments;
                 if (item != null)
                 {
-                    item.Click -= val1;
+                    item.Click -= value_Click;
                 }
 
                 _Task_Assignments = value;
                 item = _Task_Assignments;
                 if (item != null)
                 {
-                    item.Click += val1;
+                    item.Click += value_Click;
                 }
             }
         }
@@ -690,18 +690,18 @@ namespace SysaTec
             [MethodImpl(MethodImplOptions.Synchronized)]
             set
             {
-                EventHandler val1 = Task_Context_Redeploy_Click;
+                EventHandler value_Click = Task_Context_Redeploy_Click;
                 ToolStripMenuItem item = _Task_Context_Redeploy;
                 if (item != null)
                 {
-                    item.Click -= val1;
+                    item.Click -= value_Click;
                 }
 
                 _Task_Context_Redeploy = value;
                 item = _Task_Context_Redeploy;
                 if (item != null)
                 {
-                    item.Click += val1;
+                    item.Click += value_Click;
                 }
             }
         }
@@ -732,18 +732,18 @@ namespace SysaTec
             [MethodImpl(MethodImplOptions.Synchronized)]
             set
             {
-                EventHandler val1 = Task_Context_Up_Click;
+                EventHandler value_Click = Task_Context_Up_Click;
                 ToolStripMenuItem item = _Task_Context_Up;
                 if (item != null)
                 {
-                    item.Click -= val1;
+                    item.Click -= value_Click;
                 }
 
                 _Task_Context_Up = value;
                 item = _Task_Context_Up;
                 if (item != null)
                 {
-                    item.Click += val1;
+                    item.Click += value_Click;
                 }
             }
         }
@@ -759,18 +759,18 @@ namespace SysaTec
             [MethodImpl(MethodImplOptions.Synchronized)]
             set
             {
-                EventHandler val1 = Task_Context_Down_Click;
+                EventHandler value_Click = Task_Context_Down_Click;
                 ToolStripMenuItem item = _Task_Context_Down;
                 if (item != null)
                 {
-                    item.Click -= val1;
+                    item.Click -= value_Click;
                 }
 
                 _Task_Context_Down = value;
                 item = _Task_Context_Down;
                 if (item != null)
                 {
-                    item.Click += val1;
+                    item.Click += value_Click;
                 }
             }
         }
@@ -786,18 +786,18 @@ namespace SysaTec
             [MethodImpl(MethodImplOptions.Synchronized)]
             set
             {
-                EventHandler val1 = Name_Sort_RadioButton_CheckedChanged;
+                EventHandler value_CheckedChanged = Name_Sort_RadioButton_CheckedChanged;
                 RadioButton button = _Name_Sort_RadioButton;
                 if (button != null)
                 {
-                    button.CheckedChanged -= val1;
+                    button.CheckedChanged -= value_CheckedChanged;
                 }
 
                 _Name_Sort_RadioButton = value;
                 button = _Name_Sort_RadioButton;
                 if (button != null)
                 {
-                    button.CheckedChanged += val1;
+                    button.CheckedChanged += value_CheckedChanged;
                 }
             }
         }
@@ -858,18 +858,18 @@ namespace SysaTec
             [MethodImpl(MethodImplOptions.Synchronized)]
             set
             {
-                EventHandler val1 = Task_Toolst_Add_Click;
+                EventHandler value_Click = Task_Toolst_Add_Click;
                 ToolStripButton button = _Task_Toolst_Add;
                 if (button != null)
                 {
-                    button.Click -= val1;
+                    button.Click -= value_Click;
                 }
 
                 _Task_Toolst_Add = value;
                 button = _Task_Toolst_Add;
                 if (button != null)
                 {
-                    button.Click += val1;
+                    button.Click += value_Click;
                 }
             }
         }
@@ -885,18 +885,18 @@ namespace SysaTec
             [MethodImpl(MethodImplOptions.Synchronized)]
             set
             {
-                EventHandler val1 = Task_Toolst_Details_Click;
+                EventHandler value_Click = Task_Toolst_Details_Click;
                 ToolStripButton button = _Task_Toolst_Details;
                 if (button != null)
                 {
-                    button.Click -= val1;
+                    button.Click -= value_Click;
                 }
 
                 _Task_Toolst_Details = value;
                 button = _Task_Toolst_Details;
                 if (button != null)
                 {
-                    button.Click += val1;
+                    button.Click += value_Click;
                 }
             }
         }
@@ -912,18 +912,18 @@ namespace SysaTec
             [MethodImpl(MethodImplOptions.Synchronized)]
             set
             {
-                EventHandler val1 = Task_Toolst_Explore_Click;
+                EventHandler value_Click = Task_Toolst_Explore_Click;
                 ToolStripButton button = _Task_Toolst_Explore;
                 if (button != null)
                 {
-                    button.Click -= val1;
+                    button.Click -= value_Click;
                 }
 
                 _Task_Toolst_Explore = value;
                 button = _Task_Toolst_Explore;
                 if (button != null)
                 {
-                    button.Click += val1;
+                    button.Click += value_Click;
                 }
             }
         }
@@ -939,18 +939,18 @@ namespace SysaTec
             [MethodImpl(MethodImplOptions.Synchronized)]
             set
             {
-                EventHandler val1 = Task_Toolst_Delete_Click;
+                EventHandler value_Click = Task_Toolst_Delete_Click;
                 ToolStripButton button = _Task_Toolst_Delete;
                 if (button != null)
                 {
-                    button.Click -= val1;
+                    button.Click -= value_Click;
                 }
 
                 _Task_Toolst_Delete = value;
                 button = _Task_Toolst_Delete;
                 if (button != null)
                 {
-                    button.Click += val1;
+                    button.Click += value_Click;
                 }
             }
         }
@@ -966,18 +966,18 @@ namespace SysaTec
             [MethodImpl(MethodImplOptions.Synchronized)]
             set
             {
-                EventHandler val1 = Task_Toolst_Import_Click;
+                EventHandler value_Click = Task_Toolst_Import_Click;
                 ToolStripButton button = _Task_Toolst_Import;
                 if (button != null)
                 {
-                    button.Click -= val1;
+                    button.Click -= value_Click;
                 }
 
                 _Task_Toolst_Import = value;
                 button = _Task_Toolst_Import;
                 if (button != null)
                 {
-                    button.Click += val1;
+                    button.Click += value_Click;
                 }
             }
         }
@@ -993,18 +993,18 @@ namespace SysaTec
             [MethodImpl(MethodImplOptions.Synchronized)]
             set
             {
-                EventHandler val1 = Task_Toolst_Assignments_Click;
+                EventHandler value_Click = Task_Toolst_Assignments_Click;
                 ToolStripButton button = _Task_Toolst_Assignments;
                 if (button != null)
                 {
-                    button.Click -= val1;
+                    button.Click -= value_Click;
                 }
 
                 _Task_Toolst_Assignments = value;
                 button = _Task_Toolst_Assignments;
                 if (button != null)
                 {
-                    button.Click += val1;
+                    button.Click += value_Click;
                 }
             }
         }
@@ -1020,18 +1020,18 @@ namespace SysaTec
             [MethodImpl(MethodImplOptions.Synchronized)]
             set
             {
-                EventHandler val1 = Task_Toolst_Redeploy_Click;
+                EventHandler value_Click = Task_Toolst_Redeploy_Click;
                 ToolStripButton button = _Task_Toolst_Redeploy;
                 if (button != null)
                 {
-                    button.Click -= val1;
+                    button.Click -= value_Click;
                 }
 
                 _Task_Toolst_Redeploy = value;
                 button = _Task_Toolst_Redeploy;
                 if (button != null)
                 {
-                    button.Click += val1;
+                    button.Click += value_Click;
                 }
             }
         }
@@ -1062,18 +1062,18 @@ namespace SysaTec
             [MethodImpl(MethodImplOptions.Synchronized)]
             set
             {
-                EventHandler val1 = Task_Toolst_Up_Click;
+                EventHandler value_Click = Task_Toolst_Up_Click;
                 ToolStripButton button = _Task_Toolst_Up;
                 if (button != null)
                 {
-                    button.Click -= val1;
+                    button.Click -= value_Click;
                 }
 
                 _Task_Toolst_Up = value;
                 button = _Task_Toolst_Up;
                 if (button != null)
                 {
-                    button.Click += val1;
+                    button.Click += value_Click;
                 }
             }
         }
@@ -1089,18 +1089,18 @@ namespace SysaTec
             [MethodImpl(MethodImplOptions.Synchronized)]
             set
             {
-                EventHandler val1 = Task_Toolst_Down_Click;
+                EventHandler value_Click = Task_Toolst_Down_Click;
                 ToolStripButton button = _Task_Toolst_Down;
                 if (button != null)
                 {
-                    button.Click -= val1;
+                    button.Click -= value_Click;
                 }
 
                 _Task_Toolst_Down = value;
                 button = _Task_Toolst_Down;
                 if (button != null)
                 {
-                    button.Click += val1;
+                    button.Click += value_Click;
                 }
             }
         }
@@ -1300,8 +1300,8 @@ namespace SysaTec
             {
                 // Controls.Clear only detaches controls, so each previous detail control is
                 // disposed first. A new Task_Control for the focused task then fills Panel2.
-                foreach (var obj in SplitContainer1.Panel2.Controls)
-                    NewLateBinding.LateCall(RuntimeHelpers.GetObjectValue(obj), null, "Dispose", new object[] { }, null, null, null, true);
+                foreach (var Old_Detail_Control in SplitContainer1.Panel2.Controls)
+                    NewLateBinding.LateCall(RuntimeHelpers.GetObjectValue(Old_Detail_Control), null, "Dispose", new object[] { }, null, null, null, true);
                 var Added_Task_Control = new Task_Control(System_Task, Task_Control.Task_Action_Types.Modify, Task_ListView.FocusedItem.Text, My.MyProject.Forms.SOLMEREN_Deploy_Form);
                 Added_Task_Control.Dock = DockStyle.Fill;
                 SplitContainer1.Panel2.Controls.Clear();
@@ -1317,7 +1317,6 @@ namespace SysaTec
             catch (Exception ex)
             {
                 ProjectData.SetProjectError(ex);
-                Exception ex2 = ex;
                 ProjectData.ClearProjectError();
             }
 
@@ -1325,10 +1324,9 @@ namespace SysaTec
             {
                 My.MyProject.Forms.SOLMEREN_Deploy_Form.Assign_User_Panel.Task_Select.Text = Task_ListView.FocusedItem.Text;
             }
-            catch (Exception ex3)
+            catch (Exception ex)
             {
-                ProjectData.SetProjectError(ex3);
-                Exception ex4 = ex3;
+                ProjectData.SetProjectError(ex);
                 ProjectData.ClearProjectError();
             }
 
@@ -1339,10 +1337,9 @@ namespace SysaTec
                 {
                     Module1.User_Settings.Last_System_Task = Task_ListView.FocusedItem.Text;
                 }
-                catch (Exception ex5)
+                catch (Exception ex)
                 {
-                    ProjectData.SetProjectError(ex5);
-                    Exception ex6 = ex5;
+                    ProjectData.SetProjectError(ex);
                     ProjectData.ClearProjectError();
                 }
             }
@@ -1352,10 +1349,9 @@ namespace SysaTec
                 {
                     Module1.User_Settings.Last_User_Task = Task_ListView.FocusedItem.Text;
                 }
-                catch (Exception ex7)
+                catch (Exception ex)
                 {
-                    ProjectData.SetProjectError(ex7);
-                    Exception ex8 = ex7;
+                    ProjectData.SetProjectError(ex);
                     ProjectData.ClearProjectError();
                 }
             }
@@ -1563,8 +1559,8 @@ namespace SysaTec
             {
                 // Same rebuild as in Task_ListView_VisibleChanged: dispose the old detail
                 // controls, because Clear only detaches them.
-                foreach (var obj in SplitContainer1.Panel2.Controls)
-                    NewLateBinding.LateCall(RuntimeHelpers.GetObjectValue(obj), null, "Dispose", new object[] { }, null, null, null, true);
+                foreach (var Old_Detail_Control in SplitContainer1.Panel2.Controls)
+                    NewLateBinding.LateCall(RuntimeHelpers.GetObjectValue(Old_Detail_Control), null, "Dispose", new object[] { }, null, null, null, true);
                 var Added_Task_Control = new Task_Control(System_Task, Task_Control.Task_Action_Types.Modify, Task_ListView.FocusedItem.Text, My.MyProject.Forms.SOLMEREN_Deploy_Form);
                 Added_Task_Control.Dock = DockStyle.Fill;
                 SplitContainer1.Panel2.Controls.Clear();
@@ -1582,7 +1578,6 @@ namespace SysaTec
                 catch (Exception ex)
                 {
                     ProjectData.SetProjectError(ex);
-                    Exception ex2 = ex;
                     ProjectData.ClearProjectError();
                 }
 
@@ -1590,10 +1585,9 @@ namespace SysaTec
                 {
                     My.MyProject.Forms.SOLMEREN_Deploy_Form.Assign_User_Panel.Task_Select.Text = Task_ListView.FocusedItem.Text;
                 }
-                catch (Exception ex3)
+                catch (Exception ex)
                 {
-                    ProjectData.SetProjectError(ex3);
-                    Exception ex4 = ex3;
+                    ProjectData.SetProjectError(ex);
                     ProjectData.ClearProjectError();
                 }
 
@@ -1603,10 +1597,9 @@ namespace SysaTec
                     {
                         Module1.User_Settings.Last_System_Task = Task_ListView.FocusedItem.Text;
                     }
-                    catch (Exception ex5)
+                    catch (Exception ex)
                     {
-                        ProjectData.SetProjectError(ex5);
-                        Exception ex6 = ex5;
+                        ProjectData.SetProjectError(ex);
                         ProjectData.ClearProjectError();
                     }
                 }
@@ -1616,10 +1609,9 @@ namespace SysaTec
                     {
                         Module1.User_Settings.Last_User_Task = Task_ListView.FocusedItem.Text;
                     }
-                    catch (Exception ex7)
+                    catch (Exception ex)
                     {
-                        ProjectData.SetProjectError(ex7);
-                        Exception ex8 = ex7;
+                        ProjectData.SetProjectError(ex);
                         ProjectData.ClearProjectError();
                     }
                 }

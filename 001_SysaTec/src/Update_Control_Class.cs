@@ -298,16 +298,16 @@ namespace SysaTec
                 // moves the handler from the old instance to the new one, and InitializeComponent
                 // wires the events by assigning through the properties.
                 // MethodImplOptions.Synchronized makes each setter lock the instance.
-                EventHandler obj = GroupBox3_Enter;
+                EventHandler value_Enter = GroupBox3_Enter;
                 if (_GroupBox3 is object)
                 {
-                    _GroupBox3.Enter -= obj;
+                    _GroupBox3.Enter -= value_Enter;
                 }
 
                 _GroupBox3 = value;
                 if (_GroupBox3 is object)
                 {
-                    _GroupBox3.Enter += obj;
+                    _GroupBox3.Enter += value_Enter;
                 }
             }
         }
@@ -324,16 +324,16 @@ namespace SysaTec
             [MethodImpl(MethodImplOptions.Synchronized)]
             set
             {
-                EventHandler obj = Apply_Button_Click;
+                EventHandler value_Click = Apply_Button_Click;
                 if (_Apply_Button is object)
                 {
-                    _Apply_Button.Click -= obj;
+                    _Apply_Button.Click -= value_Click;
                 }
 
                 _Apply_Button = value;
                 if (_Apply_Button is object)
                 {
-                    _Apply_Button.Click += obj;
+                    _Apply_Button.Click += value_Click;
                 }
             }
         }
@@ -409,16 +409,16 @@ namespace SysaTec
             [MethodImpl(MethodImplOptions.Synchronized)]
             set
             {
-                EventHandler obj = Update_Type_SoftWare_CheckBox_CheckedChanged;
+                EventHandler value_CheckedChanged = Update_Type_SoftWare_CheckBox_CheckedChanged;
                 if (_Update_Type_SoftWare_CheckBox is object)
                 {
-                    _Update_Type_SoftWare_CheckBox.CheckedChanged -= obj;
+                    _Update_Type_SoftWare_CheckBox.CheckedChanged -= value_CheckedChanged;
                 }
 
                 _Update_Type_SoftWare_CheckBox = value;
                 if (_Update_Type_SoftWare_CheckBox is object)
                 {
-                    _Update_Type_SoftWare_CheckBox.CheckedChanged += obj;
+                    _Update_Type_SoftWare_CheckBox.CheckedChanged += value_CheckedChanged;
                 }
             }
         }
@@ -434,16 +434,16 @@ namespace SysaTec
             [MethodImpl(MethodImplOptions.Synchronized)]
             set
             {
-                EventHandler obj = Update_Type_Drivers_CheckBox_CheckedChanged;
+                EventHandler value_CheckedChanged = Update_Type_Drivers_CheckBox_CheckedChanged;
                 if (_Update_Type_Drivers_CheckBox is object)
                 {
-                    _Update_Type_Drivers_CheckBox.CheckedChanged -= obj;
+                    _Update_Type_Drivers_CheckBox.CheckedChanged -= value_CheckedChanged;
                 }
 
                 _Update_Type_Drivers_CheckBox = value;
                 if (_Update_Type_Drivers_CheckBox is object)
                 {
-                    _Update_Type_Drivers_CheckBox.CheckedChanged += obj;
+                    _Update_Type_Drivers_CheckBox.CheckedChanged += value_CheckedChanged;
                 }
             }
         }
@@ -459,16 +459,16 @@ namespace SysaTec
             [MethodImpl(MethodImplOptions.Synchronized)]
             set
             {
-                EventHandler obj = Update_Source_WSUS_CheckBox_CheckedChanged;
+                EventHandler value_CheckedChanged = Update_Source_WSUS_CheckBox_CheckedChanged;
                 if (_Update_Source_WSUS_CheckBox is object)
                 {
-                    _Update_Source_WSUS_CheckBox.CheckedChanged -= obj;
+                    _Update_Source_WSUS_CheckBox.CheckedChanged -= value_CheckedChanged;
                 }
 
                 _Update_Source_WSUS_CheckBox = value;
                 if (_Update_Source_WSUS_CheckBox is object)
                 {
-                    _Update_Source_WSUS_CheckBox.CheckedChanged += obj;
+                    _Update_Source_WSUS_CheckBox.CheckedChanged += value_CheckedChanged;
                 }
             }
         }
@@ -484,16 +484,16 @@ namespace SysaTec
             [MethodImpl(MethodImplOptions.Synchronized)]
             set
             {
-                EventHandler obj = Update_Source_MS_CheckBox_CheckedChanged;
+                EventHandler value_CheckedChanged = Update_Source_MS_CheckBox_CheckedChanged;
                 if (_Update_Source_MS_CheckBox is object)
                 {
-                    _Update_Source_MS_CheckBox.CheckedChanged -= obj;
+                    _Update_Source_MS_CheckBox.CheckedChanged -= value_CheckedChanged;
                 }
 
                 _Update_Source_MS_CheckBox = value;
                 if (_Update_Source_MS_CheckBox is object)
                 {
-                    _Update_Source_MS_CheckBox.CheckedChanged += obj;
+                    _Update_Source_MS_CheckBox.CheckedChanged += value_CheckedChanged;
                 }
             }
         }
@@ -528,16 +528,16 @@ namespace SysaTec
             [MethodImpl(MethodImplOptions.Synchronized)]
             set
             {
-                EventHandler obj = Oldest_TrackBar_Scroll;
+                EventHandler value_Scroll = Oldest_TrackBar_Scroll;
                 if (_Oldest_TrackBar is object)
                 {
-                    _Oldest_TrackBar.Scroll -= obj;
+                    _Oldest_TrackBar.Scroll -= value_Scroll;
                 }
 
                 _Oldest_TrackBar = value;
                 if (_Oldest_TrackBar is object)
                 {
-                    _Oldest_TrackBar.Scroll += obj;
+                    _Oldest_TrackBar.Scroll += value_Scroll;
                 }
             }
         }

@@ -435,14 +435,14 @@ namespace SysaTec
                 // delegates compare by target and method. That lets -= detach the handler from the
                 // old button, so swapping buttons moves the Click handler instead of adding a
                 // second one.
-                EventHandler value2 = new EventHandler(PowerUsers_Del_Button_Click);
+                EventHandler value_Click = new EventHandler(PowerUsers_Del_Button_Click);
                 Button button = _PowerUsers_Del_Button;
                 if (button != null)
-                    button.Click -= value2;
+                    button.Click -= value_Click;
                 _PowerUsers_Del_Button = value;
                 button = _PowerUsers_Del_Button;
                 if (button != null)
-                    button.Click += value2;
+                    button.Click += value_Click;
             }
         }
 
@@ -455,14 +455,14 @@ namespace SysaTec
             [MethodImpl(MethodImplOptions.Synchronized)]
             set
             {
-                EventHandler value2 = new EventHandler(PowerUsers_Add_Button_Click);
+                EventHandler value_Click = new EventHandler(PowerUsers_Add_Button_Click);
                 Button button = _PowerUsers_Add_Button;
                 if (button != null)
-                    button.Click -= value2;
+                    button.Click -= value_Click;
                 _PowerUsers_Add_Button = value;
                 button = _PowerUsers_Add_Button;
                 if (button != null)
-                    button.Click += value2;
+                    button.Click += value_Click;
             }
         }
 
@@ -475,14 +475,14 @@ namespace SysaTec
             [MethodImpl(MethodImplOptions.Synchronized)]
             set
             {
-                EventHandler value2 = new EventHandler(RO_Usesr_Del_Button_Click);
+                EventHandler value_Click = new EventHandler(RO_Usesr_Del_Button_Click);
                 Button button = _RO_Usesr_Del_Button;
                 if (button != null)
-                    button.Click -= value2;
+                    button.Click -= value_Click;
                 _RO_Usesr_Del_Button = value;
                 button = _RO_Usesr_Del_Button;
                 if (button != null)
-                    button.Click += value2;
+                    button.Click += value_Click;
             }
         }
 
@@ -495,14 +495,14 @@ namespace SysaTec
             [MethodImpl(MethodImplOptions.Synchronized)]
             set
             {
-                EventHandler value2 = new EventHandler(RO_Users_Add_Button_Click);
+                EventHandler value_Click = new EventHandler(RO_Users_Add_Button_Click);
                 Button button = _RO_Users_Add_Button;
                 if (button != null)
-                    button.Click -= value2;
+                    button.Click -= value_Click;
                 _RO_Users_Add_Button = value;
                 button = _RO_Users_Add_Button;
                 if (button != null)
-                    button.Click += value2;
+                    button.Click += value_Click;
             }
         }
 
@@ -541,14 +541,14 @@ namespace SysaTec
             [MethodImpl(MethodImplOptions.Synchronized)]
             set
             {
-                EventHandler value2 = new EventHandler(HelpdeskUsers_Del_Button_Click);
+                EventHandler value_Click = new EventHandler(HelpdeskUsers_Del_Button_Click);
                 Button button = _HelpdeskUsers_Del_Button;
                 if (button != null)
-                    button.Click -= value2;
+                    button.Click -= value_Click;
                 _HelpdeskUsers_Del_Button = value;
                 button = _HelpdeskUsers_Del_Button;
                 if (button != null)
-                    button.Click += value2;
+                    button.Click += value_Click;
             }
         }
 
@@ -561,14 +561,14 @@ namespace SysaTec
             [MethodImpl(MethodImplOptions.Synchronized)]
             set
             {
-                EventHandler value2 = new EventHandler(HelpdeskUsers_Add_Button_Click);
+                EventHandler value_Click = new EventHandler(HelpdeskUsers_Add_Button_Click);
                 Button button = _HelpdeskUsers_Add_Button;
                 if (button != null)
-                    button.Click -= value2;
+                    button.Click -= value_Click;
                 _HelpdeskUsers_Add_Button = value;
                 button = _HelpdeskUsers_Add_Button;
                 if (button != null)
-                    button.Click += value2;
+                    button.Click += value_Click;
             }
         }
 
@@ -646,14 +646,14 @@ namespace SysaTec
             [MethodImpl(MethodImplOptions.Synchronized)]
             set
             {
-                EventHandler value2 = new EventHandler(Apply_Button_Click);
+                EventHandler value_Click = new EventHandler(Apply_Button_Click);
                 Button button = _Apply_Button;
                 if (button != null)
-                    button.Click -= value2;
+                    button.Click -= value_Click;
                 _Apply_Button = value;
                 button = _Apply_Button;
                 if (button != null)
-                    button.Click += value2;
+                    button.Click += value_Click;
             }
         }
 
