@@ -665,15 +665,15 @@ namespace SysaTec
 			{
 				// Moves the Click handler from the old button to the new one, so replacing the
 				// control keeps exactly one handler attached.
-				EventHandler obj = Next_Button_Click;
+				EventHandler value_Click = Next_Button_Click;
 				if (_Next_Button != null)
 				{
-					_Next_Button.Click -= obj;
+					_Next_Button.Click -= value_Click;
 				}
 				_Next_Button = value;
 				if (_Next_Button != null)
 				{
-					_Next_Button.Click += obj;
+					_Next_Button.Click += value_Click;
 				}
 			}
 		}
@@ -698,15 +698,15 @@ namespace SysaTec
 			[MethodImpl(MethodImplOptions.Synchronized)]
 			set
 			{
-				EventHandler obj = Previous_Button_Click;
+				EventHandler value_Click = Previous_Button_Click;
 				if (_Previous_Button != null)
 				{
-					_Previous_Button.Click -= obj;
+					_Previous_Button.Click -= value_Click;
 				}
 				_Previous_Button = value;
 				if (_Previous_Button != null)
 				{
-					_Previous_Button.Click += obj;
+					_Previous_Button.Click += value_Click;
 				}
 			}
 		}
@@ -731,15 +731,15 @@ namespace SysaTec
 			[MethodImpl(MethodImplOptions.Synchronized)]
 			set
 			{
-				EventHandler obj = Cancel_Button_Click;
+				EventHandler value_Click = Cancel_Button_Click;
 				if (_Cancel_Button != null)
 				{
-					_Cancel_Button.Click -= obj;
+					_Cancel_Button.Click -= value_Click;
 				}
 				_Cancel_Button = value;
 				if (_Cancel_Button != null)
 				{
-					_Cancel_Button.Click += obj;
+					_Cancel_Button.Click += value_Click;
 				}
 			}
 		}
@@ -818,36 +818,36 @@ namespace SysaTec
 
 		public string The_Local_Available_Tasks_Ini(string License)
 		{
-			string argresult_ = The_Local_Path + @"\" + License + @"\available_tasks.Ini";
-			return argresult_;
+			string Ini_Path = The_Local_Path + @"\" + License + @"\available_tasks.Ini";
+			return Ini_Path;
 		}
 
 		public string The_Remote_Available_Tasks_Ini(string License)
 		{
-			string argresult_ = The_Remote_Path + @"/" + License + @"/available_tasks.Ini";
-			return argresult_;
+			string Ini_Path = The_Remote_Path + @"/" + License + @"/available_tasks.Ini";
+			return Ini_Path;
 		}
 
 		public string The_Local_Ini(bool System_Task, string Task_Name)
 		{
-			string argresult_;
+			string Ini_Path;
 
 			if (System_Task)
-				argresult_ = The_Local_Path + @"\System\" + Task_Name + @"\System.Ini";
+				Ini_Path = The_Local_Path + @"\System\" + Task_Name + @"\System.Ini";
 			else
-				argresult_ = The_Local_Path + @"\User\" + Task_Name + @"\User.Ini";
-			return argresult_;
+				Ini_Path = The_Local_Path + @"\User\" + Task_Name + @"\User.Ini";
+			return Ini_Path;
 		}
 
 		public string The_Production_Ini(bool System_Task)
 		{
-			string argresult_;
+			string Ini_Path;
 
 			if (System_Task)
-				argresult_ = Module1.System_Ini;
+				Ini_Path = Module1.System_Ini;
 			else
-				argresult_ = Module1.User_Ini;
-			return argresult_;
+				Ini_Path = Module1.User_Ini;
+			return Ini_Path;
 		}
 
 		public bool File_Download(string The_Source, string The_Destination)
@@ -1132,8 +1132,8 @@ namespace SysaTec
 		{
 			// This switch acts on the page being left. The second switch below acts on the page
 			// just entered.
-			var switchExpr = Wizard_Status;
-			switch (switchExpr)
+			var Leaving_State = Wizard_Status;
+			switch (Leaving_State)
 			{
 				case Wizard_States.Welcome:
 					{
@@ -1192,8 +1192,8 @@ namespace SysaTec
 				Set_Wizard_State((int)Wizard_Status + 1);
 			else
 				Close();
-			var switchExpr1 = Wizard_Status;
-			switch (switchExpr1)
+			var Entered_State = Wizard_Status;
+			switch (Entered_State)
 			{
 				case Wizard_States.Upload:
 					{
@@ -1326,10 +1326,10 @@ namespace SysaTec
 			Panel T_Panel;
 
 			// Set buttons state
-			var switchExpr = Wizard_State;
+			var Target_State = Wizard_State;
 			// Set tagged Label color, bold and border
 			// Reveal tagged panel
-			if (Operators.ConditionalCompareObjectEqual(switchExpr, Wizard_States.Welcome, false))
+			if (Operators.ConditionalCompareObjectEqual(Target_State, Wizard_States.Welcome, false))
 			{
 				T_Label = Wizard_State_Label_Welcome;
 				T_Panel = Welcome_Panel;
@@ -1337,7 +1337,7 @@ namespace SysaTec
 				Next_Button.Enabled = true;
 				Cancel_Button.Enabled = true;
 			}
-			else if (Operators.ConditionalCompareObjectEqual(switchExpr, Wizard_States.Select_Task, false))
+			else if (Operators.ConditionalCompareObjectEqual(Target_State, Wizard_States.Select_Task, false))
 			{
 				T_Label = Wizard_State_Label_Select_Task;
 				T_Panel = Select_Task_Panel;
@@ -1345,7 +1345,7 @@ namespace SysaTec
 				Next_Button.Enabled = true;
 				Cancel_Button.Enabled = true;
 			}
-			else if (Operators.ConditionalCompareObjectEqual(switchExpr, Wizard_States.Select_Export_Details, false))
+			else if (Operators.ConditionalCompareObjectEqual(Target_State, Wizard_States.Select_Export_Details, false))
 			{
 				T_Label = Wizard_State_Label_Select_Expor_Details;
 				T_Panel = Export_Details_Panel;
@@ -1353,7 +1353,7 @@ namespace SysaTec
 				Next_Button.Enabled = true;
 				Cancel_Button.Enabled = true;
 			}
-			else if (Operators.ConditionalCompareObjectEqual(switchExpr, Wizard_States.Upload, false))
+			else if (Operators.ConditionalCompareObjectEqual(Target_State, Wizard_States.Upload, false))
 			{
 				T_Label = Wizard_State_Label_Upload;
 				T_Panel = Upload_Panel;
@@ -1361,7 +1361,7 @@ namespace SysaTec
 				Next_Button.Enabled = true;
 				Cancel_Button.Enabled = true;
 			}
-			else if (Operators.ConditionalCompareObjectEqual(switchExpr, Wizard_States.Summary, false))
+			else if (Operators.ConditionalCompareObjectEqual(Target_State, Wizard_States.Summary, false))
 			{
 				T_Label = Wizard_State_Label_Summary;
 				T_Panel = Summary_Panel;

@@ -331,23 +331,23 @@ public partial class Sys_Updates : UserControl
             // Fresh delegate instances still unsubscribe the old grid's handlers, because
             // delegates compare by target and method. This keeps a replaced grid from calling into
             // this control.
-            DataGridViewCellMouseEventHandler value2 = new(Updates_DataGridView_CellMouseClick);
-            PaintEventHandler value3 = new(DataGridView1_Paint);
-            DataGridViewCellEventHandler value4 = new(DataGridView1_CellContentClick);
+            DataGridViewCellMouseEventHandler value_CellMouseClick = new(Updates_DataGridView_CellMouseClick);
+            PaintEventHandler value_Paint = new(DataGridView1_Paint);
+            DataGridViewCellEventHandler value_CellContentClick = new(DataGridView1_CellContentClick);
             DataGridView dataGridView = this._DataGridView1;
             if (dataGridView != null)
             {
-                dataGridView.CellMouseClick -= value2;
-                dataGridView.Paint -= value3;
-                dataGridView.CellContentClick -= value4;
+                dataGridView.CellMouseClick -= value_CellMouseClick;
+                dataGridView.Paint -= value_Paint;
+                dataGridView.CellContentClick -= value_CellContentClick;
             }
             this._DataGridView1 = value;
             dataGridView = this._DataGridView1;
             if (dataGridView != null)
             {
-                dataGridView.CellMouseClick += value2;
-                dataGridView.Paint += value3;
-                dataGridView.CellContentClick += value4;
+                dataGridView.CellMouseClick += value_CellMouseClick;
+                dataGridView.Paint += value_Paint;
+                dataGridView.CellContentClick += value_CellContentClick;
             }
         }
     }
@@ -374,17 +374,17 @@ public partial class Sys_Updates : UserControl
         [MethodImpl(MethodImplOptions.Synchronized)]
         set
         {
-            EventHandler value2 = new(Excel_Button_Click);
+            EventHandler value_Click = new(Excel_Button_Click);
             Button button = this._Excel_Button;
             if (button != null)
             {
-                button.Click -= value2;
+                button.Click -= value_Click;
             }
             this._Excel_Button = value;
             button = this._Excel_Button;
             if (button != null)
             {
-                button.Click += value2;
+                button.Click += value_Click;
             }
         }
     }
@@ -610,22 +610,22 @@ public partial class Sys_Updates : UserControl
                 int columnIndex = e.ColumnIndex;
                 if (columnIndex == DataGridView1.Columns["KBArticles"].Index)
                 {
-                    string text = Conversions.ToString(DataGridView1["KBArticles", e.RowIndex].Value);
+                    string kbArticles = Conversions.ToString(DataGridView1["KBArticles", e.RowIndex].Value);
                     // Blank or whitespace-only entries open nothing.
-                    if (Operators.CompareString(text.Trim(), "", TextCompare: true) != 0)
+                    if (Operators.CompareString(kbArticles.Trim(), "", TextCompare: true) != 0)
                     {
-                        text = "https://www.google.com/search?q=" + text;
+                        kbArticles = "https://www.google.com/search?q=" + kbArticles;
                         // Process.Start on a URL opens it with the default handler.
-                        Process.Start(text);
+                        Process.Start(kbArticles);
                     }
                 }
                 else if (columnIndex == DataGridView1.Columns["MoreInfoUrl"].Index)
                 {
                     // The column indexer matches names case-insensitively, so MoreInfoUrl and
                     // MoreInfoURL reach the same column.
-                    string text2 = Conversions.ToString(DataGridView1["MoreInfoURL", e.RowIndex].Value);
-                    if (Operators.CompareString(text2.Trim(), "", TextCompare: true) != 0)
-                        Module1.Open_Web_Link(text2);
+                    string moreInfoUrl = Conversions.ToString(DataGridView1["MoreInfoURL", e.RowIndex].Value);
+                    if (Operators.CompareString(moreInfoUrl.Trim(), "", TextCompare: true) != 0)
+                        Module1.Open_Web_Link(moreInfoUrl);
                 }
             }
             catch (Exception ex)
@@ -633,7 +633,6 @@ public partial class Sys_Updates : UserControl
                 // Sets and then clears the Visual Basic error state, so no error stays pending
                 // after the swallowed exception.
                 ProjectData.SetProjectError(ex);
-                Exception exception = ex;
                 ProjectData.ClearProjectError();
             }
         }
