@@ -530,7 +530,6 @@ namespace SysaTec
             }
             catch(Exception A_Ex)
             {
-                var _Ex = A_Ex;
             }
         }
 
@@ -627,7 +626,6 @@ namespace SysaTec
                 }
                 catch(Exception A_Ex)
                 {
-                    var _Ex = A_Ex;
                 }
                 finally
                 {
@@ -644,7 +642,6 @@ namespace SysaTec
             }
             catch(Exception A_Ex)
             {
-                var _Ex = A_Ex;
             }
         }
 
@@ -711,7 +708,6 @@ namespace SysaTec
             }
             catch(Exception A_Ex)
             {
-                var _Ex = A_Ex;
                 results = false;
             }
             return results;
@@ -1180,9 +1176,8 @@ namespace SysaTec
                 }
                 catch(Exception A_Ex)
                 {
-                    var _Ex = A_Ex;
                     cn.Close();
-                    Interaction.MsgBox("Error getting MAC address for system " + The_Client + " " + _Ex.Message, MsgBoxStyle.OkOnly);
+                    Interaction.MsgBox("Error getting MAC address for system " + The_Client + " " + A_Ex.Message, MsgBoxStyle.OkOnly);
                 }
                     return Data_Row;
             }
@@ -1404,8 +1399,8 @@ namespace SysaTec
             Information.Err().Clear();
             try
             {
-                bool flag;
-                flag = true;
+                bool Copy_Result;
+                Copy_Result = true;
                 DirectoryInfo di;
                 // Both paths get a trailing separator because names are joined below by plain
                 // concatenation.
@@ -1427,7 +1422,7 @@ namespace SysaTec
                     di = new DirectoryInfo(Dest);
                     if (!di.Exists)
                         di.Create();
-                    flag = CopyTree(di2.FullName, di.FullName);
+                    Copy_Result = CopyTree(di2.FullName, di.FullName);
                     di2 = null;
                     di = null;
                 }
@@ -1448,7 +1443,7 @@ namespace SysaTec
                         f = FileSystem.Dir();
                     }
                 } while (true);
-                return flag;
+                return Copy_Result;
             }
             catch (Exception Ex)
             {
@@ -1476,7 +1471,6 @@ namespace SysaTec
             }
             catch(Exception A_Ex)
             {
-              var _Ex = A_Ex;
             }
             try
             {
@@ -1487,7 +1481,6 @@ namespace SysaTec
             }
             catch(Exception A_Ex)
             {
-                var _Ex = A_Ex;
             }
             System.Threading.Thread.Sleep(5);
             try
@@ -1497,7 +1490,6 @@ namespace SysaTec
             }
             catch(Exception A_Ex)
             {
-                var _Ex = A_Ex;
             }
             if (FileOrDirExists(Dir_Path))
             {
@@ -1536,7 +1528,7 @@ namespace SysaTec
 
 
 
-            int n = 0;
+            int Item_Number = 0;
             string _item_name = "";
 
             _item_name = Task_SubTask_Description_Prefix + Item_Name;
@@ -1555,7 +1547,7 @@ namespace SysaTec
             {
                 if ((state as string).StartsWith(_item_name))
                 {
-                    n = Conversions.ToInteger((state as string).Substring(Task_SubTask_Name_Prefix.Length + Item_Name.Length));
+                    Item_Number = Conversions.ToInteger((state as string).Substring(Task_SubTask_Name_Prefix.Length + Item_Name.Length));
                 }
             }
 
@@ -1563,7 +1555,7 @@ namespace SysaTec
             {
                 if ((state as string).StartsWith(Task_SubTask_Name_Prefix + Item_Name))
                 {
-                    The_Task_Item_Name = Get_Ini(Task_Name, Conversions.ToString(Conversions.ToDouble(Task_SubTask_Name_Prefix + Item_Name + "_") + n), "", The_Ini);
+                    The_Task_Item_Name = Get_Ini(Task_Name, Conversions.ToString(Conversions.ToDouble(Task_SubTask_Name_Prefix + Item_Name + "_") + Item_Number), "", The_Ini);
                 }
             }
             The_Task_Item_Name = "";
@@ -2058,7 +2050,6 @@ namespace SysaTec
             }
             catch(Exception A_Ex)
             {
-                var _Ex = A_Ex;
             }
             return found;
         }
@@ -2142,7 +2133,6 @@ namespace SysaTec
                             }
                             catch(Exception A_Ex)
                             {
-                                var _Ex = A_Ex;
                             }
                             SqlDataReader reader = cmd.ExecuteReader();
                             MyProject.Forms.SOLMEREN_Deploy_Form.Systems_Panel.Clients_TreeView.Tag = "File-Load";
@@ -2282,27 +2272,26 @@ namespace SysaTec
                                             User_Client.BackColor = Color.Gray;
                                         }
 
-                                        // a_x becomes the name length rounded up to a multiple of
+                                        // Pad_Width becomes the name length rounded up to a multiple of
                                         // 15, at least 15, so names line up before " --> ".
                                         // Example: a 20-character name pads to 30, a 9-character
                                         // name to 15.
-                                        int a_x = 15;
-                                        for (; a_x < _User.Length; a_x += 15)
+                                        int Pad_Width = 15;
+                                        for (; Pad_Width < _User.Length; Pad_Width += 15)
                                         {
 
                                         }
-                                        User_Client.Text = _User.PadRight(a_x) + " --> " + Conversions.ToString(_Affinity_Time);
+                                        User_Client.Text = _User.PadRight(Pad_Width) + " --> " + Conversions.ToString(_Affinity_Time);
                                         try
                                         {
                                             MyProject.Forms.SOLMEREN_Deploy_Form.Systems_Panel.Clients_TreeView.Nodes.Find(_System, false)[0].Nodes.Add((TreeNode)User_Client.Clone());
                                         }
                                         catch(Exception A_Ex)
                                         {
-                                            var _Ex = A_Ex;
                                         }
 
-                                        a_x = 15;
-                                        for (; a_x < _System.Length; a_x += 15)
+                                        Pad_Width = 15;
+                                        for (; Pad_Width < _System.Length; Pad_Width += 15)
                                         {
 
                                         }
@@ -2314,7 +2303,7 @@ namespace SysaTec
                                         TreeNode System_Client2 = new TreeNode();
 
                                         System_Client2.Name = System_Client.Name;
-                                        System_Client2.Text = System_Client.Text.PadRight(a_x) + " --> " + Conversions.ToString(_Affinity_Time);
+                                        System_Client2.Text = System_Client.Text.PadRight(Pad_Width) + " --> " + Conversions.ToString(_Affinity_Time);
                                         System_Client2.Tag = (DateTime.MaxValue - _Last_Scan_Account_Time).ToString();
                                         System_Client2.BackColor = System_Client.BackColor;
                                         System_Client2.ImageIndex = 2;
@@ -2330,8 +2319,7 @@ namespace SysaTec
                         }
                         catch(Exception A_Ex)
                         {
-                            var _Ex = A_Ex;
-                            Interaction.MsgBox(_Ex.Message, MsgBoxStyle.OkOnly);
+                            Interaction.MsgBox(A_Ex.Message, MsgBoxStyle.OkOnly);
                             cn.Close();
                         }
                         // Set even when the query failed. An SQL error leaves the trees as far as
@@ -2352,7 +2340,6 @@ namespace SysaTec
                         }
                         catch (Exception A_Ex)
                         {
-                            var _Ex = A_Ex;
                         }
 
 
@@ -2427,7 +2414,6 @@ namespace SysaTec
                                 }
                                 catch (Exception A_Ex)
                                 {
-                                    var _Ex = A_Ex;
                                 }
                                 // This first pass widens the column from 10 in steps of 5 until it
                                 // reaches the longest user name of this system, so all user lines
@@ -2507,9 +2493,9 @@ namespace SysaTec
                                         }
 
                                         // Rounds the system column up to a multiple of 10, at
-                                        // least 10, in the same way as a_x above.
-                                        int User_Count = 10;
-                                        for (; User_Count < User_Client.Text.Length; User_Count += 10)
+                                        // least 10, in the same way as Pad_Width above.
+                                        int System_Pad_Width = 10;
+                                        for (; System_Pad_Width < User_Client.Text.Length; System_Pad_Width += 10)
                                         {
 
                                         }
@@ -2517,7 +2503,7 @@ namespace SysaTec
                                         TreeNode System_Client2 = new TreeNode();
 
                                         System_Client2.Name = System_Client.Name;
-                                        System_Client2.Text = System_Client.Text.PadRight(User_Count) + " --> " + _Last_Scan_Account_Time;
+                                        System_Client2.Text = System_Client.Text.PadRight(System_Pad_Width) + " --> " + _Last_Scan_Account_Time;
                                         System_Client2.Tag = (DateTime.MaxValue - _Last_Scan_Account_Time).ToString();
                                         System_Client2.BackColor = System_Client.BackColor;
                                         System_Client2.ImageIndex = 2;
