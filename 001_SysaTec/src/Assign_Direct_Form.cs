@@ -309,9 +309,9 @@ namespace SysaTec {
                                         searcher.Filter = "(cn=" + The_SID + ")";
                                         using (SearchResultCollection Results = searcher.FindAll())
                                         {
-                                            foreach (SearchResult x in Results)
+                                            foreach (SearchResult Search_Result in Results)
                                             {
-                                                using (DirectoryEntry Entry = x.GetDirectoryEntry())
+                                                using (DirectoryEntry Entry = Search_Result.GetDirectoryEntry())
                                                 {
                                                     The_SID = Entry.Path.Remove(0, "LDAP://".Length);
                                                 }
@@ -619,10 +619,10 @@ namespace SysaTec {
                 {
                     // Determine if Deny or Allow
                     string Flag = "";
-                    System.Drawing.Color argvalue = (System.Drawing.Color)NewLateBinding.LateGet(Node, null, "BackColor", new object[] { }, null, null, null);
-                    var left = System.Drawing.Color.LightGreen;
+                    System.Drawing.Color Row_Color = (System.Drawing.Color)NewLateBinding.LateGet(Node, null, "BackColor", new object[] { }, null, null, null);
+                    var Allow_Color = System.Drawing.Color.LightGreen;
                     // Only LightGreen means allow; any other colour is removed as a deny.
-                    if (argvalue == left)
+                    if (Row_Color == Allow_Color)
                     {
                         Flag = "_INCLUDE_" + The_Target_Type;
                     }

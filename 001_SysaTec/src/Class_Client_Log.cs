@@ -1499,17 +1499,17 @@ namespace SysaTec
         {
             string Log_File;
             string Line;
-            int i;
-            int q;
+            int Shown_Count;
+            int Line_Count;
             System.IO.StreamReader Reader;
             // The path is Deploy_Status_Dir_Gbl\The_Client\System.Log, the file the watcher's
             // filter names.
             Log_File = Module1.Deploy_Status_Dir_Gbl + @"\" + The_Client + @"\" + "System.Log";
             Line = "";
-            // Example: 3 items are already shown and the file now holds 5 non-empty lines. q
-            // reaches 4 and 5, both past i, so only those two lines are added.
-            i = System_Log_ListView.Items.Count;
-            q = 0;
+            // Example: 3 items are already shown and the file now holds 5 non-empty lines. Line_Count
+            // reaches 4 and 5, both past Shown_Count, so only those two lines are added.
+            Shown_Count = System_Log_ListView.Items.Count;
+            Line_Count = 0;
             try
             {
                 // The file is reopened and read from the start on every change event. Nothing but
@@ -1522,8 +1522,8 @@ namespace SysaTec
                     // neither shown nor counted, so blank lines in the file never shift the count.
                     if (Operators.CompareString(Line, "", true) != 0)
                     {
-                        q = q + 1;
-                        if (q > i)
+                        Line_Count = Line_Count + 1;
+                        if (Line_Count > Shown_Count)
                         {
                             System_Log_ListView.Items.Add(Line);
                         }
@@ -1539,7 +1539,6 @@ namespace SysaTec
                 // Changed event picks up whatever this one missed. The two ProjectData calls set
                 // and then clear the Microsoft.VisualBasic Err object for this exception.
                 ProjectData.SetProjectError(ex);
-                Exception err = ex;
                 ProjectData.ClearProjectError();
             }
         }
@@ -1554,8 +1553,8 @@ namespace SysaTec
             string Client_Dir;
             string User_Prefix;
             Array Dir;
-            int i;
-            object f, User_Name, Line;
+            int Group_Index;
+            object User_Log_File, User_Name, Line;
             System.IO.StreamReader Reader;
             ListViewGroup User_Group;
             ListViewItem Item;
@@ -1572,27 +1571,27 @@ namespace SysaTec
                 // the name cut below depends on. A missing client folder throws here and lands in
                 // the outer catch, leaving the list empty.
                 Dir = Array.FindAll(System.IO.Directory.GetFiles(Client_Dir, "User_" + "*"), F => F.EndsWith(".log", StringComparison.OrdinalIgnoreCase));
-                // i starts at 0 and is raised before each use, because Groups[0] is the "User Log
+                // Group_Index starts at 0 and is raised before each use, because Groups[0] is the "User Log
                 // Information" group created in InitializeComponent.
-                i = 0;
+                Group_Index = 0;
                 System.Collections.IEnumerator enumerator = null;
                 try
                 {
                     enumerator = Dir.GetEnumerator();
                     while (enumerator.MoveNext())
                     {
-                        f = enumerator.Current;
+                        User_Log_File = enumerator.Current;
                         // Strings.Mid is 1-based. It skips User_Prefix and drops the 4-character
                         // ".log". Example: Client_Dir "D:\S\PC1" makes User_Prefix "D:\S\PC1\User_"
-                        // (14 chars). For f "D:\S\PC1\User_bob.log" (21 chars) the start is 15 and
+                        // (14 chars). For User_Log_File "D:\S\PC1\User_bob.log" (21 chars) the start is 15 and
                         // the length is 21 - 18 = 3, giving "bob".
-                        User_Name = Strings.Mid(Conversions.ToString(f), User_Prefix.Length + 1, Strings.Len(Conversions.ToString(f)) - (User_Prefix.Length + 4));
-                        Reader = System.IO.File.OpenText(Conversions.ToString(f));
+                        User_Name = Strings.Mid(Conversions.ToString(User_Log_File), User_Prefix.Length + 1, Strings.Len(Conversions.ToString(User_Log_File)) - (User_Prefix.Length + 4));
+                        Reader = System.IO.File.OpenText(Conversions.ToString(User_Log_File));
                         try
                         {
                             User_Group = new ListViewGroup("User: " + Conversions.ToString(User_Name));
                             User_Log_ListView.Groups.Add(User_Group);
-                            i = i + 1;
+                            Group_Index = Group_Index + 1;
                             while (Reader.Peek() != -1)
                             {
                                 Line = Reader.ReadLine();
@@ -1600,14 +1599,14 @@ namespace SysaTec
                                 if (Operators.CompareString(Conversions.ToString(Line), "", true) != 0)
                                 {
                                     Item = new ListViewItem(Conversions.ToString(Line));
-                                    Item.Group = User_Log_ListView.Groups[i];
+                                    Item.Group = User_Log_ListView.Groups[Group_Index];
                                     User_Log_ListView.Items.Add(Item);
                                 }
                             }
                             // Scrolls only for the file that raised the event. Files are read
                             // in order, so Items.Count - 1 is the last line added so far. That is
                             // the end of this file when it has at least one non-empty line.
-                            if (Operators.CompareString(e.FullPath.ToUpper(), Conversions.ToString(f).ToUpper(), true) == 0 && User_Log_ListView.Items.Count > 0)
+                            if (Operators.CompareString(e.FullPath.ToUpper(), Conversions.ToString(User_Log_File).ToUpper(), true) == 0 && User_Log_ListView.Items.Count > 0)
                             {
                                 User_Log_ListView.EnsureVisible(User_Log_ListView.Items.Count - 1);
                             }
@@ -1630,7 +1629,6 @@ namespace SysaTec
                 // As in the system handler, any failure is swallowed. Files read before the
                 // failure stay listed, and the next event rebuilds from scratch.
                 ProjectData.SetProjectError(ex);
-                Exception err = ex;
                 ProjectData.ClearProjectError();
             }
         }

@@ -380,10 +380,10 @@ namespace SysaTec
                         DATA_Out(Domain_Current.RidRoleOwner.Name, "RID Master", false, GroupBox_1);
                         // Cleared so each matching domain lists only its own controllers.
                         DomainControllerNames.Clear();
-                        var enumerator1 = Domain_Current.DomainControllers.GetEnumerator();
-                        while (enumerator1.MoveNext())
+                        var Domain_Controller_Enumerator = Domain_Current.DomainControllers.GetEnumerator();
+                        while (Domain_Controller_Enumerator.MoveNext())
                         {
-                            object Domain_Controller_Current = RuntimeHelpers.GetObjectValue(enumerator1.Current);
+                            object Domain_Controller_Current = RuntimeHelpers.GetObjectValue(Domain_Controller_Enumerator.Current);
                             DomainControllerNames.Add(Conversions.ToString(NewLateBinding.LateGet(Domain_Controller_Current, null, "name", new object[] { }, null, null, null)));
                         }
 
@@ -391,10 +391,10 @@ namespace SysaTec
                         // comparer.
                         ArrayList.Adapter(DomainControllerNames).Sort();
                         Site_Count = 0;
-                        var enumerator2 = DomainControllerNames.GetEnumerator();
-                        while (enumerator2.MoveNext())
+                        var Controller_Name_Enumerator = DomainControllerNames.GetEnumerator();
+                        while (Controller_Name_Enumerator.MoveNext())
                         {
-                            string Domain_Controller_Name_Current = enumerator2.Current;
+                            string Domain_Controller_Name_Current = Controller_Name_Enumerator.Current;
                             // Only the first controller row carries the label. Later rows leave it
                             // blank.
                             if (Site_Count == 0)

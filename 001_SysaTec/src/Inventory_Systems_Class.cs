@@ -266,13 +266,13 @@ namespace SysaTec {
                     ColumnNumber = e.ColumnIndex;
                     if (ColumnNumber == The_DataGridView.Columns["SystemName"].Index) // Left pressed on SystemName to get more infomrtion
                     {
-                        bool selecx = true;
+                        bool IsSystem = true;
                         string SystemName = Conversions.ToString(The_DataGridView["SystemName", e.RowIndex].Value);
                         int Panel = (int)Clients.Client_Actions.Inventory;
                         // A property cannot be passed by ref, so the label is copied to a local
                         // and written back afterwards.
                         var withBlock = Status_Label;
-                        Clients.Initiate_Action(selecx, SystemName, (Clients.Client_Actions)Panel, ref withBlock);
+                        Clients.Initiate_Action(IsSystem, SystemName, (Clients.Client_Actions)Panel, ref withBlock);
                         Status_Label = withBlock;
                     }
                     else if (ColumnNumber == The_DataGridView.Columns["MoreInfoUrl"].Index) // Left pressed on MoreInfoUrl column
@@ -299,11 +299,11 @@ namespace SysaTec {
 
                     if (e.ColumnIndex == Affinity_User_DataGridView.Columns["UserNameColumn"].Index) // Left pressed on UserName to get more information info
                     {
-                        bool selecx = false;
+                        bool IsSystem = false;
                         string UserName = Conversions.ToString(Affinity_User_DataGridView["UserNameColumn", e.RowIndex].Value);
                         int Panel = (int)Clients.Client_Actions.Inventory;
                         var withBlock = Status_Label;
-                        Clients.Initiate_Action(selecx, UserName, (Clients.Client_Actions)Panel, ref withBlock);
+                        Clients.Initiate_Action(IsSystem, UserName, (Clients.Client_Actions)Panel, ref withBlock);
                         Status_Label = withBlock;
                     }
                     

@@ -78,16 +78,16 @@ namespace SysaTec
                 // Every key of the "Tasks" section in this panel's ini file names a task whose own
                 // section is scanned below.
                 Module1.Get_Ini_Keys("Tasks", ref TaskList, "", The_Ini);
-                StringEnumerator TaskList_Entry2 = TaskList.GetEnumerator();
-                while (TaskList_Entry2.MoveNext())
+                StringEnumerator TaskList_Enumerator = TaskList.GetEnumerator();
+                while (TaskList_Enumerator.MoveNext())
                 {
-                    string TaskList_Entry = Conversions.ToString(TaskList_Entry2.Current);
+                    string TaskList_Entry = Conversions.ToString(TaskList_Enumerator.Current);
                     bool IsUsed = false;
                     Module1.Get_Ini_Keys(TaskList_Entry, ref SectionList, "", The_Ini);
-                    StringEnumerator SectionList_Entry2 = SectionList.GetEnumerator();
-                    while (SectionList_Entry2.MoveNext())
+                    StringEnumerator SectionList_Enumerator = SectionList.GetEnumerator();
+                    while (SectionList_Enumerator.MoveNext())
                     {
-                        string SectionList_Entry = Conversions.ToString(SectionList_Entry2.Current);
+                        string SectionList_Entry = Conversions.ToString(SectionList_Enumerator.Current);
                         // A task counts as using the schedule when one of its keys ends with
                         // "_Exclude_" or "_Include_" plus the focused item's name. Example: with
                         // the name Night, the key A_Include_Nightly does not match.

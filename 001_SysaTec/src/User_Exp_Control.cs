@@ -125,8 +125,8 @@ namespace SysaTec
         // Read the data for this level from the ini file
         public bool Load_Data()
         {
-            string a_Ini = null;
-            string x_String;
+            string Source_Ini = null;
+            string Ini_Text;
             bool Load_Data_Err;
 
             Load_Data_Err = true;
@@ -173,7 +173,7 @@ namespace SysaTec
             if (Data_Exist())
             {
                 // Do not use inherited values
-                a_Ini = The_Ini;
+                Source_Ini = The_Ini;
                 GroupBox3.Text = "Taskbar Icon Options";
             }
             // Task Item options defaults to Task options, if set
@@ -184,13 +184,13 @@ namespace SysaTec
                 {
                     // The task has Tray_Set, so the item inherits from its task. Otherwise it goes
                     // straight to global and never looks at user or system files.
-                    a_Ini = Module1.Get_Task_Agent_Properties_Ini(Flag_System_Task, The_Task);
+                    Source_Ini = Module1.Get_Task_Agent_Properties_Ini(Flag_System_Task, The_Task);
                     GroupBox3.Text = "Taskbar Icon Options - Inherited from Task";
                 }
                 else
                 {
                     // and if not set, then go for the global settings
-                    a_Ini = Module1.Get_Global_Agent_Properties_Ini(Flag_System_Task);
+                    Source_Ini = Module1.Get_Global_Agent_Properties_Ini(Flag_System_Task);
                     GroupBox3.Text = "Taskbar Icon Options - Inherited from Global setting";
                 }
             }
@@ -201,9 +201,9 @@ namespace SysaTec
                | Operators.CompareString(The_System, null, true) != 0)
             {
                 // This branch is reached by a task, user or system level without data of its own.
-                // When no branch applies, which means the global level with no data, a_Ini stays
+                // When no branch applies, which means the global level with no data, Source_Ini stays
                 // null and the heading keeps its designer text.
-                a_Ini = Module1.Get_Global_Agent_Properties_Ini(Flag_System_Task);
+                Source_Ini = Module1.Get_Global_Agent_Properties_Ini(Flag_System_Task);
                 GroupBox3.Text = "Taskbar Icon Options - Inherited from Global setting";
             }
 
@@ -238,132 +238,132 @@ namespace SysaTec
                 Work_Balloon_TextBox.Text = "SOLMEREN-Deploy is performing user management tasks\r\nUpdating user settings on your PC.\r\n\r\nClick here to view detailed information.";
             }
 
-            // Nothing is read unless the chosen file exists. a_Ini is null when no branch above
+            // Nothing is read unless the chosen file exists. Source_Ini is null when no branch above
             // picked a file.
-            if (Module1.FileOrDirExists(a_Ini))
+            if (Module1.FileOrDirExists(Source_Ini))
             {
                 // Read all data from the ini file
-                Idle_Hidden_RadioButton.Checked = Operators.CompareString("Hidden", Module1.Get_Ini("TrayIcon_Properties", "TrayIcon_Idle_Style", "Hidden", a_Ini), true) == 0;
+                Idle_Hidden_RadioButton.Checked = Operators.CompareString("Hidden", Module1.Get_Ini("TrayIcon_Properties", "TrayIcon_Idle_Style", "Hidden", Source_Ini), true) == 0;
                 // Each style line passes its own value as the default, so when TrayIcon_Idle_Style
                 // is missing all four compare true and the last one, Window, stays checked.
                 // Checking a radio button in code unchecks its siblings, but unchecking it does
                 // not. A stored "flashing" (case is ignored) leaves only Flashing checked. An
                 // unknown value leaves none checked, and Save_Data then writes no idle style at
                 // all.
-                Idle_Visible_RadioButton.Checked = Operators.CompareString("Visible", Module1.Get_Ini("TrayIcon_Properties", "TrayIcon_Idle_Style", "Visible", a_Ini), true) == 0;
-                Idle_Flashing_RadioButton.Checked = Operators.CompareString("Flashing", Module1.Get_Ini("TrayIcon_Properties", "TrayIcon_Idle_Style", "Flashing", a_Ini), true) == 0;
-                Idle_Window_RadioButton.Checked = Operators.CompareString("Window", Module1.Get_Ini("TrayIcon_Properties", "TrayIcon_Idle_Style", "Window", a_Ini), true) == 0;
-                Work_Hidden_RadioButton.Checked = Operators.CompareString("Hidden", Module1.Get_Ini("TrayIcon_Properties", "TrayIcon_Work_Style", "Hidden", a_Ini), true) == 0;
-                Work_Visible_RadioButton.Checked = Operators.CompareString("Visible", Module1.Get_Ini("TrayIcon_Properties", "TrayIcon_Work_Style", "Visible", a_Ini), true) == 0;
-                Work_Flashing_RadioButton.Checked = Operators.CompareString("Flashing", Module1.Get_Ini("TrayIcon_Properties", "TrayIcon_Work_Style", "Flashing", a_Ini), true) == 0;
-                Work_Window_RadioButton.Checked = Operators.CompareString("Window", Module1.Get_Ini("TrayIcon_Properties", "TrayIcon_Work_Style", "Window", a_Ini), true) == 0;
+                Idle_Visible_RadioButton.Checked = Operators.CompareString("Visible", Module1.Get_Ini("TrayIcon_Properties", "TrayIcon_Idle_Style", "Visible", Source_Ini), true) == 0;
+                Idle_Flashing_RadioButton.Checked = Operators.CompareString("Flashing", Module1.Get_Ini("TrayIcon_Properties", "TrayIcon_Idle_Style", "Flashing", Source_Ini), true) == 0;
+                Idle_Window_RadioButton.Checked = Operators.CompareString("Window", Module1.Get_Ini("TrayIcon_Properties", "TrayIcon_Idle_Style", "Window", Source_Ini), true) == 0;
+                Work_Hidden_RadioButton.Checked = Operators.CompareString("Hidden", Module1.Get_Ini("TrayIcon_Properties", "TrayIcon_Work_Style", "Hidden", Source_Ini), true) == 0;
+                Work_Visible_RadioButton.Checked = Operators.CompareString("Visible", Module1.Get_Ini("TrayIcon_Properties", "TrayIcon_Work_Style", "Visible", Source_Ini), true) == 0;
+                Work_Flashing_RadioButton.Checked = Operators.CompareString("Flashing", Module1.Get_Ini("TrayIcon_Properties", "TrayIcon_Work_Style", "Flashing", Source_Ini), true) == 0;
+                Work_Window_RadioButton.Checked = Operators.CompareString("Window", Module1.Get_Ini("TrayIcon_Properties", "TrayIcon_Work_Style", "Window", Source_Ini), true) == 0;
                 // These checkbox reads come after the style reads on purpose. A Hidden style runs
                 // the Hidden handler, which clears this checkbox, and this line then sets it from
                 // the file. A missing key gives "", so the tooltip is off.
-                Idle_ToolTip_CheckBox.Checked = Operators.CompareString("Visible", Module1.Get_Ini("TrayIcon_Properties", "TrayIcon_Idle_ToolTip_Style", "", a_Ini), true) == 0;
+                Idle_ToolTip_CheckBox.Checked = Operators.CompareString("Visible", Module1.Get_Ini("TrayIcon_Properties", "TrayIcon_Idle_ToolTip_Style", "", Source_Ini), true) == 0;
                 // Text is stored one line per key. Text_1 is read only when Text_0 is non-empty,
                 // and an empty stored line counts as missing. Example: Text_0 "Idle" and Text_1
                 // "Ready" give "Idle\r\nReady". If Text_0 is missing, the box keeps its default
                 // text.
-                x_String = Module1.Get_Ini("TrayIcon_Properties", "TrayIcon_Idle_ToolTip_Text_0", null, a_Ini);
-                if (Operators.CompareString(x_String, null, true) != 0)
+                Ini_Text = Module1.Get_Ini("TrayIcon_Properties", "TrayIcon_Idle_ToolTip_Text_0", null, Source_Ini);
+                if (Operators.CompareString(Ini_Text, null, true) != 0)
                 {
-                    Idle_ToolTip_TextBox.Text = x_String;
-                    x_String = Module1.Get_Ini("TrayIcon_Properties", "TrayIcon_Idle_ToolTip_Text_1", null, a_Ini);
-                    if (Operators.CompareString(x_String, null, true) != 0)
+                    Idle_ToolTip_TextBox.Text = Ini_Text;
+                    Ini_Text = Module1.Get_Ini("TrayIcon_Properties", "TrayIcon_Idle_ToolTip_Text_1", null, Source_Ini);
+                    if (Operators.CompareString(Ini_Text, null, true) != 0)
                     {
-                        Idle_ToolTip_TextBox.AppendText("\r\n" + x_String);
+                        Idle_ToolTip_TextBox.AppendText("\r\n" + Ini_Text);
                     }
                 }
 
-                Work_ToolTip_CheckBox.Checked = Operators.CompareString("Visible", Module1.Get_Ini("TrayIcon_Properties", "TrayIcon_Work_ToolTip_Style", "", a_Ini), true) == 0;
-                x_String = Module1.Get_Ini("TrayIcon_Properties", "TrayIcon_Work_ToolTip_Text_0", null, a_Ini);
-                if (Operators.CompareString(x_String, null, true) != 0)
+                Work_ToolTip_CheckBox.Checked = Operators.CompareString("Visible", Module1.Get_Ini("TrayIcon_Properties", "TrayIcon_Work_ToolTip_Style", "", Source_Ini), true) == 0;
+                Ini_Text = Module1.Get_Ini("TrayIcon_Properties", "TrayIcon_Work_ToolTip_Text_0", null, Source_Ini);
+                if (Operators.CompareString(Ini_Text, null, true) != 0)
                 {
-                    Work_ToolTip_TextBox.Text = x_String;
-                    x_String = Module1.Get_Ini("TrayIcon_Properties", "TrayIcon_Work_ToolTip_Text_1", null, a_Ini);
-                    if (Operators.CompareString(x_String, null, true) != 0)
+                    Work_ToolTip_TextBox.Text = Ini_Text;
+                    Ini_Text = Module1.Get_Ini("TrayIcon_Properties", "TrayIcon_Work_ToolTip_Text_1", null, Source_Ini);
+                    if (Operators.CompareString(Ini_Text, null, true) != 0)
                     {
-                        Work_ToolTip_TextBox.AppendText("\r\n" + x_String);
+                        Work_ToolTip_TextBox.AppendText("\r\n" + Ini_Text);
                     }
                 }
 
-                Idle_Balloon_CheckBox.Checked = Operators.CompareString("Visible", Module1.Get_Ini("TrayIcon_Properties", "TrayIcon_Idle_Balloon_Style", "", a_Ini), true) == 0;
+                Idle_Balloon_CheckBox.Checked = Operators.CompareString("Visible", Module1.Get_Ini("TrayIcon_Properties", "TrayIcon_Idle_Balloon_Style", "", Source_Ini), true) == 0;
                 // The stored seconds must parse as a decimal in the current culture and lie from
                 // 10 to 60. decimal.Parse throws on text that is not a number, and
                 // NumericUpDown.Value throws outside Minimum and Maximum. A missing key gives 60.
-                Idle_Balloon_Seconds.Value = decimal.Parse(Module1.Get_Ini("TrayIcon_Properties", "TrayIcon_Idle_Balloon_Seconds", "60", a_Ini));
+                Idle_Balloon_Seconds.Value = decimal.Parse(Module1.Get_Ini("TrayIcon_Properties", "TrayIcon_Idle_Balloon_Seconds", "60", Source_Ini));
                 // A balloon holds up to six lines, Text_0 to Text_5. Only Text_0 gates the rest,
                 // so a missing Text_2 just drops that line and the later lines move up.
-                x_String = Module1.Get_Ini("TrayIcon_Properties", "TrayIcon_Idle_Balloon_Text_0", null, a_Ini);
-                if (Operators.CompareString(x_String, null, true) != 0)
+                Ini_Text = Module1.Get_Ini("TrayIcon_Properties", "TrayIcon_Idle_Balloon_Text_0", null, Source_Ini);
+                if (Operators.CompareString(Ini_Text, null, true) != 0)
                 {
-                    Idle_Balloon_TextBox.Text = x_String;
-                    x_String = Module1.Get_Ini("TrayIcon_Properties", "TrayIcon_Idle_Balloon_Text_1", null, a_Ini);
-                    if (Operators.CompareString(x_String, null, true) != 0)
+                    Idle_Balloon_TextBox.Text = Ini_Text;
+                    Ini_Text = Module1.Get_Ini("TrayIcon_Properties", "TrayIcon_Idle_Balloon_Text_1", null, Source_Ini);
+                    if (Operators.CompareString(Ini_Text, null, true) != 0)
                     {
-                        Idle_Balloon_TextBox.AppendText("\r\n" + x_String);
+                        Idle_Balloon_TextBox.AppendText("\r\n" + Ini_Text);
                     }
 
-                    x_String = Module1.Get_Ini("TrayIcon_Properties", "TrayIcon_Idle_Balloon_Text_2", null, a_Ini);
-                    if (Operators.CompareString(x_String, null, true) != 0)
+                    Ini_Text = Module1.Get_Ini("TrayIcon_Properties", "TrayIcon_Idle_Balloon_Text_2", null, Source_Ini);
+                    if (Operators.CompareString(Ini_Text, null, true) != 0)
                     {
-                        Idle_Balloon_TextBox.AppendText("\r\n" + x_String);
+                        Idle_Balloon_TextBox.AppendText("\r\n" + Ini_Text);
                     }
 
-                    x_String = Module1.Get_Ini("TrayIcon_Properties", "TrayIcon_Idle_Balloon_Text_3", null, a_Ini);
-                    if (Operators.CompareString(x_String, null, true) != 0)
+                    Ini_Text = Module1.Get_Ini("TrayIcon_Properties", "TrayIcon_Idle_Balloon_Text_3", null, Source_Ini);
+                    if (Operators.CompareString(Ini_Text, null, true) != 0)
                     {
-                        Idle_Balloon_TextBox.AppendText("\r\n" + x_String);
+                        Idle_Balloon_TextBox.AppendText("\r\n" + Ini_Text);
                     }
 
-                    x_String = Module1.Get_Ini("TrayIcon_Properties", "TrayIcon_Idle_Balloon_Text_4", null, a_Ini);
-                    if (Operators.CompareString(x_String, null, true) != 0)
+                    Ini_Text = Module1.Get_Ini("TrayIcon_Properties", "TrayIcon_Idle_Balloon_Text_4", null, Source_Ini);
+                    if (Operators.CompareString(Ini_Text, null, true) != 0)
                     {
-                        Idle_Balloon_TextBox.AppendText("\r\n" + x_String);
+                        Idle_Balloon_TextBox.AppendText("\r\n" + Ini_Text);
                     }
 
-                    x_String = Module1.Get_Ini("TrayIcon_Properties", "TrayIcon_Idle_Balloon_Text_5", null, a_Ini);
-                    if (Operators.CompareString(x_String, null, true) != 0)
+                    Ini_Text = Module1.Get_Ini("TrayIcon_Properties", "TrayIcon_Idle_Balloon_Text_5", null, Source_Ini);
+                    if (Operators.CompareString(Ini_Text, null, true) != 0)
                     {
-                        Idle_Balloon_TextBox.AppendText("\r\n" + x_String);
+                        Idle_Balloon_TextBox.AppendText("\r\n" + Ini_Text);
                     }
                 }
 
-                Work_Balloon_CheckBox.Checked = Operators.CompareString("Visible", Module1.Get_Ini("TrayIcon_Properties", "TrayIcon_Work_Balloon_Style", "", a_Ini), true) == 0;
-                Work_Balloon_Seconds.Value = decimal.Parse(Module1.Get_Ini("TrayIcon_Properties", "TrayIcon_Work_Balloon_Seconds", "60", a_Ini));
-                x_String = Module1.Get_Ini("TrayIcon_Properties", "TrayIcon_Work_Balloon_Text_0", null, a_Ini);
-                if (Operators.CompareString(x_String, null, true) != 0)
+                Work_Balloon_CheckBox.Checked = Operators.CompareString("Visible", Module1.Get_Ini("TrayIcon_Properties", "TrayIcon_Work_Balloon_Style", "", Source_Ini), true) == 0;
+                Work_Balloon_Seconds.Value = decimal.Parse(Module1.Get_Ini("TrayIcon_Properties", "TrayIcon_Work_Balloon_Seconds", "60", Source_Ini));
+                Ini_Text = Module1.Get_Ini("TrayIcon_Properties", "TrayIcon_Work_Balloon_Text_0", null, Source_Ini);
+                if (Operators.CompareString(Ini_Text, null, true) != 0)
                 {
-                    Work_Balloon_TextBox.Text = x_String;
-                    x_String = Module1.Get_Ini("TrayIcon_Properties", "TrayIcon_Work_Balloon_Text_1", null, a_Ini);
-                    if (Operators.CompareString(x_String, null, true) != 0)
+                    Work_Balloon_TextBox.Text = Ini_Text;
+                    Ini_Text = Module1.Get_Ini("TrayIcon_Properties", "TrayIcon_Work_Balloon_Text_1", null, Source_Ini);
+                    if (Operators.CompareString(Ini_Text, null, true) != 0)
                     {
-                        Work_Balloon_TextBox.AppendText("\r\n" + x_String);
+                        Work_Balloon_TextBox.AppendText("\r\n" + Ini_Text);
                     }
 
-                    x_String = Module1.Get_Ini("TrayIcon_Properties", "TrayIcon_Work_Balloon_Text_2", null, a_Ini);
-                    if (Operators.CompareString(x_String, null, true) != 0)
+                    Ini_Text = Module1.Get_Ini("TrayIcon_Properties", "TrayIcon_Work_Balloon_Text_2", null, Source_Ini);
+                    if (Operators.CompareString(Ini_Text, null, true) != 0)
                     {
-                        Work_Balloon_TextBox.AppendText("\r\n" + x_String);
+                        Work_Balloon_TextBox.AppendText("\r\n" + Ini_Text);
                     }
 
-                    x_String = Module1.Get_Ini("TrayIcon_Properties", "TrayIcon_Work_Balloon_Text_3", null, a_Ini);
-                    if (Operators.CompareString(x_String, null, true) != 0)
+                    Ini_Text = Module1.Get_Ini("TrayIcon_Properties", "TrayIcon_Work_Balloon_Text_3", null, Source_Ini);
+                    if (Operators.CompareString(Ini_Text, null, true) != 0)
                     {
-                        Work_Balloon_TextBox.AppendText("\r\n" + x_String);
+                        Work_Balloon_TextBox.AppendText("\r\n" + Ini_Text);
                     }
 
-                    x_String = Module1.Get_Ini("TrayIcon_Properties", "TrayIcon_Work_Balloon_Text_4", null, a_Ini);
-                    if (Operators.CompareString(x_String, null, true) != 0)
+                    Ini_Text = Module1.Get_Ini("TrayIcon_Properties", "TrayIcon_Work_Balloon_Text_4", null, Source_Ini);
+                    if (Operators.CompareString(Ini_Text, null, true) != 0)
                     {
-                        Work_Balloon_TextBox.AppendText("\r\n" + x_String);
+                        Work_Balloon_TextBox.AppendText("\r\n" + Ini_Text);
                     }
 
-                    x_String = Module1.Get_Ini("TrayIcon_Properties", "TrayIcon_Work_Balloon_Text_5", null, a_Ini);
-                    if (Operators.CompareString(x_String, null, true) != 0)
+                    Ini_Text = Module1.Get_Ini("TrayIcon_Properties", "TrayIcon_Work_Balloon_Text_5", null, Source_Ini);
+                    if (Operators.CompareString(Ini_Text, null, true) != 0)
                     {
-                        Work_Balloon_TextBox.AppendText("\r\n" + x_String);
+                        Work_Balloon_TextBox.AppendText("\r\n" + Ini_Text);
                     }
                 }
             } // Data found
@@ -1256,19 +1256,19 @@ namespace SysaTec
         // make sure tool tips are max 2 lines
         private void Idle_ToolTip_TextBox_TextChanged(object sender, EventArgs e)
         {
-            string s0;
-            string s1;
+            string Line_0;
+            string Line_1;
             // When there are more than two lines, only the first two are kept and the text is
             // rebuilt. Pressing Enter at the end of line two already triggers this, since
             // "A\r\nB\r\n" gives Lines {"A", "B", ""}. Clearing and appending raises TextChanged
             // again, but with two lines it stops there.
             if (Idle_ToolTip_TextBox.Lines.Length > 2)
             {
-                s0 = Idle_ToolTip_TextBox.Lines[0];
-                s1 = Idle_ToolTip_TextBox.Lines[1];
+                Line_0 = Idle_ToolTip_TextBox.Lines[0];
+                Line_1 = Idle_ToolTip_TextBox.Lines[1];
                 Interaction.MsgBox("Max 2 lines allowed in ToolTips", MsgBoxStyle.Information);
                 Idle_ToolTip_TextBox.Lines = null;
-                Idle_ToolTip_TextBox.AppendText(s0 + "\r\n" + s1);
+                Idle_ToolTip_TextBox.AppendText(Line_0 + "\r\n" + Line_1);
             }
 
             My.MyProject.Forms.Global_Preferences.Apply_Button.Enabled = true;
@@ -1276,15 +1276,15 @@ namespace SysaTec
 
         private void Work_ToolTip_TextBox_TextChanged(object sender, EventArgs e)
         {
-            string s0;
-            string s1;
+            string Line_0;
+            string Line_1;
             if (Work_ToolTip_TextBox.Lines.Length > 2)
             {
-                s0 = Work_ToolTip_TextBox.Lines[0];
-                s1 = Work_ToolTip_TextBox.Lines[1];
+                Line_0 = Work_ToolTip_TextBox.Lines[0];
+                Line_1 = Work_ToolTip_TextBox.Lines[1];
                 Interaction.MsgBox("Max 2 lines allowed in ToolTips", MsgBoxStyle.Information);
                 Work_ToolTip_TextBox.Lines = null;
-                Work_ToolTip_TextBox.AppendText(s0 + "\r\n" + s1);
+                Work_ToolTip_TextBox.AppendText(Line_0 + "\r\n" + Line_1);
             }
 
             My.MyProject.Forms.Global_Preferences.Apply_Button.Enabled = true;
@@ -1292,25 +1292,25 @@ namespace SysaTec
 
         private void Idle_balloon_TextBox_TextChanged(object sender, EventArgs e)
         {
-            string s0;
-            string s1;
-            string s2;
-            string s3;
-            string s4;
-            string s5;
+            string Line_0;
+            string Line_1;
+            string Line_2;
+            string Line_3;
+            string Line_4;
+            string Line_5;
             // When there are more than six lines, only the first six are kept. A seventh line,
             // even an empty one after a final Enter, shows the message and is dropped.
             if (Idle_Balloon_TextBox.Lines.Length > 6)
             {
-                s0 = Idle_Balloon_TextBox.Lines[0];
-                s1 = Idle_Balloon_TextBox.Lines[1];
-                s2 = Idle_Balloon_TextBox.Lines[2];
-                s3 = Idle_Balloon_TextBox.Lines[3];
-                s4 = Idle_Balloon_TextBox.Lines[4];
-                s5 = Idle_Balloon_TextBox.Lines[5];
+                Line_0 = Idle_Balloon_TextBox.Lines[0];
+                Line_1 = Idle_Balloon_TextBox.Lines[1];
+                Line_2 = Idle_Balloon_TextBox.Lines[2];
+                Line_3 = Idle_Balloon_TextBox.Lines[3];
+                Line_4 = Idle_Balloon_TextBox.Lines[4];
+                Line_5 = Idle_Balloon_TextBox.Lines[5];
                 Interaction.MsgBox("Max 6 lines allowed in Balloons", MsgBoxStyle.Information);
                 Idle_Balloon_TextBox.Lines = null;
-                Idle_Balloon_TextBox.AppendText(s0 + "\r\n" + s1 + "\r\n" + s2 + "\r\n" + s3 + "\r\n" + s4 + "\r\n" + s5);
+                Idle_Balloon_TextBox.AppendText(Line_0 + "\r\n" + Line_1 + "\r\n" + Line_2 + "\r\n" + Line_3 + "\r\n" + Line_4 + "\r\n" + Line_5);
             }
 
             My.MyProject.Forms.Global_Preferences.Apply_Button.Enabled = true;
@@ -1318,23 +1318,23 @@ namespace SysaTec
 
         private void Work_balloon_TextBox_TextChanged(object sender, EventArgs e)
         {
-            string s0;
-            string s1;
-            string s2;
-            string s3;
-            string s4;
-            string s5;
+            string Line_0;
+            string Line_1;
+            string Line_2;
+            string Line_3;
+            string Line_4;
+            string Line_5;
             if (Work_Balloon_TextBox.Lines.Length > 6)
             {
-                s0 = Work_Balloon_TextBox.Lines[0];
-                s1 = Work_Balloon_TextBox.Lines[1];
-                s2 = Work_Balloon_TextBox.Lines[2];
-                s3 = Work_Balloon_TextBox.Lines[3];
-                s4 = Work_Balloon_TextBox.Lines[4];
-                s5 = Work_Balloon_TextBox.Lines[5];
+                Line_0 = Work_Balloon_TextBox.Lines[0];
+                Line_1 = Work_Balloon_TextBox.Lines[1];
+                Line_2 = Work_Balloon_TextBox.Lines[2];
+                Line_3 = Work_Balloon_TextBox.Lines[3];
+                Line_4 = Work_Balloon_TextBox.Lines[4];
+                Line_5 = Work_Balloon_TextBox.Lines[5];
                 Interaction.MsgBox("Max 6 lines allowed in Balloons", MsgBoxStyle.Information);
                 Work_Balloon_TextBox.Lines = null;
-                Work_Balloon_TextBox.AppendText(s0 + "\r\n" + s1 + "\r\n" + s2 + "\r\n" + s3 + "\r\n" + s4 + "\r\n" + s5);
+                Work_Balloon_TextBox.AppendText(Line_0 + "\r\n" + Line_1 + "\r\n" + Line_2 + "\r\n" + Line_3 + "\r\n" + Line_4 + "\r\n" + Line_5);
             }
 
             My.MyProject.Forms.Global_Preferences.Apply_Button.Enabled = true;
