@@ -121,7 +121,6 @@ namespace SysaTec
                 // Any exception is swallowed, and the colour set so far is returned. That is White
                 // unless a branch already changed it.
                 ProjectData.SetProjectError(ex);
-                var ex2 = ex;
                 ProjectData.ClearProjectError();
             }
 

@@ -760,8 +760,7 @@ namespace SysaTec
                 catch (Exception ex)
                 {
                     ProjectData.SetProjectError(ex);
-                    var err = ex;
-                    System.Windows.Forms.MessageBox.Show("An error occurred checking access to the file. The error is:" + Environment.NewLine + err.ToString() + Environment.NewLine);
+                    System.Windows.Forms.MessageBox.Show("An error occurred checking access to the file. The error is:" + Environment.NewLine + ex.ToString() + Environment.NewLine);
                     ProjectData.ClearProjectError();
                 }
                 Invalidate();
