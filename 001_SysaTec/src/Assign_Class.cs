@@ -167,17 +167,17 @@ public partial class Assign_Class : UserControl
         {
             // Swapping the control moves the Click handler from the old item to the new one, so
             // the handler is never attached twice.
-            EventHandler value2 = ToolStrip_Up_Click;
+            EventHandler value_Click = ToolStrip_Up_Click;
             ToolStripMenuItem toolStrip_Up = _ToolStrip_Up;
             if (toolStrip_Up != null)
             {
-                ((ToolStripItem)toolStrip_Up).Click -= value2;
+                ((ToolStripItem)toolStrip_Up).Click -= value_Click;
             }
             _ToolStrip_Up = value;
             toolStrip_Up = _ToolStrip_Up;
             if (toolStrip_Up != null)
             {
-                ((ToolStripItem)toolStrip_Up).Click += value2;
+                ((ToolStripItem)toolStrip_Up).Click += value_Click;
             }
         }
     }
@@ -191,17 +191,17 @@ public partial class Assign_Class : UserControl
         [MethodImpl(MethodImplOptions.Synchronized)]
         set
         {
-            EventHandler value2 = ToolStripMenuItem25_Click;
+            EventHandler value_Click = ToolStripMenuItem25_Click;
             ToolStripMenuItem toolStrip_Down = _ToolStrip_Down;
             if (toolStrip_Down != null)
             {
-                ((ToolStripItem)toolStrip_Down).Click -= value2;
+                ((ToolStripItem)toolStrip_Down).Click -= value_Click;
             }
             _ToolStrip_Down = value;
             toolStrip_Down = _ToolStrip_Down;
             if (toolStrip_Down != null)
             {
-                ((ToolStripItem)toolStrip_Down).Click += value2;
+                ((ToolStripItem)toolStrip_Down).Click += value_Click;
             }
         }
     }
@@ -215,17 +215,17 @@ public partial class Assign_Class : UserControl
         [MethodImpl(MethodImplOptions.Synchronized)]
         set
         {
-            EventHandler value2 = ToolStripMenuItem26_Click;
+            EventHandler value_Click = ToolStripMenuItem26_Click;
             ToolStripMenuItem toolStrip_Remove = _ToolStrip_Remove;
             if (toolStrip_Remove != null)
             {
-                ((ToolStripItem)toolStrip_Remove).Click -= value2;
+                ((ToolStripItem)toolStrip_Remove).Click -= value_Click;
             }
             _ToolStrip_Remove = value;
             toolStrip_Remove = _ToolStrip_Remove;
             if (toolStrip_Remove != null)
             {
-                ((ToolStripItem)toolStrip_Remove).Click += value2;
+                ((ToolStripItem)toolStrip_Remove).Click += value_Click;
             }
         }
     }
@@ -239,17 +239,17 @@ public partial class Assign_Class : UserControl
         [MethodImpl(MethodImplOptions.Synchronized)]
         set
         {
-            EventHandler value2 = System_Assign_Down_Click;
+            EventHandler value_Click = System_Assign_Down_Click;
             Button assign_Down_Button = _Assign_Down_Button;
             if (assign_Down_Button != null)
             {
-                assign_Down_Button.Click -= value2;
+                assign_Down_Button.Click -= value_Click;
             }
             _Assign_Down_Button = value;
             assign_Down_Button = _Assign_Down_Button;
             if (assign_Down_Button != null)
             {
-                assign_Down_Button.Click += value2;
+                assign_Down_Button.Click += value_Click;
             }
         }
     }
@@ -263,17 +263,17 @@ public partial class Assign_Class : UserControl
         [MethodImpl(MethodImplOptions.Synchronized)]
         set
         {
-            EventHandler value2 = System_Assign_Add_Allow_Click;
+            EventHandler value_Click = System_Assign_Add_Allow_Click;
             Button assign_Add_Allow_Button = _Assign_Add_Allow_Button;
             if (assign_Add_Allow_Button != null)
             {
-                assign_Add_Allow_Button.Click -= value2;
+                assign_Add_Allow_Button.Click -= value_Click;
             }
             _Assign_Add_Allow_Button = value;
             assign_Add_Allow_Button = _Assign_Add_Allow_Button;
             if (assign_Add_Allow_Button != null)
             {
-                assign_Add_Allow_Button.Click += value2;
+                assign_Add_Allow_Button.Click += value_Click;
             }
         }
     }
@@ -287,17 +287,17 @@ public partial class Assign_Class : UserControl
         [MethodImpl(MethodImplOptions.Synchronized)]
         set
         {
-            EventHandler value2 = System_Assign_Remove_Click;
+            EventHandler value_Click = System_Assign_Remove_Click;
             Button assign_Remove_Button = _Assign_Remove_Button;
             if (assign_Remove_Button != null)
             {
-                assign_Remove_Button.Click -= value2;
+                assign_Remove_Button.Click -= value_Click;
             }
             _Assign_Remove_Button = value;
             assign_Remove_Button = _Assign_Remove_Button;
             if (assign_Remove_Button != null)
             {
-                assign_Remove_Button.Click += value2;
+                assign_Remove_Button.Click += value_Click;
             }
         }
     }
@@ -311,17 +311,17 @@ public partial class Assign_Class : UserControl
         [MethodImpl(MethodImplOptions.Synchronized)]
         set
         {
-            EventHandler value2 = System_Assign_Up_Click;
+            EventHandler value_Click = System_Assign_Up_Click;
             Button assign_Up_Button = _Assign_Up_Button;
             if (assign_Up_Button != null)
             {
-                assign_Up_Button.Click -= value2;
+                assign_Up_Button.Click -= value_Click;
             }
             _Assign_Up_Button = value;
             assign_Up_Button = _Assign_Up_Button;
             if (assign_Up_Button != null)
             {
-                assign_Up_Button.Click += value2;
+                assign_Up_Button.Click += value_Click;
             }
         }
     }
@@ -335,17 +335,17 @@ public partial class Assign_Class : UserControl
         [MethodImpl(MethodImplOptions.Synchronized)]
         set
         {
-            EventHandler value2 = System_Assign_Add_Deny_Click;
+            EventHandler value_Click = System_Assign_Add_Deny_Click;
             Button assign_Add_Deny_Button = _Assign_Add_Deny_Button;
             if (assign_Add_Deny_Button != null)
             {
-                assign_Add_Deny_Button.Click -= value2;
+                assign_Add_Deny_Button.Click -= value_Click;
             }
             _Assign_Add_Deny_Button = value;
             assign_Add_Deny_Button = _Assign_Add_Deny_Button;
             if (assign_Add_Deny_Button != null)
             {
-                assign_Add_Deny_Button.Click += value2;
+                assign_Add_Deny_Button.Click += value_Click;
             }
         }
     }
@@ -359,17 +359,17 @@ public partial class Assign_Class : UserControl
         [MethodImpl(MethodImplOptions.Synchronized)]
         set
         {
-            EventHandler value2 = Task_Select_SelectedIndexChanged;
+            EventHandler value_SelectedIndexChanged = Task_Select_SelectedIndexChanged;
             ComboBox task_Select = _Task_Select;
             if (task_Select != null)
             {
-                task_Select.SelectedIndexChanged -= value2;
+                task_Select.SelectedIndexChanged -= value_SelectedIndexChanged;
             }
             _Task_Select = value;
             task_Select = _Task_Select;
             if (task_Select != null)
             {
-                task_Select.SelectedIndexChanged += value2;
+                task_Select.SelectedIndexChanged += value_SelectedIndexChanged;
             }
         }
     }
@@ -396,29 +396,29 @@ public partial class Assign_Class : UserControl
         [MethodImpl(MethodImplOptions.Synchronized)]
         set
         {
-            DataGridViewSortCompareEventHandler value2 = DGV_SortCompare;
-            EventHandler value3 = DGV_SelectionChanged;
-            DataGridViewCellEventHandler value4 = DGV_RowLeave;
-            DataGridViewCellMouseEventHandler value5 = the_DataGridView_CellContentClick;
+            DataGridViewSortCompareEventHandler value_SortCompare = DGV_SortCompare;
+            EventHandler value_SelectionChanged = DGV_SelectionChanged;
+            DataGridViewCellEventHandler value_RowLeave = DGV_RowLeave;
+            DataGridViewCellMouseEventHandler value_CellMouseDown = the_DataGridView_CellContentClick;
             // The grid's four handlers are detached from the old grid and attached to the new one
             // as a set.
             DataGridView dGV = _DGV;
             if (dGV != null)
             {
-                dGV.SortCompare -= value2;
-                dGV.SelectionChanged -= value3;
-                dGV.RowLeave -= value4;
-                dGV.CellMouseDown -= value5;
+                dGV.SortCompare -= value_SortCompare;
+                dGV.SelectionChanged -= value_SelectionChanged;
+                dGV.RowLeave -= value_RowLeave;
+                dGV.CellMouseDown -= value_CellMouseDown;
             }
 
             _DGV = value;
             dGV = _DGV;
             if (dGV != null)
             {
-                dGV.SortCompare += value2;
-                dGV.SelectionChanged += value3;
-                dGV.RowLeave += value4;
-                dGV.CellMouseDown += value5;
+                dGV.SortCompare += value_SortCompare;
+                dGV.SelectionChanged += value_SelectionChanged;
+                dGV.RowLeave += value_RowLeave;
+                dGV.CellMouseDown += value_CellMouseDown;
             }
         }
     }
@@ -432,17 +432,17 @@ public partial class Assign_Class : UserControl
         [MethodImpl(MethodImplOptions.Synchronized)]
         set
         {
-            EventHandler value2 = ToolStrip_Add_Allow_Click;
+            EventHandler value_Click = ToolStrip_Add_Allow_Click;
             ToolStripMenuItem toolStrip_Add_Allow = _ToolStrip_Add_Allow;
             if (toolStrip_Add_Allow != null)
             {
-                ((ToolStripItem)toolStrip_Add_Allow).Click -= value2;
+                ((ToolStripItem)toolStrip_Add_Allow).Click -= value_Click;
             }
             _ToolStrip_Add_Allow = value;
             toolStrip_Add_Allow = _ToolStrip_Add_Allow;
             if (toolStrip_Add_Allow != null)
             {
-                ((ToolStripItem)toolStrip_Add_Allow).Click += value2;
+                ((ToolStripItem)toolStrip_Add_Allow).Click += value_Click;
             }
         }
     }
@@ -456,17 +456,17 @@ public partial class Assign_Class : UserControl
         [MethodImpl(MethodImplOptions.Synchronized)]
         set
         {
-            EventHandler value2 = ToolStrip_Add_Deny_Click;
+            EventHandler value_Click = ToolStrip_Add_Deny_Click;
             ToolStripMenuItem toolStrip_Add_Deny = _ToolStrip_Add_Deny;
             if (toolStrip_Add_Deny != null)
             {
-                ((ToolStripItem)toolStrip_Add_Deny).Click -= value2;
+                ((ToolStripItem)toolStrip_Add_Deny).Click -= value_Click;
             }
             _ToolStrip_Add_Deny = value;
             toolStrip_Add_Deny = _ToolStrip_Add_Deny;
             if (toolStrip_Add_Deny != null)
             {
-                ((ToolStripItem)toolStrip_Add_Deny).Click += value2;
+                ((ToolStripItem)toolStrip_Add_Deny).Click += value_Click;
             }
         }
     }
@@ -480,17 +480,17 @@ public partial class Assign_Class : UserControl
         [MethodImpl(MethodImplOptions.Synchronized)]
         set
         {
-            EventHandler value2 = Add_GroupBox_VisibleChanged;
+            EventHandler value_VisibleChanged = Add_GroupBox_VisibleChanged;
             GroupBox add_GroupBox = _Add_GroupBox;
             if (add_GroupBox != null)
             {
-                ((Control)add_GroupBox).VisibleChanged -= value2;
+                ((Control)add_GroupBox).VisibleChanged -= value_VisibleChanged;
             }
             _Add_GroupBox = value;
             add_GroupBox = _Add_GroupBox;
             if (add_GroupBox != null)
             {
-                ((Control)add_GroupBox).VisibleChanged += value2;
+                ((Control)add_GroupBox).VisibleChanged += value_VisibleChanged;
             }
         }
     }
@@ -504,17 +504,17 @@ public partial class Assign_Class : UserControl
         [MethodImpl(MethodImplOptions.Synchronized)]
         set
         {
-            EventHandler value2 = Operators_ComboBox_TextChanged;
+            EventHandler value_TextChanged = Operators_ComboBox_TextChanged;
             ComboBox operators_ComboBox = _Operators_ComboBox;
             if (operators_ComboBox != null)
             {
-                ((Control)operators_ComboBox).TextChanged -= value2;
+                ((Control)operators_ComboBox).TextChanged -= value_TextChanged;
             }
             _Operators_ComboBox = value;
             operators_ComboBox = _Operators_ComboBox;
             if (operators_ComboBox != null)
             {
-                ((Control)operators_ComboBox).TextChanged += value2;
+                ((Control)operators_ComboBox).TextChanged += value_TextChanged;
             }
         }
     }
@@ -528,20 +528,20 @@ public partial class Assign_Class : UserControl
         [MethodImpl(MethodImplOptions.Synchronized)]
         set
         {
-            EventHandler value2 = Objects_ComboBox_TextChanged;
-            EventHandler value3 = Objects_ComboBox_SelectedIndexChanged;
+            EventHandler value_TextChanged = Objects_ComboBox_TextChanged;
+            EventHandler value_SelectedIndexChanged = Objects_ComboBox_SelectedIndexChanged;
             ComboBox objects_ComboBox = _Objects_ComboBox;
             if (objects_ComboBox != null)
             {
-                ((Control)objects_ComboBox).TextChanged -= value2;
-                objects_ComboBox.SelectedIndexChanged -= value3;
+                ((Control)objects_ComboBox).TextChanged -= value_TextChanged;
+                objects_ComboBox.SelectedIndexChanged -= value_SelectedIndexChanged;
             }
             _Objects_ComboBox = value;
             objects_ComboBox = _Objects_ComboBox;
             if (objects_ComboBox != null)
             {
-                ((Control)objects_ComboBox).TextChanged += value2;
-                objects_ComboBox.SelectedIndexChanged += value3;
+                ((Control)objects_ComboBox).TextChanged += value_TextChanged;
+                objects_ComboBox.SelectedIndexChanged += value_SelectedIndexChanged;
             }
         }
     }
@@ -555,17 +555,17 @@ public partial class Assign_Class : UserControl
         [MethodImpl(MethodImplOptions.Synchronized)]
         set
         {
-            EventHandler value2 = Allow_Deny_Button_Click;
+            EventHandler value_Click = Allow_Deny_Button_Click;
             Button allow_Deny_Button = _Allow_Deny_Button;
             if (allow_Deny_Button != null)
             {
-                allow_Deny_Button.Click -= value2;
+                allow_Deny_Button.Click -= value_Click;
             }
             _Allow_Deny_Button = value;
             allow_Deny_Button = _Allow_Deny_Button;
             if (allow_Deny_Button != null)
             {
-                allow_Deny_Button.Click += value2;
+                allow_Deny_Button.Click += value_Click;
             }
         }
     }
@@ -579,17 +579,17 @@ public partial class Assign_Class : UserControl
         [MethodImpl(MethodImplOptions.Synchronized)]
         set
         {
-            EventHandler value2 = ADD_Button_Click;
+            EventHandler value_Click = ADD_Button_Click;
             Button aDD_Button = _ADD_Button;
             if (aDD_Button != null)
             {
-                aDD_Button.Click -= value2;
+                aDD_Button.Click -= value_Click;
             }
             _ADD_Button = value;
             aDD_Button = _ADD_Button;
             if (aDD_Button != null)
             {
-                aDD_Button.Click += value2;
+                aDD_Button.Click += value_Click;
             }
         }
     }
@@ -603,21 +603,21 @@ public partial class Assign_Class : UserControl
         [MethodImpl(MethodImplOptions.Synchronized)]
         set
         {
-            EventHandler value2 = Values_ComboBox_TextChanged;
+            EventHandler value_TextChanged = Values_ComboBox_TextChanged;
             ComboBox values_ComboBox = _Values_ComboBox;
             if (values_ComboBox != null)
             {
-                ((Control)values_ComboBox).TextChanged -= value2;
-                values_ComboBox.SelectedIndexChanged -= value2;
+                ((Control)values_ComboBox).TextChanged -= value_TextChanged;
+                values_ComboBox.SelectedIndexChanged -= value_TextChanged;
             }
             _Values_ComboBox = value;
             values_ComboBox = _Values_ComboBox;
             if (values_ComboBox != null)
             {
-                ((Control)values_ComboBox).TextChanged += value2;
+                ((Control)values_ComboBox).TextChanged += value_TextChanged;
                 // Mono raises no TextChanged when a click brings back the text of the entry that
                 // was selected before the text was cleared.
-                values_ComboBox.SelectedIndexChanged += value2;
+                values_ComboBox.SelectedIndexChanged += value_TextChanged;
             }
         }
     }
@@ -644,17 +644,17 @@ public partial class Assign_Class : UserControl
         [MethodImpl(MethodImplOptions.Synchronized)]
         set
         {
-            EventHandler value2 = Cancel_Button_Click;
+            EventHandler value_Click = Cancel_Button_Click;
             Button cancel_Button = _Cancel_Button;
             if (cancel_Button != null)
             {
-                cancel_Button.Click -= value2;
+                cancel_Button.Click -= value_Click;
             }
             _Cancel_Button = value;
             cancel_Button = _Cancel_Button;
             if (cancel_Button != null)
             {
-                cancel_Button.Click += value2;
+                cancel_Button.Click += value_Click;
             }
         }
     }

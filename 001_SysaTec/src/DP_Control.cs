@@ -185,16 +185,16 @@ internal virtual Button Apply_Button
     [MethodImpl(MethodImplOptions.Synchronized)]
     set
     {
-        EventHandler value1 = Apply_Button_Click;
+        EventHandler value_Click = Apply_Button_Click;
         if (_Apply_Button != null)
         {
-            _Apply_Button.Click -= value1;
+            _Apply_Button.Click -= value_Click;
         }
 
         _Apply_Button = value;
         if (_Apply_Button != null)
         {
-            _Apply_Button.Click += value1;
+            _Apply_Button.Click += value_Click;
         }
     }
 }
@@ -210,16 +210,16 @@ internal virtual TextBox DP_TextBox
     [MethodImpl(MethodImplOptions.Synchronized)]
     set
     {
-        EventHandler value1 = DP_TextBox_TextChanged;
+        EventHandler value_TextChanged = DP_TextBox_TextChanged;
         if (_DP_TextBox != null)
         {
-            _DP_TextBox.TextChanged -= value1;
+            _DP_TextBox.TextChanged -= value_TextChanged;
         }
 
         _DP_TextBox = value;
         if (_DP_TextBox != null)
         {
-            _DP_TextBox.TextChanged += value1;
+            _DP_TextBox.TextChanged += value_TextChanged;
         }
     }
 }
@@ -235,16 +235,16 @@ internal virtual LinkLabel LinkLabel1
     [MethodImpl(MethodImplOptions.Synchronized)]
     set
     {
-        LinkLabelLinkClickedEventHandler value1 = LinkLabel1_LinkClicked;
+        LinkLabelLinkClickedEventHandler value_LinkClicked = LinkLabel1_LinkClicked;
         if (_LinkLabel1 != null)
         {
-            _LinkLabel1.LinkClicked -= value1;
+            _LinkLabel1.LinkClicked -= value_LinkClicked;
         }
 
         _LinkLabel1 = value;
         if (_LinkLabel1 != null)
         {
-            _LinkLabel1.LinkClicked += value1;
+            _LinkLabel1.LinkClicked += value_LinkClicked;
         }
     }
 }
@@ -260,16 +260,16 @@ internal virtual PictureBox PictureBox1
     [MethodImpl(MethodImplOptions.Synchronized)]
     set
     {
-        EventHandler value1 = PictureBox1_Click;
+        EventHandler value_Click = PictureBox1_Click;
         if (_PictureBox1 != null)
         {
-            _PictureBox1.Click -= value1;
+            _PictureBox1.Click -= value_Click;
         }
 
         _PictureBox1 = value;
         if (_PictureBox1 != null)
         {
-            _PictureBox1.Click += value1;
+            _PictureBox1.Click += value_Click;
         }
     }
 }

@@ -204,18 +204,18 @@ namespace SysaTec
             [MethodImpl(MethodImplOptions.Synchronized)]
             set
             {
-                EventHandler value1 = Exit_Button_Click;
+                EventHandler value_Click = Exit_Button_Click;
                 var ent = _Exit_Button;
                 if (ent != null)
                 {
-                    ent.Click -= value1;
+                    ent.Click -= value_Click;
                 }
 
                 _Exit_Button = value;
                 ent = _Exit_Button;
                 if (ent != null)
                 {
-                    ent.Click += value1;
+                    ent.Click += value_Click;
                 }
             }
         }
@@ -232,18 +232,18 @@ namespace SysaTec
             [MethodImpl(MethodImplOptions.Synchronized)]
             set
             {
-                EventHandler value1 = Apply_Button_Click;
+                EventHandler value_Click = Apply_Button_Click;
                 var ent = _Apply_Button;
                 if (ent != null)
                 {
-                    ent.Click -= value1;
+                    ent.Click -= value_Click;
                 }
 
                 _Apply_Button = value;
                 ent = _Apply_Button;
                 if (ent != null)
                 {
-                    ent.Click += value1;
+                    ent.Click += value_Click;
                 }
             }
         }
@@ -260,18 +260,18 @@ namespace SysaTec
             [MethodImpl(MethodImplOptions.Synchronized)]
             set
             {
-                EventHandler value1 = System_User_TabControl_SelectedIndexChanged;
+                EventHandler value_SelectedIndexChanged = System_User_TabControl_SelectedIndexChanged;
                 var ent = _System_User_TabControl;
                 if (ent != null)
                 {
-                    ent.SelectedIndexChanged -= value1;
+                    ent.SelectedIndexChanged -= value_SelectedIndexChanged;
                 }
 
                 _System_User_TabControl = value;
                 ent = _System_User_TabControl;
                 if (ent != null)
                 {
-                    ent.SelectedIndexChanged += value1;
+                    ent.SelectedIndexChanged += value_SelectedIndexChanged;
                 }
             }
         }

@@ -1014,19 +1014,19 @@ namespace SysaTec {
             [MethodImpl(MethodImplOptions.Synchronized)]
             set
             {
-                DataGridViewRowsAddedEventHandler value1 = new DataGridViewRowsAddedEventHandler(Affinity_User_DataGridView_RowsAdded);
-                DataGridViewCellMouseEventHandler value2 = new DataGridViewCellMouseEventHandler(Affinity_User_DataGridView_CellContentClick);
+                DataGridViewRowsAddedEventHandler value_RowsAdded = new DataGridViewRowsAddedEventHandler(Affinity_User_DataGridView_RowsAdded);
+                DataGridViewCellMouseEventHandler value_CellMouseDown = new DataGridViewCellMouseEventHandler(Affinity_User_DataGridView_CellContentClick);
                 if (_Affinity_User_DataGridView != null)
                 {
-                    _Affinity_User_DataGridView.RowsAdded -= value1;
-                    _Affinity_User_DataGridView.CellMouseDown -= value2;
+                    _Affinity_User_DataGridView.RowsAdded -= value_RowsAdded;
+                    _Affinity_User_DataGridView.CellMouseDown -= value_CellMouseDown;
                 }
 
                 _Affinity_User_DataGridView = value;
                 if (_Affinity_User_DataGridView != null)
                 {
-                    _Affinity_User_DataGridView.RowsAdded += value1;
-                    _Affinity_User_DataGridView.CellMouseDown += value2;
+                    _Affinity_User_DataGridView.RowsAdded += value_RowsAdded;
+                    _Affinity_User_DataGridView.CellMouseDown += value_CellMouseDown;
                 }
             }
         }
@@ -1111,16 +1111,16 @@ namespace SysaTec {
             [MethodImpl(MethodImplOptions.Synchronized)]
             set
             {
-                EventHandler value1 = new EventHandler(Systems_Find_ToolStripTextBox_TextChanged);
+                EventHandler value_TextChanged = new EventHandler(Systems_Find_ToolStripTextBox_TextChanged);
                 if (_Systems_Find_ToolStripTextBox != null)
                 {
-                    _Systems_Find_ToolStripTextBox.TextChanged -= value1;
+                    _Systems_Find_ToolStripTextBox.TextChanged -= value_TextChanged;
                 }
 
                 _Systems_Find_ToolStripTextBox = value;
                 if (_Systems_Find_ToolStripTextBox != null)
                 {
-                    _Systems_Find_ToolStripTextBox.TextChanged += value1;
+                    _Systems_Find_ToolStripTextBox.TextChanged += value_TextChanged;
                 }
             }
         }
@@ -1138,16 +1138,16 @@ namespace SysaTec {
             [MethodImpl(MethodImplOptions.Synchronized)]
             set
             {
-                EventHandler value1 = new EventHandler(Find_Next_System_ToolStripButton_Click_1);
+                EventHandler value_Click = new EventHandler(Find_Next_System_ToolStripButton_Click_1);
                 if (_Find_Prev_System_ToolStripButton != null)
                 {
-                    _Find_Prev_System_ToolStripButton.Click -= value1;
+                    _Find_Prev_System_ToolStripButton.Click -= value_Click;
                 }
 
                 _Find_Prev_System_ToolStripButton = value;
                 if (_Find_Prev_System_ToolStripButton != null)
                 {
-                    _Find_Prev_System_ToolStripButton.Click += value1;
+                    _Find_Prev_System_ToolStripButton.Click += value_Click;
                 }
             }
         }
@@ -1165,16 +1165,16 @@ namespace SysaTec {
             [MethodImpl(MethodImplOptions.Synchronized)]
             set
             {
-                EventHandler value1 = new EventHandler(Find_Prev_System_ToolStripButton_Click_1);
+                EventHandler value_Click = new EventHandler(Find_Prev_System_ToolStripButton_Click_1);
                 if (_Find_Next_System_ToolStripButton != null)
                 {
-                    _Find_Next_System_ToolStripButton.Click -= value1;
+                    _Find_Next_System_ToolStripButton.Click -= value_Click;
                 }
 
                 _Find_Next_System_ToolStripButton = value;
                 if (_Find_Next_System_ToolStripButton != null)
                 {
-                    _Find_Next_System_ToolStripButton.Click += value1;
+                    _Find_Next_System_ToolStripButton.Click += value_Click;
                 }
             }
         }
@@ -1204,16 +1204,16 @@ namespace SysaTec {
             [MethodImpl(MethodImplOptions.Synchronized)]
             set
             {
-                EventHandler value1 = new EventHandler(ToolStrip_Refresh_Button_Click);
+                EventHandler value_Click = new EventHandler(ToolStrip_Refresh_Button_Click);
                 if (_ToolStrip_Refresh_Button != null)
                 {
-                    _ToolStrip_Refresh_Button.Click -= value1;
+                    _ToolStrip_Refresh_Button.Click -= value_Click;
                 }
 
                 _ToolStrip_Refresh_Button = value;
                 if (_ToolStrip_Refresh_Button != null)
                 {
-                    _ToolStrip_Refresh_Button.Click += value1;
+                    _ToolStrip_Refresh_Button.Click += value_Click;
                 }
             }
         }
@@ -1245,22 +1245,22 @@ namespace SysaTec {
             [MethodImpl(MethodImplOptions.Synchronized)]
             set
             {
-                DataGridViewColumnEventHandler value1 = new DataGridViewColumnEventHandler(SystemsDataGridView_ColumnDisplayIndexChanged);
-                DataGridViewCellMouseEventHandler value2 = new DataGridViewCellMouseEventHandler(the_DataGridView_CellContentClick);
-                PaintEventHandler value3 = new PaintEventHandler(The_DataGridView_Paint);
+                DataGridViewColumnEventHandler value_ColumnDisplayIndexChanged = new DataGridViewColumnEventHandler(SystemsDataGridView_ColumnDisplayIndexChanged);
+                DataGridViewCellMouseEventHandler value_CellMouseDown = new DataGridViewCellMouseEventHandler(the_DataGridView_CellContentClick);
+                PaintEventHandler value_Paint = new PaintEventHandler(The_DataGridView_Paint);
                 if (_The_DataGridView != null)
                 {
-                    _The_DataGridView.ColumnDisplayIndexChanged -= value1;
-                    _The_DataGridView.CellMouseDown -= value2;
-                    _The_DataGridView.Paint -= value3;
+                    _The_DataGridView.ColumnDisplayIndexChanged -= value_ColumnDisplayIndexChanged;
+                    _The_DataGridView.CellMouseDown -= value_CellMouseDown;
+                    _The_DataGridView.Paint -= value_Paint;
                 }
 
                 _The_DataGridView = value;
                 if (_The_DataGridView != null)
                 {
-                    _The_DataGridView.ColumnDisplayIndexChanged += value1;
-                    _The_DataGridView.CellMouseDown += value2;
-                    _The_DataGridView.Paint += value3;
+                    _The_DataGridView.ColumnDisplayIndexChanged += value_ColumnDisplayIndexChanged;
+                    _The_DataGridView.CellMouseDown += value_CellMouseDown;
+                    _The_DataGridView.Paint += value_Paint;
                 }
             }
         }
@@ -1332,16 +1332,16 @@ namespace SysaTec {
             [MethodImpl(MethodImplOptions.Synchronized)]
             set
             {
-                EventHandler value1 = new EventHandler(User_Afinity_Add_Button_Click);
+                EventHandler value_Click = new EventHandler(User_Afinity_Add_Button_Click);
                 if (_User_Afinity_Add_Button != null)
                 {
-                    _User_Afinity_Add_Button.Click -= value1;
+                    _User_Afinity_Add_Button.Click -= value_Click;
                 }
 
                 _User_Afinity_Add_Button = value;
                 if (_User_Afinity_Add_Button != null)
                 {
-                    _User_Afinity_Add_Button.Click += value1;
+                    _User_Afinity_Add_Button.Click += value_Click;
                 }
             }
         }
@@ -1595,16 +1595,16 @@ namespace SysaTec {
             [MethodImpl(MethodImplOptions.Synchronized)]
             set
             {
-                EventHandler value1 = new EventHandler(ToolStripButton27_Click);
+                EventHandler value_Click = new EventHandler(ToolStripButton27_Click);
                 if (_ToolStripButton27 != null)
                 {
-                    _ToolStripButton27.Click -= value1;
+                    _ToolStripButton27.Click -= value_Click;
                 }
 
                 _ToolStripButton27 = value;
                 if (_ToolStripButton27 != null)
                 {
-                    _ToolStripButton27.Click += value1;
+                    _ToolStripButton27.Click += value_Click;
                 }
             }
         }
@@ -1942,16 +1942,16 @@ namespace SysaTec {
             [MethodImpl(MethodImplOptions.Synchronized)]
             set
             {
-                EventHandler value1 = new EventHandler(ToolStripButton11_Click);
+                EventHandler value_Click = new EventHandler(ToolStripButton11_Click);
                 if (_Excel_Button != null)
                 {
-                    _Excel_Button.Click -= value1;
+                    _Excel_Button.Click -= value_Click;
                 }
 
                 _Excel_Button = value;
                 if (_Excel_Button != null)
                 {
-                    _Excel_Button.Click += value1;
+                    _Excel_Button.Click += value_Click;
                 }
             }
         }

@@ -143,15 +143,15 @@ namespace SysaTec
 				// Assigning the button in InitializeComponent is what hooks its Click handler. The
 				// old control is unhooked first, so a replaced button never fires the handler
 				// twice.
-				EventHandler val1 = Cancel_Button_Click;
+				EventHandler value_Click = Cancel_Button_Click;
 				if (_Cancel_Button != null)
 				{
-					_Cancel_Button.Click -= val1;
+					_Cancel_Button.Click -= value_Click;
 				}
 				_Cancel_Button = value;
 				if (_Cancel_Button != null)
 				{
-					_Cancel_Button.Click += val1;
+					_Cancel_Button.Click += value_Click;
 				}
 			}
 		}
@@ -169,15 +169,15 @@ namespace SysaTec
 			[MethodImpl(MethodImplOptions.Synchronized)]
 			set
 			{
-				EventHandler val1 = Current_Item_Button_Click;
+				EventHandler value_Click = Current_Item_Button_Click;
 				if (_Current_Item_Button != null)
 				{
-					_Current_Item_Button.Click -= val1;
+					_Current_Item_Button.Click -= value_Click;
 				}
 				_Current_Item_Button = value;
 				if (_Current_Item_Button != null)
 				{
-					_Current_Item_Button.Click += val1;
+					_Current_Item_Button.Click += value_Click;
 				}
 			}
 		}
@@ -212,15 +212,15 @@ namespace SysaTec
 			[MethodImpl(MethodImplOptions.Synchronized)]
 			set
 			{
-				EventHandler val1 = Whole_Task_Button_Click;
+				EventHandler value_Click = Whole_Task_Button_Click;
 				if (_Whole_Task_Button != null)
 				{
-					_Whole_Task_Button.Click -= val1;
+					_Whole_Task_Button.Click -= value_Click;
 				}
 				_Whole_Task_Button = value;
 				if (_Whole_Task_Button != null)
 				{
-					_Whole_Task_Button.Click += val1;
+					_Whole_Task_Button.Click += value_Click;
 				}
 			}
 		}
@@ -238,15 +238,15 @@ namespace SysaTec
 			[MethodImpl(MethodImplOptions.Synchronized)]
 			set
 			{
-				EventHandler val1 = Current_And_Subsequent_Button_Click;
+				EventHandler value_Click = Current_And_Subsequent_Button_Click;
 				if (_Current_And_Subsequent_Button != null)
 				{
-					_Current_And_Subsequent_Button.Click -= val1;
+					_Current_And_Subsequent_Button.Click -= value_Click;
 				}
 				_Current_And_Subsequent_Button = value;
 				if (_Current_And_Subsequent_Button != null)
 				{
-					_Current_And_Subsequent_Button.Click += val1;
+					_Current_And_Subsequent_Button.Click += value_Click;
 				}
 			}
 		}

@@ -2073,18 +2073,18 @@ namespace SysaTec
         private void Apply_Button_Click(System.Object sender, System.EventArgs e)
         {
             string The_User_Flag = "";
-            string value = null;
-            string value2 = null;
+            string First_Checked_Index = null;
+            string Last_Unchecked_Index = null;
             string The_User = null;
             foreach (ListViewItem X_Item in Task_Items_ListView.Items)
             {
                 if (X_Item.Checked)
                 {
-                    if (Operators.CompareString(value, null, true) == 0)
+                    if (Operators.CompareString(First_Checked_Index, null, true) == 0)
                     {
                         // Takes the hidden index of the first checked row. Because checks always
                         // run from one row to the end, this is the point the redeploy starts from.
-                        value = X_Item.SubItems[3].Text;
+                        First_Checked_Index = X_Item.SubItems[3].Text;
                     }
 
                     X_Item.SubItems[2].Text = "Redeploy Scheduled";
@@ -2093,21 +2093,21 @@ namespace SysaTec
                 {
                     // Keeps overwriting, so it ends as the index of the last unchecked row. That
                     // row sits just above the first checked one: with rows 1 to 4 and rows 3 and 4
-                    // checked, value is "3" and value2 is "2".
-                    value2 = X_Item.SubItems[3].Text;
+                    // checked, First_Checked_Index is "3" and Last_Unchecked_Index is "2".
+                    Last_Unchecked_Index = X_Item.SubItems[3].Text;
                 }
             }
 
             // CompareString treats null and "" as equal. So either an unset value or an empty
             // index text falls back to "0".
-            if (Operators.CompareString(value, null, true) == 0)
+            if (Operators.CompareString(First_Checked_Index, null, true) == 0)
             {
-                value = "0";
+                First_Checked_Index = "0";
             }
 
-            if (Operators.CompareString(value2, null, true) == 0)
+            if (Operators.CompareString(Last_Unchecked_Index, null, true) == 0)
             {
-                value2 = "0";
+                Last_Unchecked_Index = "0";
             }
 
             // User entries carry a "  @ ..." suffix, and the name is the trimmed text before '@'.
@@ -2129,7 +2129,7 @@ namespace SysaTec
                 case Redeploy_Modes.Global_Mode:
                     {
                         // Global redeploy
-                        Save_Data.Redeploy_Task_From_Value(Is_System, Select_Task.Text, value);
+                        Save_Data.Redeploy_Task_From_Value(Is_System, Select_Task.Text, First_Checked_Index);
                         break;
                     }
 
@@ -2145,7 +2145,7 @@ namespace SysaTec
                             else
                             {
                                 // One Task
-                                Save_Data.Save_Task_Items_Redeployment(Is_System, Target, The_User, Select_Task.Text, value2);
+                                Save_Data.Save_Task_Items_Redeployment(Is_System, Target, The_User, Select_Task.Text, Last_Unchecked_Index);
                             }
                         }
 

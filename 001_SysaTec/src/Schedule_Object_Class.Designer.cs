@@ -52,16 +52,16 @@ namespace SysaTec
             [MethodImpl(MethodImplOptions.Synchronized)]
             set
             {
-                EventHandler value1 = Sch_Obj_Add_ToolStripMenuItem_Click;
+                EventHandler value_Click = Sch_Obj_Add_ToolStripMenuItem_Click;
                 if (_Sch_Obj_Add_ToolStripMenuItem != null)
                 {
-                    _Sch_Obj_Add_ToolStripMenuItem.Click -= value1;
+                    _Sch_Obj_Add_ToolStripMenuItem.Click -= value_Click;
                 }
 
                 _Sch_Obj_Add_ToolStripMenuItem = value;
                 if (_Sch_Obj_Add_ToolStripMenuItem != null)
                 {
-                    _Sch_Obj_Add_ToolStripMenuItem.Click += value1;
+                    _Sch_Obj_Add_ToolStripMenuItem.Click += value_Click;
                 }
             }
         }
@@ -76,16 +76,16 @@ namespace SysaTec
             [MethodImpl(MethodImplOptions.Synchronized)]
             set
             {
-                EventHandler value1 = Sch_Obj_Details_ToolStripMenuItem_Click;
+                EventHandler value_Click = Sch_Obj_Details_ToolStripMenuItem_Click;
                 if (_Sch_Obj_Details_ToolStripMenuItem != null)
                 {
-                    _Sch_Obj_Details_ToolStripMenuItem.Click -= value1;
+                    _Sch_Obj_Details_ToolStripMenuItem.Click -= value_Click;
                 }
 
                 _Sch_Obj_Details_ToolStripMenuItem = value;
                 if (_Sch_Obj_Details_ToolStripMenuItem != null)
                 {
-                    _Sch_Obj_Details_ToolStripMenuItem.Click += value1;
+                    _Sch_Obj_Details_ToolStripMenuItem.Click += value_Click;
                 }
             }
         }
@@ -100,16 +100,16 @@ namespace SysaTec
             [MethodImpl(MethodImplOptions.Synchronized)]
             set
             {
-                EventHandler value1 = Sch_Obj_Delete_ToolStripMenuItem_Click;
+                EventHandler value_Click = Sch_Obj_Delete_ToolStripMenuItem_Click;
                 if (_Sch_Obj_Delete_ToolStripMenuItem != null)
                 {
-                    _Sch_Obj_Delete_ToolStripMenuItem.Click -= value1;
+                    _Sch_Obj_Delete_ToolStripMenuItem.Click -= value_Click;
                 }
 
                 _Sch_Obj_Delete_ToolStripMenuItem = value;
                 if (_Sch_Obj_Delete_ToolStripMenuItem != null)
                 {
-                    _Sch_Obj_Delete_ToolStripMenuItem.Click += value1;
+                    _Sch_Obj_Delete_ToolStripMenuItem.Click += value_Click;
                 }
             }
         }
@@ -138,16 +138,16 @@ namespace SysaTec
             [MethodImpl(MethodImplOptions.Synchronized)]
             set
             {
-                EventHandler value1 = Sch_Obj_Add_Click;
+                EventHandler value_Click = Sch_Obj_Add_Click;
                 if (_Sch_Obj_Add != null)
                 {
-                    _Sch_Obj_Add.Click -= value1;
+                    _Sch_Obj_Add.Click -= value_Click;
                 }
 
                 _Sch_Obj_Add = value;
                 if (_Sch_Obj_Add != null)
                 {
-                    _Sch_Obj_Add.Click += value1;
+                    _Sch_Obj_Add.Click += value_Click;
                 }
             }
         }
@@ -162,16 +162,16 @@ namespace SysaTec
             [MethodImpl(MethodImplOptions.Synchronized)]
             set
             {
-                EventHandler value1 = Sch_Obj_Details_Click;
+                EventHandler value_Click = Sch_Obj_Details_Click;
                 if (_Sch_Obj_Details != null)
                 {
-                    _Sch_Obj_Details.Click -= value1;
+                    _Sch_Obj_Details.Click -= value_Click;
                 }
 
                 _Sch_Obj_Details = value;
                 if (_Sch_Obj_Details != null)
                 {
-                    _Sch_Obj_Details.Click += value1;
+                    _Sch_Obj_Details.Click += value_Click;
                 }
             }
         }
@@ -186,16 +186,16 @@ namespace SysaTec
             [MethodImpl(MethodImplOptions.Synchronized)]
             set
             {
-                EventHandler value1 = Sch_Obj_Delete_Click;
+                EventHandler value_Click = Sch_Obj_Delete_Click;
                 if (_Sch_Obj_Delete != null)
                 {
-                    _Sch_Obj_Delete.Click -= value1;
+                    _Sch_Obj_Delete.Click -= value_Click;
                 }
 
                 _Sch_Obj_Delete = value;
                 if (_Sch_Obj_Delete != null)
                 {
-                    _Sch_Obj_Delete.Click += value1;
+                    _Sch_Obj_Delete.Click += value_Click;
                 }
             }
         }
@@ -210,22 +210,22 @@ namespace SysaTec
             [MethodImpl(MethodImplOptions.Synchronized)]
             set
             {
-                var value1 = new EventHandler(System_Schedule_Obj_ListView_Resize);
-                var value2 = new EventHandler(Schedule_Obj_ListView_DoubleClick);
-                var value3 = new EventHandler(Schedule_Obj_ListView_SelectedIndexChanged);
+                var value_SizeChanged = new EventHandler(System_Schedule_Obj_ListView_Resize);
+                var value_DoubleClick = new EventHandler(Schedule_Obj_ListView_DoubleClick);
+                var value_SelectedIndexChanged = new EventHandler(Schedule_Obj_ListView_SelectedIndexChanged);
                 if (_Schedule_Obj_ListView != null)
                 {
-                    _Schedule_Obj_ListView.SizeChanged -= value1;
-                    _Schedule_Obj_ListView.DoubleClick -= value2;
-                    _Schedule_Obj_ListView.SelectedIndexChanged -= value3;
+                    _Schedule_Obj_ListView.SizeChanged -= value_SizeChanged;
+                    _Schedule_Obj_ListView.DoubleClick -= value_DoubleClick;
+                    _Schedule_Obj_ListView.SelectedIndexChanged -= value_SelectedIndexChanged;
                 }
 
                 _Schedule_Obj_ListView = value;
                 if (_Schedule_Obj_ListView != null)
                 {
-                    _Schedule_Obj_ListView.SizeChanged += value1;
-                    _Schedule_Obj_ListView.DoubleClick += value2;
-                    _Schedule_Obj_ListView.SelectedIndexChanged += value3;
+                    _Schedule_Obj_ListView.SizeChanged += value_SizeChanged;
+                    _Schedule_Obj_ListView.DoubleClick += value_DoubleClick;
+                    _Schedule_Obj_ListView.SelectedIndexChanged += value_SelectedIndexChanged;
                 }
             }
         }
