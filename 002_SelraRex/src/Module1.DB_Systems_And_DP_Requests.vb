@@ -385,9 +385,6 @@ Partial Public Module Module1
 
         Try
 
-            System.Net.ServicePointManager.ServerCertificateValidationCallback = _
-                New RemoteCertificateValidationCallback(AddressOf AcceptAllCertifications)
-
             System.Net.ServicePointManager.SecurityProtocol = System.Net.SecurityProtocolType.Tls
 
             Dim MachineName As String = System.Environment.MachineName
@@ -403,6 +400,8 @@ Partial Public Module Module1
 
             'Create the HTTP request object to the Web server and "POST" data to the .aspx file.
             Dim request As System.Net.HttpWebRequest = FileWebRequest.Create(URL)
+            ' Only this request accepts any server certificate, the one that fetches the trust.
+            request.ServerCertificateValidationCallback = New RemoteCertificateValidationCallback(AddressOf AcceptAllCertifications)
 
             request.Credentials = System.Net.CredentialCache.DefaultCredentials
             request.AuthenticationLevel = AuthenticationLevel.MutualAuthRequired
@@ -445,6 +444,7 @@ Partial Public Module Module1
                 Try
                     rootStore.Add(The_DP_Cert)
                     Log("Import CA Root certificate OK")
+                    DP_CAReq = True
                 Catch excp As Exception
                     Log("Import CA Root certificate Error: " & excp.Message)
                     DP_CAReq = False
@@ -466,10 +466,6 @@ Partial Public Module Module1
             Log("Request CA Root certificate Error: " & exp.Message)
             Exit Function
 
-        Finally
-
-            DP_CAReq = True
-
         End Try
 
 
@@ -488,9 +484,6 @@ Partial Public Module Module1
 
         Try
 
-            System.Net.ServicePointManager.ServerCertificateValidationCallback = _
-              New RemoteCertificateValidationCallback(AddressOf AcceptAllCertifications)
-
             System.Net.ServicePointManager.SecurityProtocol = System.Net.SecurityProtocolType.Tls
 
             Dim MachineName As String = System.Environment.MachineName
@@ -507,6 +500,8 @@ Partial Public Module Module1
 
             'Create the HTTP request object to the Web server and "POST" data to the .aspx file.
             Dim request As System.Net.HttpWebRequest = FileWebRequest.Create(URL)
+            ' Only this request accepts any server certificate, the one that fetches the trust.
+            request.ServerCertificateValidationCallback = New RemoteCertificateValidationCallback(AddressOf AcceptAllCertifications)
 
             request.Credentials = System.Net.CredentialCache.DefaultCredentials
             request.AuthenticationLevel = AuthenticationLevel.MutualAuthRequired
@@ -550,6 +545,7 @@ Partial Public Module Module1
                 Try
                     certStore.Add(the_Client_Cert)
                     Log("Import client certificate OK")
+                    DP_CertReq = True
                 Catch excp As Exception
                     Log("Import client certificate Error: " & excp.Message)
                     DP_CertReq = False
@@ -571,10 +567,6 @@ Partial Public Module Module1
             DP_CertReq = False
             Log("Request client certificate Error: " & exp.Message)
             Exit Function
-
-        Finally
-
-            DP_CertReq = True
 
         End Try
 
@@ -632,13 +624,14 @@ Partial Public Module Module1
             Dim FileBuffer(16345) As Byte
             Dim BytesRead As Integer
 
-            Dim fileStream As New FileStream(Temp_Path & "\" & "PayLoad.Zip", IO.FileMode.Create, IO.FileAccess.Write, FileShare.None)
-            BytesRead = Stream.Read(FileBuffer, 0, FileBuffer.Length)
-            Do While BytesRead > 0
-                fileStream.Write(FileBuffer, 0, BytesRead)
+            Using fileStream As New FileStream(Temp_Path & "\" & "PayLoad.Zip", IO.FileMode.Create, IO.FileAccess.Write, FileShare.None)
                 BytesRead = Stream.Read(FileBuffer, 0, FileBuffer.Length)
-            Loop
-            fileStream.Close()
+                Do While BytesRead > 0
+                    fileStream.Write(FileBuffer, 0, BytesRead)
+                    BytesRead = Stream.Read(FileBuffer, 0, FileBuffer.Length)
+                Loop
+                fileStream.Close()
+            End Using
 
 
             'Unzip File

@@ -82,6 +82,16 @@ Public Class RulesTests
     End Sub
 
     <Fact>
+    Public Sub A_CA_request_that_fails_reports_False()
+        DP_URL = "http://127.0.0.1"
+        Try
+            Assert.False(DP_CAReq())
+        Finally
+            DP_URL = ""
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub Tasks_are_read_per_item_from_the_status_file()
         Environment.SetEnvironmentVariable("ProgramFiles", Root & "/pf")
         Directory.CreateDirectory(Root & "/pf/solmeren-deploy/Temp")
