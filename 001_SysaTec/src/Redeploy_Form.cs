@@ -2009,7 +2009,7 @@ namespace SysaTec
                         IDeploy = IDeploy + 1;
                 }
 
-                if (IDeploy == 0)
+                if (IDeploy != 0)
                 {
                     XItem.SubItems.Add("Deploy OK   " + IDeploy + "/" + The_Targets.Count);
                 }
