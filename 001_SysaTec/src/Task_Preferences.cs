@@ -356,13 +356,22 @@ namespace SysaTec
             Delete_Button.Enabled = false;
             switch (The_Content)
             {
+                case Content_Types.SMTP:
+                    {
+                        Text = "SOLMEREN-Deploy    SMTP Properties";
+                        Header_Label.Text = "SMTP Properties";
+                        SubHeader_Label.Text = "\rMail server properties\rDefiens how notification mails are to be send from clients";
+                        System_Info_Content = new SMTP_Control();
+                        User_Info_Content = new SMTP_Control();
+                        break;
+                    }
+
                 case Content_Types.eMail:
                     {
                         Text = "SOLMEREN-Deploy    eMail setup";
                         Header_Label.Text = "eMail settings";
                         SubHeader_Label.Text = "Define when clients must send notification eMails" + "\r " + "";
                         // Each tab gets its own instance, because a control has only one Parent.
-                        // SMTP has no case here; it leaves both content fields null.
                         System_Info_Content = new Mail_Control();
                         User_Info_Content = new Mail_Control();
                         break;
