@@ -866,9 +866,10 @@ namespace SysaTec
                     {
                         All_DW_CheckBox.Enabled = true;
                         // If All was checked, this runs the All handler. That handler sets every
-                        // day box Checked and re-enters this method once per day. The two lines
-                        // below run only after that cascade has finished.
+                        // day box Checked and re-enters this method once per day, so this day is
+                        // unchecked again after that cascade has finished.
                         All_DW_CheckBox.CheckState = CheckState.Unchecked;
+                        Day_DW_CheckBox.CheckState = CheckState.Unchecked;
                         Day_DW_Start_Time.Enabled = false;
                         Day_DW_End_Time.Enabled = false;
 
