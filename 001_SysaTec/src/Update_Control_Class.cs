@@ -637,8 +637,8 @@ namespace SysaTec
         /// <summary>
         /// Reads Update_Type, Update_Source and Update_Age from Metadata. It then sets the
         /// checkboxes, trackbar and label, and builds DataSet_Text from them. Setting Checked here
-        /// fires the CheckedChanged handlers, which can re-check a box while the two boxes of a
-        /// pair are both briefly false.
+        /// fires the CheckedChanged handlers, which re-check a box when both boxes of a pair are
+        /// false, so each pair's box is checked before the other one is cleared.
         /// </summary>
         public bool DB_Get_Data() // ----------------------------------------------------------  SQL database data READ  -----------------------------------------------------
         {
@@ -702,8 +702,8 @@ namespace SysaTec
 
                     case 2:
                         {
-                            Update_Type_SoftWare_CheckBox.Checked = false;
                             Update_Type_Drivers_CheckBox.Checked = true;
+                            Update_Type_SoftWare_CheckBox.Checked = false;
                             DataSet_Text += "Update Type: Drivers   ";
                             break;
                         }
@@ -730,8 +730,8 @@ namespace SysaTec
 
                     case 2:
                         {
-                            Update_Source_MS_CheckBox.Checked = false;
                             Update_Source_WSUS_CheckBox.Checked = true;
+                            Update_Source_MS_CheckBox.Checked = false;
                             DataSet_Text += "Update Source: WSUS   ";
                             break;
                         }
