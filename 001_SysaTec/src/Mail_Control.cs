@@ -697,8 +697,9 @@ public partial class Mail_Control
             eMail.Body = The_Msg;
 
             // The port is fixed at 25, and credentials are set even when user name and password
-            // are empty.
+            // are empty. With a user name they are sent only after STARTTLS.
             System.Net.Mail.SmtpClient SmtpServer = new System.Net.Mail.SmtpClient(The_SMTP_Server, 25);
+            SmtpServer.EnableSsl = The_SMTP_UserName != "";
 
             SmtpServer.Credentials = new System.Net.NetworkCredential(The_SMTP_UserName, The_SMTP_Password);
 
