@@ -39,21 +39,27 @@ namespace SysaTec
             Status_Label.Text = "";
             if (Module1.SQL_Data_OK == true)
             {
-                // The control stays disabled with the wait cursor until the fill returns.
+                // The control stays disabled with the wait cursor until the fill returns or throws.
                 Cursor = Cursors.WaitCursor;
                 Enabled = false;
-                // From here on the control uses the deploy form's adapter, so the later reload
-                // goes through it as well.
-                ManufacturersTableAdapter = MyProject.Forms.SOLMEREN_Deploy_Form.ManufacturersTableAdapter;
-                // Mono's DataGridView puts each row the Fill adds after its new-row line, which
-                // then hides the rows and adds an empty one; the line is off during the Fill.
-                The_DataGridView.AllowUserToAddRows = false;
-                ManufacturersTableAdapter.Fill(Asset_Dataset.Manufacturers);
-                The_DataGridView.AllowUserToAddRows = true;
-                The_DataGridView.Refresh();
-                The_DataGridView.Update();
-                Cursor = Cursors.Default;
-                Enabled = true;
+                try
+                {
+                    // From here on the control uses the deploy form's adapter, so the later reload
+                    // goes through it as well.
+                    ManufacturersTableAdapter = MyProject.Forms.SOLMEREN_Deploy_Form.ManufacturersTableAdapter;
+                    // Mono's DataGridView puts each row the Fill adds after its new-row line, which
+                    // then hides the rows and adds an empty one; the line is off during the Fill.
+                    The_DataGridView.AllowUserToAddRows = false;
+                    ManufacturersTableAdapter.Fill(Asset_Dataset.Manufacturers);
+                    The_DataGridView.AllowUserToAddRows = true;
+                    The_DataGridView.Refresh();
+                    The_DataGridView.Update();
+                }
+                finally
+                {
+                    Cursor = Cursors.Default;
+                    Enabled = true;
+                }
             }
             else
             {

@@ -886,12 +886,18 @@ namespace SysaTec
 				// The control is disabled while Systems is filled so the user cannot change the
 				// selection mid-fill.
 				this.Enabled = false; // grey out
-				// Replaces this control's own Systems adapter with the main form's instance before
-				// filling.
-				this.SystemsTableAdapter = My.MyProject.Forms.SOLMEREN_Deploy_Form.SystemsTableAdapter;
-				this.SystemsTableAdapter.Fill(Asset_Dataset.Systems);
-				this.Cursor = Cursors.Default;
-				this.Enabled = true;
+				try
+				{
+					// Replaces this control's own Systems adapter with the main form's instance before
+					// filling.
+					this.SystemsTableAdapter = My.MyProject.Forms.SOLMEREN_Deploy_Form.SystemsTableAdapter;
+					this.SystemsTableAdapter.Fill(Asset_Dataset.Systems);
+				}
+				finally
+				{
+					this.Cursor = Cursors.Default;
+					this.Enabled = true;
+				}
 			}
 			else
 			{

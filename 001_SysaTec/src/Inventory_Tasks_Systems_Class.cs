@@ -58,12 +58,18 @@ namespace SysaTec
             {
                 Cursor = Cursors.WaitCursor;
                 Enabled = false;
-                // This uses the main form's TasksTableAdapter, which Delete_Button_Click also uses
-                // to refill the task list.
-                TasksTableAdapter = My.MyProject.Forms.SOLMEREN_Deploy_Form.TasksTableAdapter;
-                TasksTableAdapter.Fill(Asset_Dataset.Tasks);
-                Cursor = Cursors.Default;
-                Enabled = true;
+                try
+                {
+                    // This uses the main form's TasksTableAdapter, which Delete_Button_Click also uses
+                    // to refill the task list.
+                    TasksTableAdapter = My.MyProject.Forms.SOLMEREN_Deploy_Form.TasksTableAdapter;
+                    TasksTableAdapter.Fill(Asset_Dataset.Tasks);
+                }
+                finally
+                {
+                    Cursor = Cursors.Default;
+                    Enabled = true;
+                }
             }
             else
             {

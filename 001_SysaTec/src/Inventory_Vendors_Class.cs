@@ -2123,26 +2123,32 @@ namespace SysaTec
             if (Module1.SQL_Data_OK)
             {
                 // The wait cursor and disabled control block input while Fill runs on the UI
-                // thread. Both are restored only on the success path below.
+                // thread. Both are restored in the finally below, also when Fill throws.
                 Cursor = System.Windows.Forms.Cursors.WaitCursor;
                 Enabled = false;
-                // This swaps the designer-created adapter for the deploy form's adapter, so loads
-                // here use that form's adapter. The refresh button later uses whichever adapter
-                // this property holds. If SQL_Data_OK was false, that is still the designer one.
-                VendorsTableAdapter = My.MyProject.Forms.SOLMEREN_Deploy_Form.VendorsTableAdapter;
-                // Loads the Vendors table. The grid and every bound text box follow through
-                // VendorsBindingSource, which points at this table. Mono's DataGridView puts each
-                // row the Fill adds after its new-row line, which then hides the rows and adds an
-                // empty one; the line is off during the Fill.
-                The_DataGridView.AllowUserToAddRows = false;
-                VendorsTableAdapter.Fill(Asset_Dataset.Vendors);
-                The_DataGridView.AllowUserToAddRows = true;
-                // Refresh invalidates the grid and Update paints it at once, so the rows appear
-                // before the cursor and input come back.
-                The_DataGridView.Refresh();
-                The_DataGridView.Update();
-                Cursor = System.Windows.Forms.Cursors.Default;
-                Enabled = true;
+                try
+                {
+                    // This swaps the designer-created adapter for the deploy form's adapter, so loads
+                    // here use that form's adapter. The refresh button later uses whichever adapter
+                    // this property holds. If SQL_Data_OK was false, that is still the designer one.
+                    VendorsTableAdapter = My.MyProject.Forms.SOLMEREN_Deploy_Form.VendorsTableAdapter;
+                    // Loads the Vendors table. The grid and every bound text box follow through
+                    // VendorsBindingSource, which points at this table. Mono's DataGridView puts each
+                    // row the Fill adds after its new-row line, which then hides the rows and adds an
+                    // empty one; the line is off during the Fill.
+                    The_DataGridView.AllowUserToAddRows = false;
+                    VendorsTableAdapter.Fill(Asset_Dataset.Vendors);
+                    The_DataGridView.AllowUserToAddRows = true;
+                    // Refresh invalidates the grid and Update paints it at once, so the rows appear
+                    // before the cursor and input come back.
+                    The_DataGridView.Refresh();
+                    The_DataGridView.Update();
+                }
+                finally
+                {
+                    Cursor = System.Windows.Forms.Cursors.Default;
+                    Enabled = true;
+                }
                 // Returns early so the "not found" message below is only shown when SQL_Data_OK is
                 // false.
                 return;
