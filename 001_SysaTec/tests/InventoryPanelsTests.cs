@@ -392,6 +392,12 @@ namespace SysaTec.Tests
             Assert.Equal("Data save OK", Filter.Status_Label.Text);
             var Again = new Update_Control_Class();
             Assert.Equal("DataFilter used:    Update Type: Software, Drivers   Update Source: MS Update   Data max age: Forever", Again.DataSet_Text);
+            Again.Update_Type_SoftWare_CheckBox.Checked = false;
+            Again.Update_Source_WSUS_CheckBox.Checked = true;
+            Again.Update_Source_MS_CheckBox.Checked = false;
+            Again.Apply_Button.PerformClick();
+            var Drivers_From_WSUS = new Update_Control_Class();
+            Assert.Equal(new[] { false, true, false, true }, new[] { Drivers_From_WSUS.Update_Type_SoftWare_CheckBox.Checked, Drivers_From_WSUS.Update_Type_Drivers_CheckBox.Checked, Drivers_From_WSUS.Update_Source_MS_CheckBox.Checked, Drivers_From_WSUS.Update_Source_WSUS_CheckBox.Checked });
         }
     }
 }

@@ -227,8 +227,8 @@ namespace SysaTec.Tests
         [Fact]
         public void Client_Actions_Redeploy_Copy_Paste_Blacklist_And_Show_The_Log()
         {
-            var Main = Open_Main(Alpha_Task + "100_Include_PC_ComputerName=PC01\r\n");
-            File.WriteAllText(Share + "/Status/PC01/System.Ini", "[Tasks]\r\nAlpha=1000000\r\n");
+            var Main = Open_Main(Alpha_Task + "_SubTask_Name_1000001=One\r\n_SubTask_Name_1000002=Two\r\n100_Include_PC_ComputerName=PC01\r\n");
+            File.WriteAllText(Share + "/Status/PC01/System.Ini", "[Tasks]\r\nAlpha=1000001\r\n");
             File.WriteAllText(Share + "/Status/PC01/System.Log", "Alpha started\r\nAlpha done\r\n");
             File.WriteAllText(Share + "/Status/PC01/User_alice.Log", "alice logged on\r\n");
             try
@@ -247,6 +247,9 @@ namespace SysaTec.Tests
                 Panel.Client_ToolStrip_Redeploy_Button.PerformClick();
                 var Redeploy = Open_Form<Redeploy_Form>();
                 Assert.StartsWith("*** ALL Tasks ***", Redeploy.Select_Task.Text);
+                Redeploy.Select_Task.SelectedIndex = Redeploy.Select_Task.Items.IndexOf("Alpha");
+                Assert.Equal(new[] { "Deploy OK   1/1", "Deploy Scheduled" }, Redeploy.Task_Items_ListView.Items.Cast<ListViewItem>().Select(Item => Item.SubItems[2].Text));
+                Redeploy.Select_Task.SelectedIndex = 0;
                 Redeploy.Task_Items_ListView.Items[0].Checked = true;
                 Redeploy.Apply_Button.PerformClick();
                 Assert.Equal("", Ini("Tasks", "Alpha", @"\Status\PC01\System.Ini"));
@@ -307,6 +310,54 @@ namespace SysaTec.Tests
             Application.DoEvents();
         }
 
+        /// <summary>
+        /// What a client sends to an SMTP server on 127.0.0.1:25 that offers AUTH PLAIN and no
+        /// STARTTLS, while Send runs.
+        /// </summary>
+        private static string Smtp_Session(Action Send)
+        {
+            var Listener = new System.Net.Sockets.TcpListener(System.Net.IPAddress.Loopback, 25);
+            Listener.Start();
+            var Received = new System.Text.StringBuilder();
+            var Server = new System.Threading.Thread(() =>
+            {
+                // The client may hang up at any step, or not come; what it sent until then is kept.
+                try
+                {
+                    using (var Client = Listener.AcceptTcpClient())
+                    using (var Reader = new StreamReader(Client.GetStream()))
+                    using (var Writer = new StreamWriter(Client.GetStream()) { AutoFlush = true, NewLine = "\r\n" })
+                    {
+                        Writer.WriteLine("220 lab.example");
+                        string Line;
+                        while ((Line = Reader.ReadLine()) != null)
+                        {
+                            lock (Received) Received.AppendLine(Line);
+                            if (Line.StartsWith("EHLO")) Writer.WriteLine("250-lab.example\r\n250 AUTH PLAIN");
+                            else if (Line.StartsWith("AUTH")) Writer.WriteLine("235 ok");
+                            else if (Line == "DATA") Writer.WriteLine("354 go");
+                            else if (Line == "QUIT") { Writer.WriteLine("221 bye"); break; }
+                            else Writer.WriteLine("250 ok");
+                        }
+                    }
+                }
+                catch (Exception)
+                {
+                }
+            });
+            Server.Start();
+            try
+            {
+                Send();
+                Server.Join(5000);
+            }
+            finally
+            {
+                Listener.Stop();
+            }
+            lock (Received) return Received.ToString();
+        }
+
         [Fact]
         public void Preferences_And_Each_Settings_Page_Save_And_Read_Back()
         {
@@ -324,14 +375,28 @@ namespace SysaTec.Tests
                 Assert.Equal("DEMO", Ini("Deploy-Product-Information", "License_Key"));
                 Assert.Equal("lab.example", new Preferences_Class().Deploy_Domain_TextBox.Text);
 
-                Page<Maint_Window_Control>(Main, Global_Preferences.Content_Types.Windows).Grace_Count.Value = 3;
+                var Windows = Page<Maint_Window_Control>(Main, Global_Preferences.Content_Types.Windows);
+                Windows.Grace_Count.Value = 3;
+                Windows.All_DW_CheckBox.Checked = true;
+                Windows.Monday_DW_CheckBox.CheckState = CheckState.Unchecked;
+                Assert.Equal(new[] { CheckState.Unchecked, CheckState.Checked, CheckState.Unchecked }, new[] { Windows.Monday_DW_CheckBox.CheckState, Windows.Tuesday_DW_CheckBox.CheckState, Windows.All_DW_CheckBox.CheckState });
+                Assert.False(Windows.Monday_DW_Start_Time.Enabled);
                 Apply_And_Close();
-                Page<SMTP_Control>(Main, Global_Preferences.Content_Types.SMTP).SMTP_Server_TextBox.Text = "127.0.0.1";
+                var Smtp = Page<SMTP_Control>(Main, Global_Preferences.Content_Types.SMTP);
+                Smtp.SMTP_Server_TextBox.Text = "127.0.0.1";
+                Smtp.SMTP_Logon_CheckBox.Checked = true;
+                Smtp.SMTP_Username_TextBox.Text = "mailer";
+                Smtp.SMTP_Password_TextBox.Text = "secret";
                 Apply_And_Close();
                 var Mail = Page<Mail_Control>(Main, Global_Preferences.Content_Types.eMail);
                 Mail.Mail_On_Success_CheckBox.Checked = true;
+                Mail.Success_From_TextBox.Text = "deploy@lab.example";
                 Mail.Success_To_TextBox.Text = "admin@lab.example";
                 Mail.Succes_Priority_High_RadioButton.Checked = true;
+                using (Answering(DialogResult.OK))
+                {
+                    Assert.DoesNotContain("AUTH", Smtp_Session(Mail.Mail_Test_Success_Button.PerformClick));
+                }
                 Apply_And_Close();
                 Page<User_Exp_Control>(Main, Global_Preferences.Content_Types.User_Experience).Idle_Flashing_RadioButton.Checked = true;
                 Apply_And_Close();
@@ -486,6 +551,10 @@ namespace SysaTec.Tests
                 Mail_Settings.Apply_Button.PerformClick();
                 Assert.Equal("user@lab.example", Module1.Get_Ini("eMail", "Success_To", "", Module1.Get_Task_Agent_Properties_Ini(false, "Gamma")));
                 Mail_Settings.Close();
+                var Smtp_Settings = new Task_Preferences(Task_Preferences.Content_Types.SMTP, "Beta", Main);
+                Smtp_Settings.Show();
+                Assert.Single(Smtp_Settings.TabPage1.Controls.OfType<SMTP_Control>());
+                Smtp_Settings.Close();
                 Editor.Close_Button.PerformClick();
 
                 Assert.Equal(new[] { "Alpha", "Beta" }, Panel.Task_ListView.Items.Cast<ListViewItem>().Select(Item => Item.Text));
