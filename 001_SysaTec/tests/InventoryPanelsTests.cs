@@ -288,6 +288,27 @@ namespace SysaTec.Tests
                 Assert.Equal(Convert.ToInt32(Scalar("SELECT COUNT(*) FROM " + Shown[0])), Column(Grid, Shown[1]).Length);
                 foreach (string Row in Shown.Skip(2).Concat(new[] { Name })) Assert.Contains(Row, Column(Grid, Shown[1]));
             }
+            // The database goes away after the start has found it; the start's handler takes the error.
+            Restart_Main();
+            Show_Panel<Control>("Vendors");
+            string Connected = My.MySettings.Default.ConnectionString1;
+            My.MySettings.Default.RunTimeConnectionString = "server=127.0.0.1,1;Connect Timeout=2;User ID=deploy;Password=x";
+            Exception Error = null;
+            System.Threading.ThreadExceptionEventHandler Handler = (Sender, e) => Error = e.Exception;
+            Application.ThreadException += Handler;
+            try
+            {
+                var Node = My.MyProject.Forms.SOLMEREN_Deploy_Form.TreeView1.Nodes["Inventory"].Nodes["Manufacturers"];
+                Node.TreeView.SelectedNode = Node;
+                Application.DoEvents();
+                Assert.NotNull(Error);
+                Assert.True(((Control)Node.Tag).Enabled);
+            }
+            finally
+            {
+                Application.ThreadException -= Handler;
+                My.MySettings.Default.RunTimeConnectionString = Connected;
+            }
         }
 
         /// <summary>
