@@ -296,6 +296,13 @@ namespace SysaTec.Tests
             Exception Error = null;
             System.Threading.ThreadExceptionEventHandler Handler = (Sender, e) => Error = e.Exception;
             Application.ThreadException += Handler;
+            // The start's own handler, once a test has run the start, shows its dialog; Ignore goes on.
+            var Ignore = new Timer { Interval = 50 };
+            Ignore.Tick += (Sender, e) =>
+            {
+                foreach (var Dialog in Application.OpenForms.OfType<ThreadExceptionDialog>().ToList()) Dialog.DialogResult = DialogResult.Ignore;
+            };
+            Ignore.Start();
             try
             {
                 var Node = My.MyProject.Forms.SOLMEREN_Deploy_Form.TreeView1.Nodes["Inventory"].Nodes["Manufacturers"];
@@ -306,6 +313,7 @@ namespace SysaTec.Tests
             }
             finally
             {
+                Ignore.Dispose();
                 Application.ThreadException -= Handler;
                 My.MySettings.Default.RunTimeConnectionString = Connected;
             }
@@ -405,6 +413,8 @@ namespace SysaTec.Tests
             Assert.Empty(Form.Affinity_ListView.Items);
             Form.Close();
 
+            // As a new database holds it, also when the runner runs this class a second time.
+            Scalar("UPDATE Metadata SET Update_Type = 1, Update_Source = 3, Update_Age = 30");
             var Filter = new Update_Control_Class();
             Filter.Update_Type_Drivers_CheckBox.Checked = true;
             Filter.Update_Source_WSUS_CheckBox.Checked = false;
